@@ -1,0 +1,51 @@
+Partial Class Form_Settings
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextBox_CH_analogmode_unit As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox25 As System.Windows.Forms.GroupBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents GroupBox28 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox29 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox30 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_CH_analogmode_recording_interval As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox32 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_CH_analogmode_recording_value_threshold As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox31 As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton_CH_analogmode_recording_interval_minutes As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_CH_analogmode_recording_interval_seconds As System.Windows.Forms.RadioButton
+    Friend WithEvents ComboBox_CH_analogmode_decimal_digits As System.Windows.Forms.ComboBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_CH_analogmode_max_recording_val As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_CH_analogmode_min_recording_val As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox33 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox36 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_CH_analogmode_max_limit_delay As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_CH_analogmode_max_limit_hys As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_CH_analogmode_max_limit_val As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox35 As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton_CH_analogmode_normal_state_delay_minutes As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_CH_analogmode_normal_state_delay_seconds As System.Windows.Forms.RadioButton
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_CH_analogmode_normal_state_delay As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox34 As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton_CH_analogmode_min_limit_delay_minutes As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_CH_analogmode_min_limit_delay_seconds As System.Windows.Forms.RadioButton
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_CH_analogmode_min_limit_delay As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_CH_analogmode_min_limit_hys As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_CH_analogmode_min_limit_val As System.Windows.Forms.TextBox
+    Friend WithEvents RadioButton_CH_analogmode_max_limit_delay_minutes As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton_CH_analogmode_max_limit_delay_seconds As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox37 As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBox_analogmode_use_min_event As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_analogmode_use_max_event As System.Windows.Forms.CheckBox
+End Class

@@ -1,0 +1,55 @@
+Partial Class Form_Settings
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ComboBox_CH_Source As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox_CH_Input As System.Windows.Forms.ComboBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Button_alarm_channel_email As System.Windows.Forms.Button
+    Friend WithEvents Button_alarm_channel_sms As System.Windows.Forms.Button
+    Friend WithEvents Button_alarm_channel_voice As System.Windows.Forms.Button
+    Friend WithEvents Button_alarm_channel_copy As System.Windows.Forms.Button
+    Friend WithEvents Button_alarm_channel_paste As System.Windows.Forms.Button
+    Friend WithEvents Button_alarm_system_email As System.Windows.Forms.Button
+    Friend WithEvents Button_alarm_system_sms As System.Windows.Forms.Button
+    Friend WithEvents Button_alarm_system_voice As System.Windows.Forms.Button
+    Friend WithEvents Alarm_System_Grid As System.Windows.Forms.DataGridView
+    Friend WithEvents Button_Internal_Module_Config As System.Windows.Forms.Button
+    Friend WithEvents GroupBox26 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox_misc_system_name As System.Windows.Forms.TextBox
+    Friend WithEvents ImageList_sz20 As System.Windows.Forms.ImageList
+    Friend WithEvents Button_Config_savetofile As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents TabPage_Serial_Ports As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox27 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_SP_Function As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox61 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_SP_Flow_Control As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox60 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_SP_Parity As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox59 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_SP_Stop_Bits As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox58 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_SP_BPS As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox42 As System.Windows.Forms.GroupBox
+    Friend WithEvents TabPTabPage_Modbus_Master As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox62 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox67 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox_MODBUS_Master_Scan_Interval As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox63 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox66 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox_MODBUS_Master_Serial_Delay_Between_Commands As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox65 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox_MODBUS_Master_Serial_Max_Response_Time As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox64 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox_MODBUS_Master_Serial_Attempts As System.Windows.Forms.TextBox
+    Friend WithEvents TabPTabPage_Modbus_RI As System.Windows.Forms.TabPage
+    Friend WithEvents CheckBox_MODBUS_RI_Enabled As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox68 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_MODBUS_RI_Number As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,62 @@
+Partial Class Form_Settings
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox69 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox70 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox72 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox76 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox86 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox73 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox71 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_MODBUS_RI_Value_Type As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox_MODBUS_RI_Protocol As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox74 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox_MODBUS_RI_Register_Address As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox96 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_MODBUS_RI_Word_Order As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox77 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label_MODBUS_RAI_Cal_Points As System.Windows.Forms.Label
+    Friend WithEvents Button_MODBUS_RAI_CalPoints_Config As System.Windows.Forms.Button
+    Friend WithEvents ComboBox_MODBUS_RAI_Register_Data_Type As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox78 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_MODBUS_RAI_Command As System.Windows.Forms.ComboBox
+    Friend WithEvents TextBox_MODBUS_RI_Serial_Slave_Address As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox79 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox80 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox_MODBUS_RAI_Error_Value As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox81 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_MODBUS_RDI_Error_State As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBox82 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_MODBUS_RDI_State_inversion As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox83 As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBox_MODBUS_RDI_Command As System.Windows.Forms.ComboBox
+    Friend WithEvents TabPage_Memory As System.Windows.Forms.TabPage
+    Friend WithEvents CheckBox_Memory_Change_Config As System.Windows.Forms.CheckBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox84 As System.Windows.Forms.GroupBox
+    Friend WithEvents DataGridView_Memory As System.Windows.Forms.DataGridView
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents TabPage_Ethernet As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage_Network_Services As System.Windows.Forms.TabPage
+
+    Friend WithEvents GroupBox85 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox87 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox_ETHERNET_local_ip As System.Windows.Forms.TextBox
+    Friend WithEvents PictureBox7 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox91 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox_ETHERNET_s_dns As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,56 @@
+Partial Class Form_Settings
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox90 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox_ETHERNET_p_dns As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox89 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox_ETHERNET_default_gateway As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox88 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox_ETHERNET_subnet_mask As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBox_ETHERNET_DHCP_Enabled As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox92 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox93 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox94 As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBox_Network_cp_Enabled As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox95 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox97 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox98 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button_Ch_Voice_Call_Label As System.Windows.Forms.Button
+    Friend WithEvents Label_Ch_Voice_Call_Label As System.Windows.Forms.Label
+    Friend WithEvents GroupBox99 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label_Ch_Analog_Voice_Call_Units As System.Windows.Forms.Label
+    Friend WithEvents Button_Ch_Analog_Voice_Call_Units As System.Windows.Forms.Button
+    Friend WithEvents GroupBox100 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label_Ch_Digital_Voice_Call_Low_State As System.Windows.Forms.Label
+    Friend WithEvents Button_Ch_Digital_Voice_Call_Low_State As System.Windows.Forms.Button
+    Friend WithEvents GroupBox101 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label_Ch_Digital_Voice_Call_High_State As System.Windows.Forms.Label
+    Friend WithEvents Button_Ch_Digital_Voice_Call_High_State As System.Windows.Forms.Button
+    Friend WithEvents GroupBox102 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label_System_Voice_Call_Label As System.Windows.Forms.Label
+    Friend WithEvents Button_System_Voice_Call_Label As System.Windows.Forms.Button
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_Network_local_hostname As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_Network_ftp_server_tcp_port As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_Network_cp_tcp_port As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBox_AI_Enabled As CheckBox
+    Friend WithEvents GroupBox40 As GroupBox
+    Friend WithEvents CheckBox_MODBUS_RI_SFD_Enabled As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox103 As GroupBox
+    Friend WithEvents TextBox_MODBUS_RI_SFD_Register_Address As TextBox
+    Friend WithEvents GroupBox104 As GroupBox
+    Friend WithEvents GroupBox105 As GroupBox
+    Friend WithEvents ComboBox_MODBUS_RI_SFD_Command As ComboBox
+    Friend WithEvents GroupBox107 As GroupBox
+    Friend WithEvents TextBox_MODBUS_RI_SFD_Register_Value As TextBox
+    Friend WithEvents GroupBox106 As GroupBox
+    Friend WithEvents TextBox_MODBUS_RI_SFD_Register_Mask As TextBox
+    Friend WithEvents TabPage_RB As TabPage
+    Friend WithEvents GroupBox108 As GroupBox
+    Friend WithEvents GroupBox109 As GroupBox
+    Friend WithEvents GroupBox110 As GroupBox
+    Friend WithEvents ComboBox7 As ComboBox
+    Friend WithEvents GroupBox111 As GroupBox
+    Friend WithEvents CheckBox1 As CheckBox
+    Friend WithEvents GroupBox112 As GroupBox
+End Class
