@@ -1,0 +1,49 @@
+Imports System.Data.SqlServerCe
+Imports System.IO
+
+''' <summary>
+''' The main window: opens the database, lists the stored data loggers and starts each job.
+''' </summary>
+Public Class Form_Main
+
+    Public Const DATASTORAGE_PART1_FULL_BLOCKS As Integer = Recording_Memory_Blocks_count
+    Public Const NOMBRE_MAX_PTS_CALIBRATION_ANA_RI As Byte = Calibration_Points_max_count
+
+    Private Sub Form_Main_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        dbSQLCEWRAPPER.Open("Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(Form_Main).Assembly.Location), "IxreZo.sdf"))
+        Show_DataLoggers()
+    End Sub
+
+    Private Sub Form_Main_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        dbSQLCEWRAPPER.Close()
+    End Sub
+
+    Private Sub Show_DataLoggers()
+        Dim cmd As New SqlCeCommand
+        Dim reader As SqlCeDataReader
+        Dim connection As String = ""
+
+        Grid_DataLoggers.Rows.Clear()
+        cmd.CommandText = "SELECT COALESCE(Name, ''), COALESCE(UnitSN, ''), COALESCE(AppFV, ''), COALESCE(ConnectionMethod, 0), COALESCE(ConnectionInfo, '') FROM DataLoggerInfo ORDER BY Name ASC"
+        reader = dbSQLCEWRAPPER.SqlCeDataReader(cmd)
+        While reader.Read
+            Make_Connection_Parameters_string(connection, reader.GetSqlByte(3).Value, reader.GetSqlString(4).ToString)
+            Grid_DataLoggers.Rows.Add(reader.GetSqlString(0).ToString, reader.GetSqlString(1).ToString, reader.GetSqlString(2).ToString, connection)
+        End While
+        reader.Close() : reader.Dispose()
+    End Sub
+
+    Private Sub Menu_Records_List_Click(sender As Object, e As EventArgs) Handles Menu_Records_List.Click
+        Using form As New Form_List
+            form.ShowDialog()
+        End Using
+    End Sub
+
+    Private Sub Menu_Print_List_Click(sender As Object, e As EventArgs) Handles Menu_Print_List.Click
+        Using form As New Form_Print_Lists
+            form.DataGrid_to_use = Grid_DataLoggers
+            form.RichTextBox_Title.Text = Text & " - " & Menu_Data_Logger.Text
+            form.ShowDialog()
+        End Using
+    End Sub
+End Class

@@ -1,0 +1,49 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Makes a fresh database beside IxreZo.exe from the shipped schema, the file Form_Main opens,
+''' and opens the program's own wrapper on it.
+''' </summary>
+Friend Module TestDatabase
+    Public ReadOnly DatabaseFile As String = Path.Combine(Path.GetDirectoryName(GetType(Form_Main).Assembly.Location), "IxreZo.sdf")
+
+    Public Sub Open_Fresh()
+        dbSQLCEWRAPPER.Close()
+        File.Delete(DatabaseFile)
+        dbSQLCEWRAPPER.Open("Data Source=" & DatabaseFile)
+        Execute(File.ReadAllText(Path.Combine(Path.GetDirectoryName(DatabaseFile), "IxreZo.sql")))
+    End Sub
+
+    ''' <summary>Runs SQL with values bound to @p0, @p1, ...</summary>
+    Public Function Execute(sql As String, ParamArray values() As Object) As Integer
+        Dim cmd As New SqlCeCommand With {.CommandText = sql}
+        For i = 0 To values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, values(i))
+        Next
+        Return dbSQLCEWRAPPER.ExecuteNonQuery(cmd)
+    End Function
+
+    Public Function Scalar(sql As String, ParamArray values() As Object) As Object
+        Dim cmd As New SqlCeCommand With {.CommandText = sql}
+        For i = 0 To values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, values(i))
+        Next
+        Dim reader = dbSQLCEWRAPPER.SqlCeDataReader(cmd)
+        Dim value As Object = Nothing
+        If reader.Read() AndAlso Not reader.IsDBNull(0) Then value = reader.GetSqlString(0).Value
+        reader.Close() : reader.Dispose()
+        Return value
+    End Function
+
+    ''' <summary>Stores a logger with channel rows 1..count, as the program expects them, and returns its id.</summary>
+    Public Function Add_Logger(name As String, unitSN As String, Optional channelCount As Integer = 3) As Integer
+        Execute("INSERT INTO DataLoggerInfo (Name, UnitSN, AppFV, ConnectionMethod, ConnectionInfo, Enabled) VALUES (@p0, @p1, '1.0', 2, '127.0.0.1:11111', 1)", name, unitSN)
+        Dim id = CInt(Scalar("SELECT id FROM DataLoggerInfo WHERE UnitSN=@p0", unitSN))
+        For n = 1 To channelCount
+            Execute("INSERT INTO ChannelInfo (DataLoggerInfo_id, ChannelNumber) VALUES (@p0, @p1)", id, n)
+            Execute("INSERT INTO ChannelInfoValueTypeAnalog (ChannelInfo_id) SELECT id FROM ChannelInfo WHERE DataLoggerInfo_id=@p0 AND ChannelNumber=@p1", id, n)
+            Execute("INSERT INTO ChannelInfoValueTypeDigital (ChannelInfo_id) SELECT id FROM ChannelInfo WHERE DataLoggerInfo_id=@p0 AND ChannelNumber=@p1", id, n)
+        Next
+        Return id
+    End Function
+End Module
