@@ -246,7 +246,7 @@ Do_Populate_Grid:
                     iValueType = ReaderRecords.GetSqlByte(0)
                     If iValueType = 1 Then
                         cmdReadRecords.Parameters.Clear()
-                        cmdReadRecords.CommandText = "SELECT UnitsDescription, FractionalPartPrecision FROM ChannelInfoValueTypeAnalog WHERE id=@cid"
+                        cmdReadRecords.CommandText = "SELECT UnitsDescription, FractionalPartPrecision FROM ChannelInfoValueTypeAnalog WHERE ChannelInfo_id=@cid"
                         cmdReadRecords.Parameters.Add("@cid", SqlDbType.Int).Value = CInt(Grid_List(1, iRowCounter).Value.ToString)
                         Dim readerX As SqlCeDataReader = dbSQLCEWRAPPER.SqlCeDataReader(cmdReadRecords)
                         If readerX.Read = False Then
@@ -267,7 +267,7 @@ Do_Populate_Grid:
                     Else
                         If iValueType = 2 Then
                             cmdReadRecords.Parameters.Clear()
-                            cmdReadRecords.CommandText = "SELECT LowStateDescription, HighStateDescription FROM ChannelInfoValueTypeDigital WHERE id=@cid"
+                            cmdReadRecords.CommandText = "SELECT LowStateDescription, HighStateDescription FROM ChannelInfoValueTypeDigital WHERE ChannelInfo_id=@cid"
                             cmdReadRecords.Parameters.Add("@cid", SqlDbType.Int).Value = CInt(Grid_List(1, iRowCounter).Value.ToString)
                             Dim readerX As SqlCeDataReader = dbSQLCEWRAPPER.SqlCeDataReader(cmdReadRecords)
                             If readerX.Read = False Then

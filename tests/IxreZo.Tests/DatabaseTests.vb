@@ -31,6 +31,18 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub UpdateDB_from_SystemSettings_types_channels_by_their_value_source()
+        Dim id = Add_Logger("Logger", "SN-1")
+        Dim settings() As String = {
+            SETTINGS_CH_VALUE_SOURCE_CONFIG & ",4,1,""" & Output_of_onboard_ts & """",
+            SETTINGS_CH_VALUE_SOURCE_CONFIG & ",4,2,""" & Output_of_digital_MODBUS_remote_input & """"}
+
+        UpdateDB_from_SystemSettings(New DB_DL_info With {.UnitSN = "SN-1"}, settings, False)
+
+        Assert.Equal("1,2,0", Scalar("SELECT group_concat(ValueType) FROM (SELECT ValueType FROM ChannelInfo WHERE DataLoggerInfo_id=@p0 ORDER BY ChannelNumber)", id))
+    End Sub
+
+    <Fact>
     Public Sub UpdateDB_from_SystemSettings_writes_nothing_for_an_unknown_serial_number()
         Add_Logger("Kept", "SN-1")
         Dim info As New DB_DL_info With {.UnitSN = "SN-2", .AppFV = "9.9"}
