@@ -1,0 +1,49 @@
+Imports System.Drawing.Printing
+Imports System.Reflection
+
+Public Class FormListPrintTests
+
+    ''' <summary>Runs Form_List's own print job over the range through the preview controller and gives its pages as PNG bytes.</summary>
+    Private Shared Function Print_Pages(form As Form_List, from As Date, [to] As Date) As Byte()()
+        Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+        GetType(Form_List).GetField("List_DateFrom", flags).SetValue(form, from)
+        GetType(Form_List).GetField("List_DateTo", flags).SetValue(form, [to])
+        Dim document = CType(GetType(Form_List).GetProperty("PrintDoc1", flags).GetValue(form), PrintDocument)
+        Dim controller As New PreviewPrintController
+        document.PrintController = controller
+        document.Print()
+        Return controller.GetPreviewPageInfo().Select(Function(page)
+                                                          Dim png As New MemoryStream
+                                                          page.Image.Save(png, Drawing.Imaging.ImageFormat.Png)
+                                                          Return png.ToArray
+                                                      End Function).ToArray
+    End Function
+
+    <Fact>
+    Public Sub Printed_list_draws_the_records_of_the_range_with_the_channel_units()
+        Open_Fresh()
+        Execute("INSERT INTO ChannelInfoValueTypeAnalog (ChannelInfo_id) VALUES (0)")
+        Dim channel = CInt(Scalar("SELECT id FROM ChannelInfo WHERE DataLoggerInfo_id=@p0", Add_Logger("Logger", "SN-1", 1)))
+        Execute("UPDATE ChannelInfo SET Enabled=1, ValueType=1 WHERE id=@p0", channel)
+        Execute("UPDATE ChannelInfoValueTypeAnalog SET UnitsDescription='kPa' WHERE ChannelInfo_id=@p0", channel)
+        For Each time In {#1/1/2026 10:00:00 AM#, #1/1/2026 11:00:00 AM#, #1/1/2026 1:00:00 PM#}
+            Execute("INSERT INTO ChannelRecordsValueTypeAnalog (ChannelInfo_id, RecordTimeStamp, RecordValue) VALUES (@p0, @p1, 1.5)", channel, time)
+        Next
+
+        Using form As New Form_List
+            form.Show()
+            form.Grid_List.Rows.Add("Logger - Channel", channel.ToString)
+            Dim pages = Print_Pages(form, #1/1/2026 9:00:00 AM#, #1/1/2026 12:00:00 PM#)
+            Assert.Single(pages)
+
+            Execute("DELETE FROM ChannelRecordsValueTypeAnalog WHERE RecordTimeStamp=@p0", #1/1/2026 1:00:00 PM#)
+            Assert.Equal(pages, Print_Pages(form, #1/1/2026 9:00:00 AM#, #1/1/2026 12:00:00 PM#))
+            Execute("UPDATE ChannelRecordsValueTypeAnalog SET RecordValue=2.5 WHERE RecordTimeStamp=@p0", #1/1/2026 11:00:00 AM#)
+            Dim changed_value = Print_Pages(form, #1/1/2026 9:00:00 AM#, #1/1/2026 12:00:00 PM#)
+            Assert.NotEqual(pages, changed_value)
+            Execute("UPDATE ChannelInfoValueTypeAnalog SET UnitsDescription='bar' WHERE ChannelInfo_id=@p0", channel)
+            Assert.NotEqual(changed_value, Print_Pages(form, #1/1/2026 9:00:00 AM#, #1/1/2026 12:00:00 PM#))
+            form.Close()
+        End Using
+    End Sub
+End Class
