@@ -256,7 +256,7 @@ st1:
         ParametersChanged = True
     End Sub
 
-    Private Sub DateTimePicker_GraphToTime_ValueChanged(sender As Object, e As System.EventArgs)
+    Private Sub DateTimePicker_GraphToTime_ValueChanged(sender As Object, e As System.EventArgs) Handles DateTimePicker_GraphToTime.ValueChanged
         ParametersChanged = True
     End Sub
 

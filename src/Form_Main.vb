@@ -39,6 +39,12 @@ Public Class Form_Main
         End Using
     End Sub
 
+    Private Sub Menu_Graph_Click(sender As Object, e As EventArgs) Handles Menu_Graph.Click
+        Using form As New Form_Graph
+            form.ShowDialog()
+        End Using
+    End Sub
+
     Private Sub Menu_Print_List_Click(sender As Object, e As EventArgs) Handles Menu_Print_List.Click
         Using form As New Form_Print_Lists
             form.DataGrid_to_use = Grid_DataLoggers

@@ -1,0 +1,3 @@
+Public Class Form_RichTextBox_input
+
+End Class
