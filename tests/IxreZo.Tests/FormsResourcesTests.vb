@@ -3,6 +3,7 @@ Public Class FormsResourcesTests
     ''' <summary>Each form as its caller makes it; the constructor loads the form's resources.</summary>
     Friend Shared ReadOnly Makers As Func(Of Form)() = {
         Function() New Form_List,
+        Function() New Form_Graph,
         Function() New Form_Print_Lists,
         Function() New Form_Schedule With {.Frm_Schedule_schedule_enabled = New Boolean(6, 1) {}, .Frm_Schedule_schedule = New Date(6, 1, 1) {}},
         Function() New frm_voice_description}
