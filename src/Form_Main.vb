@@ -46,4 +46,15 @@ Public Class Form_Main
             form.ShowDialog()
         End Using
     End Sub
+
+    Private Sub Menu_Firmware_Update_Click(sender As Object, e As EventArgs) Handles Menu_Firmware_Update.Click
+        Using dialog As New OpenFileDialog
+            If dialog.ShowDialog() = DialogResult.OK Then
+                Form_Update_System_Configuration.Frm_Updatesysconfig_Action = Frm_Updatesysconfig_firmware
+                Form_Update_System_Configuration.Frm_Updatesysconfig_firmware_filename = dialog.FileName
+                Form_Update_System_Configuration.ShowDialog()
+                Form_Update_System_Configuration.Close()
+            End If
+        End Using
+    End Sub
 End Class

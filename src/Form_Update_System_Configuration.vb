@@ -340,9 +340,9 @@ Public Class Form_Update_System_Configuration
             ' can change parameters and retry.
             If ret_val = 0 Then             'Completed successfully
                 Frm_Updatesysconfig_Response = 1            '1 = Operation completed
-                Me.Hide()
+                DialogResult = DialogResult.OK
             ElseIf ret_val = 2 Then     'Cancel request
-                Me.Hide()
+                DialogResult = DialogResult.Cancel
             End If
         End If
 

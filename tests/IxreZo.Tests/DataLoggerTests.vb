@@ -1,0 +1,87 @@
+''' <summary>
+''' Runs Form_Update_System_Configuration as its callers do (ShowDialog) over TCP against the data
+''' logger stand-in started on a free loopback port; a timer does what the user would.
+''' </summary>
+Public Class DataLoggerTests
+    Implements IDisposable
+
+    Private ReadOnly Logger As Process
+    Private ReadOnly Port As Integer
+    Private ReadOnly Boxes As New List(Of String)
+    Private WithEvents User As New Timer With {.Interval = 200}
+    Private WithEvents Box_Closer As New Timer With {.Interval = 200}
+    Private Dialog As Form_Update_System_Configuration
+    Private Password As String
+
+    Public Sub New()
+        Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        free.Start() : Port = CType(free.LocalEndpoint, Net.IPEndPoint).Port : free.Stop()
+        Logger = Process.Start(New ProcessStartInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DataLogger.exe"), Port & " SERNUM=SN-7") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Logger.StandardOutput.ReadLine()
+        Open_Fresh()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Logger.Kill()
+    End Sub
+
+    Private Function Connect(action As Integer, pw As String, Optional settings As String() = Nothing, Optional firmware As String = Nothing) As Form_Update_System_Configuration
+        Dialog = New Form_Update_System_Configuration With {.Frm_Updatesysconfig_Action = action, .Frm_Updatesysconfig_sett_str_array = settings, .Frm_Updatesysconfig_firmware_filename = firmware, .Frm_Updatesysconfig_use_pc_for_sysdatetime = True}
+        Password = pw
+        User.Start()
+        Box_Closer.Start()
+        Dialog.ShowDialog()
+        Box_Closer.Stop()
+        Return Dialog
+    End Function
+
+    ''' <summary>Closes each message box the dialog shows (the restart question so gets No).</summary>
+    Private Sub Box_Closer_Tick(sender As Object, e As EventArgs) Handles Box_Closer.Tick
+        For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList
+            Boxes.Add(box.Text)
+            box.Close()
+        Next
+    End Sub
+
+    Private Sub User_Tick(sender As Object, e As EventArgs) Handles User.Tick
+        User.Stop()
+        Dialog.RadioButton2.Checked = True
+        Dialog.TabControl1.SelectedTab = Dialog.TabPage_TCP
+        Dialog.TextBox_ip_address.Text = "127.0.0.1"
+        Dialog.TextBox_port.Text = Port.ToString
+        Dialog.TextBox4.Text = Password
+        Dialog.Button_Connect.PerformClick()
+        If Dialog.Visible Then Dialog.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Settings_written_are_read_back_and_stored_for_the_logger()
+        Dim id = Add_Logger("Old name", "SN-7")
+        Dim lines = {"17,4,1,""1""", "48,4,1,""" & SYS_SETTINGS_Convert_string_2_settingsUstring_datatype("Fridge") & """", "78,11,""" & SYS_SETTINGS_Convert_string_2_settingsUstring_datatype("Shop") & """"}
+
+        Assert.Equal(1, Connect(Frm_Updatesysconfig_write, "1234", lines).Frm_Updatesysconfig_Response)
+        Assert.Equal("Shop", Scalar("SELECT Name FROM DataLoggerInfo WHERE id=@p0", id))
+        Assert.Equal("Fridge", Scalar("SELECT ChannelName FROM ChannelInfo WHERE DataLoggerInfo_id=@p0 AND ChannelNumber=1 AND Enabled=1", id))
+        Assert.Equal(lines, Connect(Frm_Updatesysconfig_read, "1234").Frm_Updatesysconfig_sett_str_array)
+    End Sub
+
+    <Fact>
+    Public Sub A_wrong_password_fails_the_read_with_a_message()
+        Dim form = Connect(Frm_Updatesysconfig_read, "9999")
+        Assert.Equal(2, form.Frm_Updatesysconfig_Response)
+        Assert.Null(form.Frm_Updatesysconfig_sett_str_array)
+        Assert.Single(Boxes)
+    End Sub
+
+    <Fact>
+    Public Sub Firmware_is_accepted_and_the_other_windows_are_enabled_again()
+        Dim hex = Path.GetTempFileName()
+        File.WriteAllText(hex, ":0400000001020304F2" & vbCrLf & ":00000001FF" & vbCrLf)
+        Using other As New Form
+            other.Show()
+            Assert.Equal(1, Connect(Frm_Updatesysconfig_firmware, "1234", firmware:=hex).Frm_Updatesysconfig_Response)
+            Assert.True(other.Enabled)
+        End Using
+        File.Delete(hex)
+    End Sub
+End Class
