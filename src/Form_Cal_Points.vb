@@ -90,15 +90,15 @@ Public Class Form_Cal_Points
 
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        ' Hide keeps the instance, so the caller can still read the buffer, count and response; 1
-        ' marks the OK button.
+        ' Closing a modal dialog keeps the instance, so the caller can still read the buffer, count
+        ' and response; 1 marks the OK button.
         Frm_Cal_Points_User_Response = 1
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         ' 2 marks the Cancel button; edits already made to the buffer are not undone here.
         Frm_Cal_Points_User_Response = 2
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class

@@ -33,6 +33,14 @@ Public Class Form_Main
         reader.Close() : reader.Dispose()
     End Sub
 
+    Private Sub Menu_New_Configuration_Click(sender As Object, e As EventArgs) Handles Menu_New_Configuration.Click
+        Using form As New Form_Settings
+            form.Frm_Settings_Configuration_Action = Form_Settings.SysConfiguration_Create_New
+            form.ShowDialog()
+        End Using
+        Show_DataLoggers()
+    End Sub
+
     Private Sub Menu_Records_List_Click(sender As Object, e As EventArgs) Handles Menu_Records_List.Click
         Using form As New Form_List
             form.ShowDialog()

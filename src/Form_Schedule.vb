@@ -128,14 +128,14 @@ Public Class Form_Schedule
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         ' OK pressed
         Frm_Schedule_User_Response = MsgBoxResult.Ok
-        ' The form is hidden, not disposed, so the caller can still read the arrays.
-        Me.Hide()
+        ' Closing a modal dialog does not dispose it, so the caller can still read the arrays.
+        Me.Close()
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         ' cancel
         Frm_Schedule_User_Response = MsgBoxResult.Cancel
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click

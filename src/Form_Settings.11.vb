@@ -183,7 +183,7 @@ Partial Public Class Form_Settings
     ''' Enabled is stored as 1 or 0. The settings in GroupBox69 can only be edited for an enabled
     ''' input.
     ''' </summary>
-    Private Sub CheckBox_MODBUS_RI_Enabled_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_MODBUS_RI_Enabled.CheckStateChanged
+    Private Sub CheckBox_MODBUS_RI_Enabled_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_MODBUS_RI_Enabled.CheckedChanged
         If (CheckBox_MODBUS_RI_Enabled.Checked = True) Then
             MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Enabled = 1
             GroupBox69.Enabled = True
@@ -231,6 +231,38 @@ Partial Public Class Form_Settings
         Form_Cal_Points.Close()
     End Sub
 
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+        Dim index As Integer = 0
+
+        Form_Cal_Points.Frm_Cal_Points_Calpointcount = Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count
+
+        ReDim Form_Cal_Points.Frm_Cal_Points_Calibration_Points(NOMBRE_MAX_PTS_CALIBRATION_ANA_RI - 1)
+
+        If (Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count > 0) Then
+            For index = 0 To Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count - 1
+                Form_Cal_Points.Frm_Cal_Points_Calibration_Points(index) = Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points(index)
+            Next
+        End If
+
+        Form_Cal_Points.GroupBox1.Text = Multilang_Message(65) & " " & (ComboBox_Onboard_Analog_Input_Number.SelectedIndex + 1).ToString
+
+        Form_Cal_Points.ShowDialog()
+
+        If (Form_Cal_Points.Frm_Cal_Points_User_Response = 1) Then
+            Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count = Form_Cal_Points.Frm_Cal_Points_Calpointcount
+
+            If (Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count > 0) Then
+                For index = 0 To Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count - 1
+                    Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points(index) = Form_Cal_Points.Frm_Cal_Points_Calibration_Points(index)
+                Next
+            End If
+
+            Label_Cal_Points.Text = Publics.Multilang_Message(66, Nothing) & " " & Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count & "/" & CByte(3)
+        End If
+
+        Form_Cal_Points.Close()
+    End Sub
+
     Private Sub TextBox_MODBUS_RAI_Error_Value_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox_MODBUS_RAI_Error_Value.TextChanged
         If (IsNumeric(TextBox_MODBUS_RAI_Error_Value.Text) = True) Then
             ' This error value is a single setting shared by all remote inputs, not stored per
@@ -246,13 +278,10 @@ Partial Public Class Form_Settings
     End Sub
 
     ''' <summary>
-    ''' This combo and the inversion checkbox both write Invert_Input_State_flag, this one as the
-    ''' selected index. Whichever changes last decides the stored value.
+    ''' The selected index is the error state shared by all remote digital inputs.
     ''' </summary>
     Private Sub ComboBox_MODBUS_RDI_Error_State_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox_MODBUS_RDI_Error_State.SelectedIndexChanged
-        If ComboBox_MODBUS_RI_Number.SelectedIndex >= 0 Then
-            MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Digital_Settings.Invert_Input_State_flag = ComboBox_MODBUS_RDI_Error_State.SelectedIndex
-        End If
+        MODBUS_Remote_Digital_Input_Error_State = ComboBox_MODBUS_RDI_Error_State.SelectedIndex
     End Sub
 
     Private Sub ComboBox_MODBUS_RDI_State_inversion_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox_MODBUS_RDI_State_inversion.CheckStateChanged
@@ -322,8 +351,8 @@ Partial Public Class Form_Settings
 
     ''' <summary>
     ''' Sums column 1 and column 2 over every row, including the system row, and compares the sum
-    ''' with DATASTORAGE_PART1_FULL_BLOCKS. Every row must already hold integer text in both
-    ''' columns, or the parse throws.
+    ''' with DATASTORAGE_PART1_FULL_BLOCKS. Every row that holds values must hold integer text in
+    ''' both columns, or the parse throws.
     ''' </summary>
     Private Sub Update_Records_Memory_Totals()
         Dim index As Integer
@@ -332,6 +361,8 @@ Partial Public Class Form_Settings
         Dim translation(0) As String
 
         For index = 0 To DataGridView_Memory.Rows.Count - 1
+            ' Mono raises RowsAdded before it fills the new row, so that row adds nothing yet.
+            If DataGridView_Memory.Rows(index).Cells(1).Value Is Nothing Then Continue For
             Res_Rec_total += Int32.Parse(DataGridView_Memory.Rows(index).Cells(1).Value.ToString)
             Res_Evt_total += Int32.Parse(DataGridView_Memory.Rows(index).Cells(2).Value.ToString)
         Next
@@ -362,7 +393,7 @@ Partial Public Class Form_Settings
     ''' <summary>
     ''' The memory layout can only be edited while this box is checked.
     ''' </summary>
-    Private Sub CheckBox_Memory_Change_Config_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_Memory_Change_Config.CheckStateChanged
+    Private Sub CheckBox_Memory_Change_Config_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_Memory_Change_Config.CheckedChanged
 
         If (CheckBox_Memory_Change_Config.Checked = True) Then
             PictureBox4.Visible = True

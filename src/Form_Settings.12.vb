@@ -184,7 +184,7 @@ Partial Public Class Form_Settings
     ''' GroupBox8 follows the flag, so the remaining settings of this analog input can only be
     ''' edited while the input is enabled.
     ''' </summary>
-    Private Sub CheckBox_AI_Enabled_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_AI_Enabled.CheckStateChanged
+    Private Sub CheckBox_AI_Enabled_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_AI_Enabled.CheckedChanged
         If CheckBox_AI_Enabled.Checked = True Then
             Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Enabled = 1
             GroupBox8.Enabled = True
@@ -198,7 +198,7 @@ Partial Public Class Form_Settings
     ''' <summary>
     ''' GroupBox104 is enabled only while fault detection is on for the selected remote input.
     ''' </summary>
-    Private Sub CheckBox_MODBUS_RI_SFD_Enabled_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_MODBUS_RI_SFD_Enabled.CheckStateChanged
+    Private Sub CheckBox_MODBUS_RI_SFD_Enabled_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_MODBUS_RI_SFD_Enabled.CheckedChanged
         If CheckBox_MODBUS_RI_SFD_Enabled.Checked = True Then
             MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).sensor_fault_detection_flag = 1
             GroupBox104.Enabled = True
@@ -264,13 +264,12 @@ Partial Public Class Form_Settings
     End Sub
 
     ''' <summary>
-    ''' Loads the selected relay's stored settings into the relay controls. When their change
-    ''' handlers are wired, setting ComboBox5, ComboBox7, CheckBox1 and TextBox1 here raises them,
-    ''' and they write the same values back into Onboard_Relay_Config, so loading leaves the record
-    ''' unchanged. If no ComboBox5 or ComboBox7 item matches the stored value, the previous
-    ''' selection stays.
+    ''' Loads the selected relay's stored settings into the relay controls. Setting ComboBox5,
+    ''' ComboBox7, CheckBox1 and TextBox1 here raises their change handlers, and they write the
+    ''' same values back into Onboard_Relay_Config, so loading leaves the record unchanged. If no
+    ''' ComboBox5 or ComboBox7 item matches the stored value, the previous selection stays.
     ''' </summary>
-    Private Sub ComboBox6_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox6_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox6.SelectedIndexChanged
 
 
         For i As Integer = 0 To ComboBox5.Items.Count - 1
@@ -315,7 +314,7 @@ Partial Public Class Form_Settings
     ''' Function values 1 and 2 enable GroupBox110, 111 and 115. Any other value, or no selection,
     ''' disables them. The enabling step runs even when no relay is selected.
     ''' </summary>
-    Private Sub ComboBox5_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox5_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox5.SelectedIndexChanged
         If ComboBox6.SelectedIndex >= 0 Then
             Onboard_Relay_Config(ComboBox6.SelectedIndex).Funct = CInt(ComboBox5.SelectedValue)
         End If
@@ -357,7 +356,7 @@ Partial Public Class Form_Settings
     ''' Only values of 1 or more are stored; "0" leaves the previous timeout in place. The buzzer
     ''' timeout below follows the same rule.
     ''' </summary>
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
         If IsNumeric(TextBox1.Text) Then
             If CUInt(TextBox1.Text) >= 1 Then
                 Onboard_Relay_Config(ComboBox6.SelectedIndex).Function_alarm_mode_timeout_seconds = CUInt(TextBox1.Text)
@@ -369,7 +368,7 @@ Partial Public Class Form_Settings
     ''' The buzzer function is only on or off (1 or 0), unlike the relay's selectable function. The
     ''' three buzzer groups follow it.
     ''' </summary>
-    Private Sub CheckBox3_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox3_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox3.CheckedChanged
         If CheckBox3.Checked Then
             Buzzer_Config.Funct = 1
             GroupBox116.Enabled = True
@@ -386,11 +385,11 @@ Partial Public Class Form_Settings
     ''' <summary>
     ''' No selection guard is needed, because Buzzer_Config is a single record.
     ''' </summary>
-    Private Sub ComboBox8_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox8_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox8.SelectedIndexChanged
         Buzzer_Config.Function_alarm_working_mode = CInt(ComboBox8.SelectedValue)
     End Sub
 
-    Private Sub CheckBox2_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox2_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckStateChanged
         If CheckBox2.Checked Then
             Buzzer_Config.Function_alarm_system_trigger = 1
         Else
@@ -398,7 +397,7 @@ Partial Public Class Form_Settings
         End If
     End Sub
 
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
         If IsNumeric(TextBox2.Text) Then
             If CUInt(TextBox2.Text) >= 1 Then
                 Buzzer_Config.Function_alarm_mode_timeout_seconds = CUInt(TextBox2.Text)
@@ -406,7 +405,7 @@ Partial Public Class Form_Settings
         End If
     End Sub
 
-    Private Sub BR_Relay_Alarm_Grid_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub BR_Relay_Alarm_Grid_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles BR_Relay_Alarm_Grid.CellEndEdit
         ' Copies the whole checkbox column back after any cell edit, not only the edited row. It
         ' reads rows 0 to 99, so the grid must hold at least 100 rows and the trigger array at
         ' least 100 entries. CBool of an unset cell gives False, which stores 0.
@@ -419,7 +418,7 @@ Partial Public Class Form_Settings
         Next
     End Sub
 
-    Private Sub DataGridView1_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         ' Same full-column copy for the buzzer grid; Buzzer_Config is a single record, so no
         ' selection index is involved.
         For i As Integer = 0 To 99
@@ -431,7 +430,7 @@ Partial Public Class Form_Settings
         Next
     End Sub
 
-    Private Sub Button_Clear_Memory_Config_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_Clear_Memory_Config_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Clear_Memory_Config.Click
         ' Item takes the column first, then the row. Row 0 only has column 2 zeroed, while rows 1
         ' to 100 have columns 1 and 2 zeroed, so the grid needs at least 101 rows and 3 columns.
         ' Each cell is made current before it is written, and the selection ends back on column 2
@@ -451,7 +450,7 @@ Partial Public Class Form_Settings
     ''' The coil quantity is clamped to 1..120, which also fits the Byte field. The digital remote
     ''' input quantity below uses the same range.
     ''' </summary>
-    Private Sub TextBox_MODBUS_RI_SFD_CMD_COIL_Quantity_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_MODBUS_RI_SFD_CMD_COIL_Quantity_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_MODBUS_RI_SFD_CMD_COIL_Quantity.TextChanged
         If IsNumeric(TextBox_MODBUS_RI_SFD_CMD_COIL_Quantity.Text) Then
             Dim input_value As Integer = CInt(TextBox_MODBUS_RI_SFD_CMD_COIL_Quantity.Text)
 
@@ -465,7 +464,7 @@ Partial Public Class Form_Settings
         End If
     End Sub
 
-    Private Sub TextBox_MODBUS_RDI_CMD_COIL_Quantity_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_MODBUS_RDI_CMD_COIL_Quantity_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_MODBUS_RDI_CMD_COIL_Quantity.TextChanged
         If IsNumeric(TextBox_MODBUS_RDI_CMD_COIL_Quantity.Text) Then
             Dim input_value As Integer = CInt(TextBox_MODBUS_RDI_CMD_COIL_Quantity.Text)
 
@@ -479,7 +478,7 @@ Partial Public Class Form_Settings
         End If
     End Sub
 
-    Private Sub TextBox_MODBUS_RDI_Register_Mask_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_MODBUS_RDI_Register_Mask_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_MODBUS_RDI_Register_Mask.TextChanged
         If IsNumeric(TextBox_MODBUS_RDI_Register_Mask.Text) Then
             Dim input_value As Integer = CInt(TextBox_MODBUS_RDI_Register_Mask.Text)
 
@@ -493,7 +492,7 @@ Partial Public Class Form_Settings
         End If
     End Sub
 
-    Private Sub TextBox_MODBUS_RDI_Register_Value_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox_MODBUS_RDI_Register_Value_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_MODBUS_RDI_Register_Value.TextChanged
         If IsNumeric(TextBox_MODBUS_RDI_Register_Value.Text) Then
             Dim input_value As Integer = CInt(TextBox_MODBUS_RDI_Register_Value.Text)
 

@@ -674,9 +674,7 @@ Partial Public Class Form_Settings
 
             ComboBox_MODBUS_RDI_Error_State.Items.Add(Multilang_Message(92))
             ComboBox_MODBUS_RDI_Error_State.Items.Add(Multilang_Message(93))
-            ' The index is fixed at 1 and is not looked up from
-            ' MODBUS_Remote_Digital_Input_Error_State.
-            ComboBox_MODBUS_RDI_Error_State.SelectedIndex = 1
+            ComboBox_MODBUS_RDI_Error_State.SelectedIndex = MODBUS_Remote_Digital_Input_Error_State
 
 
             For i = 0 To UBound(MODBUS_Remote_Inputs)
@@ -893,6 +891,8 @@ Partial Public Class Form_Settings
             For i = 0 To 99
                 Me.DataGridView_Memory.Rows.Add(Multilang_Message(71) & " " & (i + 1).ToString, Recording_Memory_Config.Channel_Records_Blocks(i).ToString, Recording_Memory_Config.Channel_Events_Blocks(i).ToString)
             Next
+            ' Counted again once every row holds its values (see Update_Records_Memory_Totals).
+            Update_Records_Memory_Totals()
 
             Me.CheckBox_Memory_Change_Config.Checked = True
 

@@ -3,7 +3,7 @@ Partial Public Class Form_Settings
 
     Private Sub ComboBox_Onboard_Digital_Input_Number_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox_Onboard_Digital_Input_Number.SelectedIndexChanged
         ' Loads the chosen input into the controls. Any Enabled value other than 0 shows as
-        ' enabled. Setting Checked raises CheckStateChanged when the state flips, which writes
+        ' enabled. Setting Checked raises CheckedChanged when the state flips, which writes
         ' Enabled back and toggles GroupBox16.
         If Onboard_Digital_Inputs(ComboBox_Onboard_Digital_Input_Number.SelectedIndex).Enabled = 0 Then
             CheckBox_DI_Enabled.Checked = False
@@ -41,7 +41,7 @@ Partial Public Class Form_Settings
         TextBox_DI_Value_Per_Counter_Unit.Text = Onboard_Digital_Inputs(ComboBox_Onboard_Digital_Input_Number.SelectedIndex).Counter_mode_settings.Value_per_count
     End Sub
 
-    Private Sub CheckBox_DI_Enabled_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_DI_Enabled.CheckStateChanged
+    Private Sub CheckBox_DI_Enabled_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_DI_Enabled.CheckedChanged
         If CheckBox_DI_Enabled.Checked = True Then
             Onboard_Digital_Inputs(ComboBox_Onboard_Digital_Input_Number.SelectedIndex).Enabled = 1
             GroupBox16.Enabled = True

@@ -127,7 +127,7 @@ Partial Public Class Form_Settings
     ''' <summary>
     ''' The GroupBox22 controls are usable only while the channel is enabled.
     ''' </summary>
-    Private Sub CheckBox_CH_Enabled_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_CH_Enabled.CheckStateChanged
+    Private Sub CheckBox_CH_Enabled_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_CH_Enabled.CheckedChanged
         If CheckBox_CH_Enabled.Checked = True Then
             Channels(ComboBox_Channel_Number.SelectedIndex).Enabled = 1
             GroupBox22.Enabled = True

@@ -85,7 +85,7 @@ Partial Public Class Form_Settings
         End If
     End Sub
 
-    Private Sub CheckBox_RTC_setfrompc_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_RTC_setfrompc.CheckStateChanged
+    Private Sub CheckBox_RTC_setfrompc_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_RTC_setfrompc.CheckedChanged
         If CheckBox_RTC_setfrompc.Checked = True Then
             MaskedTextBox_RTC_date.Enabled = 0
             ' Clearing the box keeps a stale manual date or time from staying next to the PC-clock

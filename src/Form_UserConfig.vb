@@ -156,12 +156,12 @@ Public Class Form_UserConfig
         Frm_UserCfg_user_settings.Voice_call_retries = ComboBox_voice_call_retries.SelectedIndex
 
         Frm_UserCfg_User_Response = 1 'Wird als Rückgabe erhalten, dass gespeichert werden soll.
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Frm_UserCfg_User_Response = 2 'Wird als Rückgabe erhalten, dass verworfen werden soll (kein Speichern nötig).
-        Me.Hide()
+        Me.Close()
     End Sub
 
     ''' <summary>
