@@ -33,9 +33,15 @@ Public Class Form_Main
         reader.Close() : reader.Dispose()
     End Sub
 
-    Private Sub Menu_New_Configuration_Click(sender As Object, e As EventArgs) Handles Menu_New_Configuration.Click
+    Private Sub Menu_Configuration_Click(sender As Object, e As EventArgs) Handles Menu_New_Configuration.Click, Menu_Read_Configuration.Click, Menu_Load_Configuration.Click
         Using form As New Form_Settings
-            form.Frm_Settings_Configuration_Action = Form_Settings.SysConfiguration_Create_New
+            If sender Is Menu_Read_Configuration Then
+                form.Frm_Settings_Configuration_Action = Form_Settings.SysConfiguration_Read_From_DL
+            ElseIf sender Is Menu_Load_Configuration Then
+                form.Frm_Settings_Configuration_Action = Form_Settings.SysConfiguration_Load_From_File
+            Else
+                form.Frm_Settings_Configuration_Action = Form_Settings.SysConfiguration_Create_New
+            End If
             form.ShowDialog()
         End Using
         Show_DataLoggers()
