@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Runs Form_Update_System_Configuration as its callers do (ShowDialog) over TCP against the data
-''' logger stand-in started on a free loopback port; a timer does what the user would.
+''' logger stand-in started on a free loopback port; timer ticks (Dialogs) do what the user would.
 ''' </summary>
 Public Class DataLoggerTests
     Implements IDisposable
@@ -8,51 +8,36 @@ Public Class DataLoggerTests
     Private ReadOnly Logger As Process
     Private ReadOnly Port As Integer
     Private ReadOnly Boxes As New List(Of String)
-    Private WithEvents User As New Timer With {.Interval = 200}
-    Private WithEvents Box_Closer As New Timer With {.Interval = 200}
-    Private Dialog As Form_Update_System_Configuration
-    Private Password As String
 
     Public Sub New()
+        Open_Fresh()
+        Close_Message_Boxes(Boxes)
         Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         free.Start() : Port = CType(free.LocalEndpoint, Net.IPEndPoint).Port : free.Stop()
         Logger = Process.Start(New ProcessStartInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DataLogger.exe"), Port & " SERNUM=SN-7") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Logger.StandardOutput.ReadLine()
-        Open_Fresh()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Logger.Kill()
+        Finish()
     End Sub
 
     Private Function Connect(action As Integer, pw As String, Optional settings As String() = Nothing, Optional firmware As String = Nothing) As Form_Update_System_Configuration
-        Dialog = New Form_Update_System_Configuration With {.Frm_Updatesysconfig_Action = action, .Frm_Updatesysconfig_sett_str_array = settings, .Frm_Updatesysconfig_firmware_filename = firmware, .Frm_Updatesysconfig_use_pc_for_sysdatetime = True}
-        Password = pw
-        User.Start()
-        Box_Closer.Start()
-        Dialog.ShowDialog()
-        Box_Closer.Stop()
-        Return Dialog
+        Dim form As New Form_Update_System_Configuration With {.Frm_Updatesysconfig_Action = action, .Frm_Updatesysconfig_sett_str_array = settings, .Frm_Updatesysconfig_firmware_filename = firmware, .Frm_Updatesysconfig_use_pc_for_sysdatetime = True}
+        On_Next_Dialog(Of Form_Update_System_Configuration)(
+            Sub(dialog)
+                dialog.RadioButton2.Checked = True
+                dialog.TabControl1.SelectedTab = dialog.TabPage_TCP
+                dialog.TextBox_ip_address.Text = "127.0.0.1"
+                dialog.TextBox_port.Text = Port.ToString
+                dialog.TextBox4.Text = pw
+                dialog.Button_Connect.PerformClick()
+                If dialog.Visible Then dialog.Close()
+            End Sub)
+        form.ShowDialog()
+        Return form
     End Function
-
-    ''' <summary>Closes each message box the dialog shows (the restart question so gets No).</summary>
-    Private Sub Box_Closer_Tick(sender As Object, e As EventArgs) Handles Box_Closer.Tick
-        For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList
-            Boxes.Add(box.Text)
-            box.Close()
-        Next
-    End Sub
-
-    Private Sub User_Tick(sender As Object, e As EventArgs) Handles User.Tick
-        User.Stop()
-        Dialog.RadioButton2.Checked = True
-        Dialog.TabControl1.SelectedTab = Dialog.TabPage_TCP
-        Dialog.TextBox_ip_address.Text = "127.0.0.1"
-        Dialog.TextBox_port.Text = Port.ToString
-        Dialog.TextBox4.Text = Password
-        Dialog.Button_Connect.PerformClick()
-        If Dialog.Visible Then Dialog.Close()
-    End Sub
 
     <Fact>
     Public Sub Settings_written_are_read_back_and_stored_for_the_logger()

@@ -1,19 +1,12 @@
 ''' <summary>
 ''' Drives the configuration window as the main window's New configuration opens it. Each modal
-''' dialog is answered from a timer tick, which comes while the program waits in ShowDialog.
+''' dialog is answered from a timer tick (Dialogs), which comes while the program waits in ShowDialog.
 ''' </summary>
 Public Class FormSettingsTests
+    Implements IDisposable
 
-    Private Shared Sub On_Next_Dialog(Of T As Form)(answer As Action(Of T))
-        Dim count = Application.OpenForms.Count
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   Dim top = Application.OpenForms(Application.OpenForms.Count - 1)
-                                   If Application.OpenForms.Count <= count OrElse Not top.Visible Then Return
-                                   timer.Dispose()
-                                   answer(CType(top, T))
-                               End Sub
-        timer.Start()
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Finish()
     End Sub
 
     ''' <summary>Runs edit on a new configuration, saves it through the save dialog and returns the file's lines.</summary>
@@ -26,11 +19,7 @@ Public Class FormSettingsTests
             On_Next_Dialog(Of Form_Settings)(
                 Sub(form)
                     edit(form)
-                    On_Next_Dialog(Of Form)(
-                        Sub(dialog)
-                            dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                            dialog.AcceptButton.PerformClick()
-                        End Sub)
+                    On_Next_File_Dialog(file)
                     form.Button_Config_savetofile.PerformClick()
                     form.Button5.PerformClick()
                 End Sub)

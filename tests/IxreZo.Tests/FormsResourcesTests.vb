@@ -6,7 +6,7 @@ Public Class FormsResourcesTests
         Function() New Form_Graph,
         Function() New Form_Update_System_Configuration,
         Function() New Form_Cal_Points,
-        Function() New Form_UserConfig,
+        Function() New Form_UserConfig With {.Frm_UserCfg_user_settings = New Form_Settings.System_user_settings With {.Tel_number = New String(1) {}, .Email_address = New String(1) {}}},
         Function() New Form_Print_Lists,
         Function() New Form_Schedule With {.Frm_Schedule_schedule_enabled = New Boolean(6, 1) {}, .Frm_Schedule_schedule = New Date(6, 1, 1) {}},
         Function() New frm_voice_description}

@@ -1,24 +1,21 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Save to file and Load configuration from a file (Form_Settings with action 2). The modal
-''' dialogs are answered as a user would: a file dialog gets the next name of Files, a message box
-''' is read into Messages and closed (Mono's dialog forms).
+''' dialogs are answered as a user would (Dialogs): a file dialog gets the name given, a message box
+''' is read into Messages and closed.
 ''' </summary>
 Public Class SettingsParseTests
     Implements IDisposable
-    Private ReadOnly Files As New Queue(Of String)
     Private ReadOnly Messages As New List(Of String)
     Private ReadOnly Made As New List(Of String)
-    Private WithEvents Clock As New Timer With {.Interval = 100, .Enabled = True}
 
     Public Sub New()
         Open_Fresh()
+        Close_Message_Boxes(Messages)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Clock.Dispose()
         Made.ForEach(AddressOf File.Delete)
+        Finish()
     End Sub
 
     <Fact>
@@ -37,7 +34,7 @@ Public Class SettingsParseTests
             Save(form, saved)
         End Using
         Using form As New Form_Settings With {.Frm_Settings_Configuration_Action = 2}
-            Files.Enqueue(saved)
+            On_Next_File_Dialog(saved)
             form.Show()
             Save(form, resaved)
         End Using
@@ -57,7 +54,7 @@ Public Class SettingsParseTests
         File.AppendAllText(saved, "17,4,101,""1""" & vbNewLine)
         Execute("INSERT OR REPLACE INTO Messages (MsgNo, Languages_id, MsgText) VALUES (87, 0, '@1 lines')")
         Using form As New Form_Settings With {.Frm_Settings_Configuration_Action = 2}
-            Files.Enqueue(saved)
+            On_Next_File_Dialog(saved)
             form.Show()
         End Using
 
@@ -70,21 +67,7 @@ Public Class SettingsParseTests
     End Function
 
     Private Sub Save(form As Form_Settings, name As String)
-        Files.Enqueue(name)
+        On_Next_File_Dialog(name)
         form.Button_Config_savetofile.PerformClick()
-    End Sub
-
-    Private Sub Clock_Tick(sender As Object, e As EventArgs) Handles Clock.Tick
-        Dim field = Function(t As Type, o As Object, name As String) t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o)
-        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.GetType().Name = "MessageBoxForm" Then
-                Messages.Add(field(f.GetType(), f, "msgbox_text"))
-                f.Close()
-            ElseIf f.GetType().Name = "DialogForm" AndAlso f.Visible Then
-                Dim dialog = field(f.GetType(), f, "owner")
-                CType(field(GetType(FileDialog), dialog, "fileNameComboBox"), ComboBox).Text = Files.Dequeue()
-                CType(field(GetType(FileDialog), dialog, "openSaveButton"), Button).PerformClick()
-            End If
-        Next
     End Sub
 End Class

@@ -8,10 +8,21 @@ Friend Module TestDatabase
     Public ReadOnly DatabaseFile As String = Path.Combine(Path.GetDirectoryName(GetType(Form_Main).Assembly.Location), "IxreZo.sdf")
 
     Public Sub Open_Fresh()
+        RemoveHandler Application.ThreadException, AddressOf Rethrow
+        AddHandler Application.ThreadException, AddressOf Rethrow
         dbSQLCEWRAPPER.Close()
         File.Delete(DatabaseFile)
         dbSQLCEWRAPPER.Open("Data Source=" & DatabaseFile)
         Execute(File.ReadAllText(Path.Combine(Path.GetDirectoryName(DatabaseFile), "IxreZo.sql")))
+    End Sub
+
+    ''' <summary>
+    ''' An error in a window's event handler fails the test that caused it. (Without a handler Mono
+    ''' calls Application.Exit: it closes every open window and leaves a quit message that ends the
+    ''' next ShowDialog of that thread at once, in whatever test comes next.)
+    ''' </summary>
+    Private Sub Rethrow(sender As Object, e As Threading.ThreadExceptionEventArgs)
+        Throw New InvalidOperationException("Error in a window's event handler", e.Exception)
     End Sub
 
     ''' <summary>Runs SQL with values bound to @p0, @p1, ...</summary>
