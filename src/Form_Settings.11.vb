@@ -195,73 +195,61 @@ Partial Public Class Form_Settings
     End Sub
 
     Private Sub Button_MODBUS_RAI_CalPoints_Config_Click(sender As System.Object, e As System.EventArgs) Handles Button_MODBUS_RAI_CalPoints_Config.Click
-        Dim index As Integer = 0
+        Dim index As Integer = ComboBox_MODBUS_RI_Number.SelectedIndex
 
-        Form_Cal_Points.Frm_Cal_Points_Calpointcount = MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Analog_Settings.Calibration_points_count
+        ' Input numbers are shown one-based, so index 0 appears as 1.
+        If Edit_Calibration_Points(Multilang_Message(128) & " " & (index + 1).ToString, MODBUS_Remote_Inputs(index).Analog_Settings.Calibration_points_count, MODBUS_Remote_Inputs(index).Analog_Settings.Calibration_points) Then
+            Label_MODBUS_RAI_Cal_Points.Text = Multilang_Message(66) & " " & MODBUS_Remote_Inputs(index).Analog_Settings.Calibration_points_count & "/" & NOMBRE_MAX_PTS_CALIBRATION_ANA_RI
+        End If
+    End Sub
+
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+        Dim index As Integer = ComboBox_Onboard_Analog_Input_Number.SelectedIndex
+
+        If Edit_Calibration_Points(Multilang_Message(65) & " " & (index + 1).ToString, Onboard_Analog_Inputs(index).Calibration_points_count, Onboard_Analog_Inputs(index).Calibration_points) Then
+            Label_Cal_Points.Text = Publics.Multilang_Message(66, Nothing) & " " & Onboard_Analog_Inputs(index).Calibration_points_count & "/" & CByte(3)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Edits one input's calibration points in Form_Cal_Points under the given title. Points are
+    ''' copied back only when the dialog reports 1, and True is returned then; any other response
+    ''' leaves the stored count and points unchanged.
+    ''' </summary>
+    Private Function Edit_Calibration_Points(ByVal title As String, ByRef points_count As Byte, ByVal points() As AI_cal_point) As Boolean
+        Dim index As Integer = 0
+        Dim accepted As Boolean
+
+        Form_Cal_Points.Frm_Cal_Points_Calpointcount = points_count
 
         ' ReDim without Preserve gives the dialog a fresh buffer of the full maximum size, so no
         ' points from a previously edited input remain in it.
         ReDim Form_Cal_Points.Frm_Cal_Points_Calibration_Points(NOMBRE_MAX_PTS_CALIBRATION_ANA_RI - 1)
 
-        If (MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Analog_Settings.Calibration_points_count > 0) Then
-            For index = 0 To MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Analog_Settings.Calibration_points_count - 1
-                Form_Cal_Points.Frm_Cal_Points_Calibration_Points(index) = MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Analog_Settings.Calibration_points(index)
+        If (points_count > 0) Then
+            For index = 0 To points_count - 1
+                Form_Cal_Points.Frm_Cal_Points_Calibration_Points(index) = points(index)
             Next
         End If
 
-        ' Input numbers are shown one-based, so index 0 appears as 1.
-        Form_Cal_Points.GroupBox1.Text = Multilang_Message(128) & " " & (ComboBox_MODBUS_RI_Number.SelectedIndex + 1).ToString
+        Form_Cal_Points.GroupBox1.Text = title
 
         Form_Cal_Points.ShowDialog()
 
-        ' Points are copied back only when the dialog reports 1. Any other response leaves the
-        ' stored count and points unchanged.
-        If (Form_Cal_Points.Frm_Cal_Points_User_Response = 1) Then
-            MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Analog_Settings.Calibration_points_count = Form_Cal_Points.Frm_Cal_Points_Calpointcount
+        accepted = (Form_Cal_Points.Frm_Cal_Points_User_Response = 1)
+        If accepted Then
+            points_count = Form_Cal_Points.Frm_Cal_Points_Calpointcount
 
-            If (MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Analog_Settings.Calibration_points_count > 0) Then
-                For index = 0 To MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Analog_Settings.Calibration_points_count - 1
-                    MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Analog_Settings.Calibration_points(index) = Form_Cal_Points.Frm_Cal_Points_Calibration_Points(index)
+            If (points_count > 0) Then
+                For index = 0 To points_count - 1
+                    points(index) = Form_Cal_Points.Frm_Cal_Points_Calibration_Points(index)
                 Next
             End If
-
-            Label_MODBUS_RAI_Cal_Points.Text = Multilang_Message(66) & " " & MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Analog_Settings.Calibration_points_count & "/" & NOMBRE_MAX_PTS_CALIBRATION_ANA_RI
         End If
 
         Form_Cal_Points.Close()
-    End Sub
-
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
-        Dim index As Integer = 0
-
-        Form_Cal_Points.Frm_Cal_Points_Calpointcount = Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count
-
-        ReDim Form_Cal_Points.Frm_Cal_Points_Calibration_Points(NOMBRE_MAX_PTS_CALIBRATION_ANA_RI - 1)
-
-        If (Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count > 0) Then
-            For index = 0 To Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count - 1
-                Form_Cal_Points.Frm_Cal_Points_Calibration_Points(index) = Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points(index)
-            Next
-        End If
-
-        Form_Cal_Points.GroupBox1.Text = Multilang_Message(65) & " " & (ComboBox_Onboard_Analog_Input_Number.SelectedIndex + 1).ToString
-
-        Form_Cal_Points.ShowDialog()
-
-        If (Form_Cal_Points.Frm_Cal_Points_User_Response = 1) Then
-            Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count = Form_Cal_Points.Frm_Cal_Points_Calpointcount
-
-            If (Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count > 0) Then
-                For index = 0 To Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count - 1
-                    Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points(index) = Form_Cal_Points.Frm_Cal_Points_Calibration_Points(index)
-                Next
-            End If
-
-            Label_Cal_Points.Text = Publics.Multilang_Message(66, Nothing) & " " & Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count & "/" & CByte(3)
-        End If
-
-        Form_Cal_Points.Close()
-    End Sub
+        Return accepted
+    End Function
 
     Private Sub TextBox_MODBUS_RAI_Error_Value_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox_MODBUS_RAI_Error_Value.TextChanged
         If (IsNumeric(TextBox_MODBUS_RAI_Error_Value.Text) = True) Then
