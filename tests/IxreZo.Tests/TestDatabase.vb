@@ -25,21 +25,21 @@ Friend Module TestDatabase
         Throw New InvalidOperationException("Error in a window's event handler", e.Exception)
     End Sub
 
-    ''' <summary>Runs SQL with values bound to @p0, @p1, ...</summary>
-    Public Function Execute(sql As String, ParamArray values() As Object) As Integer
+    ''' <summary>A command of SQL with values bound to @p0, @p1, ...</summary>
+    Private Function Command(sql As String, values() As Object) As SqlCeCommand
         Dim cmd As New SqlCeCommand With {.CommandText = sql}
         For i = 0 To values.Length - 1
             cmd.Parameters.AddWithValue("@p" & i, values(i))
         Next
-        Return dbSQLCEWRAPPER.ExecuteNonQuery(cmd)
+        Return cmd
+    End Function
+
+    Public Function Execute(sql As String, ParamArray values() As Object) As Integer
+        Return dbSQLCEWRAPPER.ExecuteNonQuery(Command(sql, values))
     End Function
 
     Public Function Scalar(sql As String, ParamArray values() As Object) As Object
-        Dim cmd As New SqlCeCommand With {.CommandText = sql}
-        For i = 0 To values.Length - 1
-            cmd.Parameters.AddWithValue("@p" & i, values(i))
-        Next
-        Dim reader = dbSQLCEWRAPPER.SqlCeDataReader(cmd)
+        Dim reader = dbSQLCEWRAPPER.SqlCeDataReader(Command(sql, values))
         Dim value As Object = Nothing
         If reader.Read() AndAlso Not reader.IsDBNull(0) Then value = reader.GetSqlString(0).Value
         reader.Close() : reader.Dispose()
