@@ -725,11 +725,15 @@ Records_End:
             Exit Sub
         End If
 
+        ' Mono's preview and print dialogs leave their print controller on the document; the one
+        ' there before is put back, so the next preview or print makes its own kind of pages.
+        Dim controller = PrintDoc1.PrintController
         Try
             PrintPreviewdlg.ShowDialog()
         Catch ex As Exception
             MsgBox(Multilang_Message(193) + " " + ex.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Multilang_Message(86))
         End Try
+        PrintDoc1.PrintController = controller
     End Sub
 
     ''' <summary>
@@ -762,6 +766,7 @@ Records_End:
             Exit Sub
         End If
 
+        Dim controller = PrintDoc1.PrintController
         Try
             ' PrintPage runs only after the user confirms the dialog.
             If Printdlg.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -770,6 +775,7 @@ Records_End:
         Catch ex As Exception
             MsgBox(Multilang_Message(193) + " " + ex.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Multilang_Message(86))
         End Try
+        PrintDoc1.PrintController = controller
     End Sub
 
     Private Sub Button_Return_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Return.Click

@@ -40,6 +40,9 @@ Public Class Form_Print_Lists
     Private Sub Button_print_preview_Click(sender As Object, e As EventArgs) Handles Button_print_preview.Click
         '############print#####VB.Net##########################################################################################################################
 
+        ' Mono's preview and print dialogs leave their print controller on the document; the one
+        ' there before is put back, so the next preview or print makes its own kind of pages.
+        Dim controller = PrintDoc1.PrintController
         Try
             'Call this method to display a print preview.
             PrintPreviewdlg.ShowDialog()
@@ -47,12 +50,14 @@ Public Class Form_Print_Lists
             MsgBox(Multilang_Message(193) & " " & ex.Message, _
             MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Multilang_Message(86))
         End Try
+        PrintDoc1.PrintController = controller
 
     End Sub
 
     Private Sub Button_print_print_Click(sender As Object, e As EventArgs) Handles Button_print_print.Click
         '############print#####VB.Net##########################################################################################################################
 
+        Dim controller = PrintDoc1.PrintController
         Try
 
             'Call this method to print the document.
@@ -65,6 +70,7 @@ Public Class Form_Print_Lists
             MsgBox(Multilang_Message(193) & " " & ex.Message, _
                    MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Multilang_Message(86))
         End Try
+        PrintDoc1.PrintController = controller
 
     End Sub
 

@@ -310,8 +310,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
 
         ''' <summary>
-        ''' Mono's preview leaves its own print controller on the document, so the one there before
-        ''' is put back; otherwise a later Print would only make preview pages.
+        ''' Mono's preview and print dialogs leave their print controller on the document, so the one
+        ''' there before is put back; otherwise a later Print or PrintPreview would make the other kind of pages.
         ''' </summary>
         Public Sub PrintPreview()
             Dim controller = PrintDocument.PrintController
@@ -322,12 +322,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
 
         Public Sub Print(showPrintDialog As Boolean)
+            Dim controller = PrintDocument.PrintController
             If showPrintDialog Then
                 Using dialog As New PrintDialog With {.Document = PrintDocument}
                     If dialog.ShowDialog() <> DialogResult.OK Then Return
                 End Using
             End If
             PrintDocument.Print()
+            PrintDocument.PrintController = controller
         End Sub
     End Class
 

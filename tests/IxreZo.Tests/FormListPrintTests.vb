@@ -2,6 +2,11 @@ Imports System.Drawing.Printing
 Imports System.Reflection
 
 Public Class FormListPrintTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Finish()
+    End Sub
 
     ''' <summary>Runs Form_List's own print job over the range through the preview controller and gives its pages as PNG bytes.</summary>
     Private Shared Function Print_Pages(form As Form_List, from As Date, [to] As Date) As Byte()()
@@ -43,6 +48,33 @@ Public Class FormListPrintTests
             Assert.NotEqual(pages, changed_value)
             Execute("UPDATE ChannelInfoValueTypeAnalog SET UnitsDescription='bar' WHERE ChannelInfo_id=@p0", channel)
             Assert.NotEqual(changed_value, Print_Pages(form, #1/1/2026 9:00:00 AM#, #1/1/2026 12:00:00 PM#))
+            form.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Print_after_a_preview_in_the_same_window_reaches_the_printer()
+        Open_Fresh()
+        Dim channel = CInt(Scalar("SELECT id FROM ChannelInfo WHERE DataLoggerInfo_id=@p0", Add_Logger("Logger", "SN-1", 1)))
+        Using form As New Form_List
+            form.Show()
+            form.Grid_List.Rows.Add("Logger - Channel", channel.ToString)
+            form.DateTimePicker_ListFromDate.Value = #1/1/2026#
+            form.DateTimePicker_ListToDate.Value = #1/2/2026#
+            Dim previews As New List(Of Boolean)
+            Dim document = CType(GetType(Form_List).GetProperty("PrintDoc1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), PrintDocument)
+            AddHandler document.PrintPage, Sub() previews.Add(document.PrintController.IsPreview)
+
+            On_Next_Dialog(Of PrintPreviewDialog)(Sub(dialog)
+                                                      dialog.Refresh()
+                                                      dialog.Close()
+                                                  End Sub)
+            form.Button_print_preview.PerformClick()
+            Assert.Equal({True}, previews)
+            previews.Clear()
+            On_Next_Dialog(Of Form)(Sub(dialog) dialog.AcceptButton.PerformClick(), "DialogForm")
+            form.Button_print_print.PerformClick()
+            Assert.Equal({False}, previews)
             form.Close()
         End Using
     End Sub
