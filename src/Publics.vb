@@ -1150,7 +1150,9 @@ Module Publics
                         Case SETTINGS_CH_VALUE_SOURCE_CONFIG
                             ' Digital sources give ValueType 2, analog sources and the onboard sensor 1.
                             DL_cmd.Parameters.Clear()
-                            DL_cmd.CommandText = "UPDATE ChannelInfo SET ValueType=@vt WHERE DataLoggerInfo_id=" & SqlCeDR_DL.GetSqlInt32(0).ToString & " AND ChannelNumber=" & coma_separated_string(2)
+                            DL_cmd.CommandText = "UPDATE ChannelInfo SET ValueType=@vt WHERE DataLoggerInfo_id=@dl AND ChannelNumber=@ch"
+                            DL_cmd.Parameters.AddWithValue("@dl", SqlCeDR_DL.GetSqlInt32(0).Value)
+                            DL_cmd.Parameters.AddWithValue("@ch", CInt(coma_separated_string(2)))
                             Select Case CInt(value)
                                 Case Output_of_single_discrete_di, Output_of_digital_MODBUS_remote_input : DL_cmd.Parameters.AddWithValue("@vt", 2)
                                 Case Output_of_single_discrete_ai, Output_of_onboard_ts, Output_of_analog_MODBUS_remote_input : DL_cmd.Parameters.AddWithValue("@vt", 1)
