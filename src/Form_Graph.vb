@@ -790,10 +790,10 @@ GotGraph_Analog_Group:
         End If
 
 
-        ' The page navigator is shown only when there are two or more pages; with one page the
-        ' prev and next buttons are hidden with their group.
+        ' Every build starts on its first page. The page navigator is shown only when there are
+        ' two or more pages; with one page the prev and next buttons are hidden with their group.
+        Current_Charts_Page = 0
         If Not Chartarray Is Nothing AndAlso Chartarray.Count > 1 Then
-            Current_Charts_Page = 0
             Button_Graph_page_prev.Enabled = False
             Button_Graph_page_next.Enabled = True
             GroupBox1.Visible = True

@@ -29,6 +29,8 @@ Public Class Form_List
     ''' </summary>
     Private List_DateFrom As DateTime
     Private List_DateTo As DateTime
+    ''' <summary>Set by BeginPrint; the first page of the job starts afresh.</summary>
+    Private bNewPrintJob As Boolean
 
     Private Sub Form_List_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim cmdReadLists As New SqlCeCommand
@@ -175,8 +177,9 @@ Do_Populate_Grid:
     ''' <summary>
     ''' Runs once per page. The static locals carry progress between calls of one job: iRowCounter
     ''' is the grid row being printed, and ReaderRecords stays open across all pages of one channel.
-    ''' bDoInitialize is set back to False at the end of every job, so the next preview or print
-    ''' restarts at row 0 and page 1.
+    ''' bDoInitialize is set back to False at the end of every job, and BeginPrint marks each new
+    ''' job, so the next preview or print restarts at row 0 and page 1 even after a job that was
+    ''' cancelled or failed partway.
     ''' </summary>
     Private Sub PrintDoc1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDoc1.PrintPage
         Static bDoInitialize As Boolean = False
@@ -218,8 +221,11 @@ Do_Populate_Grid:
         Dim rModelSF As New StringFormat()
         Dim sStr(2) As String
 
-        If bDoInitialize = False Then 'If first time check and declare starting values
+        If bDoInitialize = False Or bNewPrintJob Then 'If first time check and declare starting values
             bDoInitialize = True
+            bNewPrintJob = False
+            ' A reader left open by a job cut short is closed before this job reads again.
+            If ReaderRecords IsNot Nothing Then ReaderRecords.Close()
 
             iRowCounter = 0 'Start Row
             iPageNumber = 1 'Start Page
@@ -692,6 +698,11 @@ Records_End:
         e.Graphics.DrawString(Multilang_Message(201) + " " + iPageNumber.ToString, Font, Brushes.Black, rRowRect2, rModelSF)
 
         iPageNumber = iPageNumber + 1
+        HeaderFont.Dispose()
+    End Sub
+
+    Private Sub PrintDoc1_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDoc1.BeginPrint
+        bNewPrintJob = True
     End Sub
 
     Private Sub Button_print_preview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_print_preview.Click

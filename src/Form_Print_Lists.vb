@@ -78,6 +78,16 @@ Public Class Form_Print_Lists
         Me.Close()
     End Sub
 
+    ''' <summary>
+    ''' Set by BeginPrint, so a job that was cancelled or failed partway does not carry its row and
+    ''' page into the next one.
+    ''' </summary>
+    Private fNewPrintJob As Boolean
+
+    Private Sub PrintDoc1_BeginPrint(sender As Object, e As Printing.PrintEventArgs) Handles PrintDoc1.BeginPrint
+        fNewPrintJob = True
+    End Sub
+
     Private Sub PrintDoc1_PrintPage(ByVal sender As System.Object,
                                          ByVal e As System.Drawing.Printing.PrintPageEventArgs) _
                                          Handles PrintDoc1.PrintPage
@@ -93,14 +103,18 @@ Public Class Form_Print_Lists
         Static intMaxRowsPerPage As Integer
         Static SingleCellWidth() As SizeF
         Static intColumn As Integer
+        ' The grid indexes of the visible columns, in order; print column j is grid column
+        ' VisibleColumns(j).
+        Static VisibleColumns As New List(Of Integer)
 
         Dim cell As Rectangle
         cell = Rectangle.Empty
 
         Dim drawFormat As New StringFormat
 
-        If Not fPrintStarted Then
+        If Not fPrintStarted Or fNewPrintJob Then
             fPrintStarted = True
+            fNewPrintJob = False
             intCurrentRow = 0
             intPageNo = 1
             fFirstPage = True
@@ -147,8 +161,12 @@ Public Class Form_Print_Lists
 
 
             intColumn = 0
+            VisibleColumns.Clear()
             For j As Integer = 0 To DataGrid_to_use.ColumnCount - 1
-                If DataGrid_to_use.Columns(j).Visible Then intColumn += 1
+                If DataGrid_to_use.Columns(j).Visible Then
+                    intColumn += 1
+                    VisibleColumns.Add(j)
+                End If
             Next
             ' From here on intColumn is the last column index, not the column count.
             intColumn -= 1
@@ -169,7 +187,7 @@ Public Class Form_Print_Lists
             totalcellwidth = 0
             For j As Integer = 0 To intColumn
 
-                totalcellwidth += DataGrid_to_use.Columns(j).Width
+                totalcellwidth += DataGrid_to_use.Columns(VisibleColumns(j)).Width
 
             Next
 
@@ -184,7 +202,7 @@ Public Class Form_Print_Lists
                 ' that unit back. With widths 100, 200 and 100, a margin width of 1000 gives (1000
                 ' - 3) = 997, so 200 * 997 / 400 + 1 = 499.5, and the three columns add up to
                 ' exactly 1000.
-                SingleCellWidth(j).Width = CSng(DataGrid_to_use.Columns(j).Width) * (e.MarginBounds.Width - (intColumn + 1)) / totalcellwidth
+                SingleCellWidth(j).Width = CSng(DataGrid_to_use.Columns(VisibleColumns(j)).Width) * (e.MarginBounds.Width - (intColumn + 1)) / totalcellwidth
                 SingleCellWidth(j).Width += 1
                 ' level of decrementing column height and width to reach near original documentprint size 
                 SingleCellWidth(j).Height += 1
@@ -261,10 +279,10 @@ Public Class Form_Print_Lists
 
                 'Draw text in cells.
                 If j1 = 0 Then
-                    e.Graphics.DrawString(DataGrid_to_use.Columns(row).HeaderText, Me.Font,
+                    e.Graphics.DrawString(DataGrid_to_use.Columns(VisibleColumns(row)).HeaderText, Me.Font,
                                       Brushes.Black, cell, drawFormat)
                 Else
-                    e.Graphics.DrawString(DataGrid_to_use.Item(row, intCurrentRow).Value.ToString, Me.Font,
+                    e.Graphics.DrawString(DataGrid_to_use.Item(VisibleColumns(row), intCurrentRow).Value.ToString, Me.Font,
                                        Brushes.Black, cell, drawFormat)
 
                 End If
@@ -305,6 +323,8 @@ Public Class Form_Print_Lists
 
         ' Counted after drawing, so the first page shows 1.
         intPageNo += 1
+        drawHeaderFont.Dispose()
+        drawFormat.Dispose()
 
     End Sub
 

@@ -71,6 +71,7 @@ Public Class Form_Update_System_Configuration
             ' SelectedIndexChanged and its handler reads Installed_systems(0).
             ComboBox_installed_systems.SelectedIndex = 0
         Loop
+        sqlreader.Close()
 
         ' With no enabled logger the stored-logger option is unusable, so new-connection mode is
         ' forced.
@@ -552,6 +553,7 @@ Public Class Form_Update_System_Configuration
 
         'Read BIN file.
         firmware_str = stringreader.ReadToEnd()
+        stringreader.Close()
         total_bytes = Len(firmware_str)
 
         Label_status.Text = Multilang_Message(222)      'Sending command
@@ -589,7 +591,7 @@ Public Class Form_Update_System_Configuration
             ElseIf upload_str.Contains("*ERR_FILE_SYSTEM_FAILED" & vbCrLf) OrElse upload_str.Contains("*ERR_DISK_FULL" & vbCrLf) Then     'Filesystem failed
                 MsgBox(Multilang_Message(225), MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, Multilang_Message(86))
                 Exit Do
-            ElseIf upload_str.Contains("*READY") Then
+            ElseIf upload_str.Contains("*READY") AndAlso upload_str.EndsWith(vbCrLf) Then
                 temp_array = Split(upload_str, ",")         'Format: *READY,1440
                 userack_param_array = Split(temp_array(1), vbCr)
                 ' The chunk size is the announced value less 26: *READY,1440 gives 1414 characters
@@ -703,8 +705,6 @@ Public Class Form_Update_System_Configuration
             ProgressBar_status.Value = ProgressBar_status.Maximum - CType((Now - init_time).TotalMilliseconds, Integer)
         Loop
 
-        stringreader.Close()
-
         Label_status.Text = Multilang_Message(166)      'Communication with system completed
         ProgressBar_status.Visible = False
     End Function
@@ -742,6 +742,7 @@ Public Class Form_Update_System_Configuration
 
             'Read BIN file.
             firmware_str = stringreader.ReadToEnd()
+            stringreader.Close()
             total_bytes = Len(firmware_str)
 
             Label_status.Text = Multilang_Message(222)      'Sending command
@@ -783,7 +784,7 @@ Public Class Form_Update_System_Configuration
                     ElseIf upload_str.Contains("*ERR_FILE_SYSTEM_FAILED" & vbCrLf) OrElse upload_str.Contains("*ERR_DISK_FULL" & vbCrLf) Then     'Filesystem failed
                         MsgBox(Multilang_Message(225), MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, Multilang_Message(86))
                         Exit Do
-                    ElseIf upload_str.Contains("*READY") Then
+                    ElseIf upload_str.Contains("*READY") AndAlso upload_str.EndsWith(vbCrLf) Then
                         temp_array2 = Split(upload_str, ",")         'Format: *READY,1440
                         userack_param_array = Split(temp_array2(1), vbCr)
                         chunk_size = CType(userack_param_array(0), Double) - 26
@@ -895,7 +896,6 @@ Public Class Form_Update_System_Configuration
 
             stream.Close()
             client.Close()
-            stringreader.Close()
         End If
 
         Label_status.Text = Multilang_Message(166)      'Communication with system completed
@@ -955,7 +955,7 @@ Public Class Form_Update_System_Configuration
             ElseIf upload_str.Contains("*ERR_FILE_SYSTEM_FAILED" & vbCrLf) OrElse upload_str.Contains("*ERR_DISK_FULL" & vbCrLf) Then     'Filesystem failed
                 MsgBox(Multilang_Message(171), MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, Multilang_Message(86))
                 Exit Do
-            ElseIf upload_str.Contains("*READY") Then
+            ElseIf upload_str.Contains("*READY") AndAlso upload_str.EndsWith(vbCrLf) Then
                 temp_array = Split(upload_str, ",")         'Format: *READY,1440
                 userack_param_array = Split(temp_array(1), vbCr)
                 ' Same derivation as the firmware upload: *READY,1440 gives 1414.
@@ -1196,7 +1196,7 @@ Public Class Form_Update_System_Configuration
                     ElseIf upload_str.Contains("*ERR_FILE_SYSTEM_FAILED" & vbCrLf) OrElse upload_str.Contains("*ERR_DISK_FULL" & vbCrLf) Then     'Filesystem failed
                         MsgBox(Multilang_Message(171), MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, Multilang_Message(86))
                         Exit Do
-                    ElseIf upload_str.Contains("*READY") Then
+                    ElseIf upload_str.Contains("*READY") AndAlso upload_str.EndsWith(vbCrLf) Then
                         temp_array2 = Split(upload_str, ",")         'Format: *READY,1440
                         userack_param_array = Split(temp_array2(1), vbCr)
                         chunk_size = CType(userack_param_array(0), Double) - 26

@@ -9,7 +9,14 @@ Public Class SqlCEWrapper
             ' Only one connection per wrapper; Close must run before Open can succeed again.
             If _sqlCeConnection IsNot Nothing Then Throw New InvalidOperationException("Connection already open.")
             _sqlCeConnection = New SqlCeConnection(connectionString)
-            _sqlCeConnection.Open()
+            Try
+                _sqlCeConnection.Open()
+            Catch
+                ' A connection that failed to open is not kept, so Open can be tried again.
+                _sqlCeConnection.Dispose()
+                _sqlCeConnection = Nothing
+                Throw
+            End Try
         End SyncLock
     End Sub
 

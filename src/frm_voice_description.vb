@@ -65,6 +65,7 @@ Public Class frm_voice_description
 
     Private Sub Grid_usersamples_DoubleClick(sender As Object, e As System.EventArgs) Handles Grid_usersamples.DoubleClick
         Dim Message_length As Integer
+        If Grid_usersamples.SelectedRows.Count = 0 Then Exit Sub
         ' Adds 2 for the "c" prefix and the comma. For example, "5,c3" (4 characters) plus sample
         ' 12 checks 4 + 4 = 8 and gives "5,c3,c12".
         Message_length = Len(Grid_usersamples.Item(1, Grid_usersamples.SelectedRows(0).Index).Value.ToString) + 2

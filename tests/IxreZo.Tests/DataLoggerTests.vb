@@ -8,6 +8,7 @@ Public Class DataLoggerTests
     Private ReadOnly Logger As Process
     Private ReadOnly Port As Integer
     Private ReadOnly Boxes As New List(Of String)
+    Private Proxy As Net.Sockets.TcpListener
 
     Public Sub New()
         Open_Fresh()
@@ -20,17 +21,18 @@ Public Class DataLoggerTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Logger.Kill()
+        If Proxy IsNot Nothing Then Proxy.Stop()
         Finish()
     End Sub
 
-    Private Function Connect(action As Integer, pw As String, Optional settings As String() = Nothing, Optional firmware As String = Nothing) As Form_Update_System_Configuration
+    Private Function Connect(action As Integer, pw As String, Optional settings As String() = Nothing, Optional firmware As String = Nothing, Optional viaPort As Integer = 0) As Form_Update_System_Configuration
         Dim form As New Form_Update_System_Configuration With {.Frm_Updatesysconfig_Action = action, .Frm_Updatesysconfig_sett_str_array = settings, .Frm_Updatesysconfig_firmware_filename = firmware, .Frm_Updatesysconfig_use_pc_for_sysdatetime = True}
         On_Next_Dialog(Of Form_Update_System_Configuration)(
             Sub(dialog)
                 dialog.RadioButton2.Checked = True
                 dialog.TabControl1.SelectedTab = dialog.TabPage_TCP
                 dialog.TextBox_ip_address.Text = "127.0.0.1"
-                dialog.TextBox_port.Text = Port.ToString
+                dialog.TextBox_port.Text = If(viaPort = 0, Port, viaPort).ToString
                 dialog.TextBox4.Text = pw
                 dialog.Button_Connect.PerformClick()
                 If dialog.Visible Then dialog.Close()
@@ -68,5 +70,58 @@ Public Class DataLoggerTests
             Assert.True(other.Enabled)
         End Using
         File.Delete(hex)
+    End Sub
+
+    <Fact>
+    Public Sub Uploads_go_on_when_the_ready_reply_comes_in_two_parts()
+        Dim hex = Path.GetTempFileName()
+        File.WriteAllText(hex, ":00000001FF" & vbCrLf)
+        Dim lines = {"17,4,1,""1"""}
+        Dim viaPort = Start_Splitting_Proxy()
+
+        Assert.Equal(1, Connect(Frm_Updatesysconfig_write, "1234", lines, viaPort:=viaPort).Frm_Updatesysconfig_Response)
+        Assert.Equal(1, Connect(Frm_Updatesysconfig_firmware, "1234", firmware:=hex, viaPort:=viaPort).Frm_Updatesysconfig_Response)
+        Assert.Equal(lines, Connect(Frm_Updatesysconfig_read, "1234").Frm_Updatesysconfig_sett_str_array)
+        File.Delete(hex)
+    End Sub
+
+    ''' <summary>
+    ''' Passes each connection on to the data logger stand-in and sends a *READY reply in two parts,
+    ''' the rest 300 ms after "*READY,", as a network may deliver it; returns the port it listens on.
+    ''' </summary>
+    Private Function Start_Splitting_Proxy() As Integer
+        Proxy = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Proxy.Start()
+        Dim listener = Proxy
+        Call New Threading.Thread(Sub()
+                                      Try
+                                          Do
+                                              Dim program = listener.AcceptTcpClient().GetStream()
+                                              Dim logger = New Net.Sockets.TcpClient("127.0.0.1", Port).GetStream()
+                                              Pump(program, logger, False)
+                                              Pump(logger, program, True)
+                                          Loop
+                                      Catch ex As Net.Sockets.SocketException
+                                      End Try
+                                  End Sub) With {.IsBackground = True}.Start()
+        Return CType(Proxy.LocalEndpoint, Net.IPEndPoint).Port
+    End Function
+
+    Private Shared Sub Pump(source As Stream, target As Stream, splitReady As Boolean)
+        Call New Threading.Thread(Sub()
+                                      Dim buffer(4095) As Byte
+                                      Try
+                                          Do
+                                              Dim count = source.Read(buffer, 0, buffer.Length)
+                                              If count = 0 Then Exit Do
+                                              Dim first = If(splitReady AndAlso Text.Encoding.ASCII.GetString(buffer, 0, count).StartsWith("*READY,"), 7, count)
+                                              target.Write(buffer, 0, first)
+                                              Threading.Thread.Sleep(If(first < count, 300, 0))
+                                              target.Write(buffer, first, count - first)
+                                          Loop
+                                      Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is ObjectDisposedException
+                                      End Try
+                                      target.Close()
+                                  End Sub) With {.IsBackground = True}.Start()
     End Sub
 End Class

@@ -13,6 +13,14 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub Open_can_be_tried_again_after_it_failed()
+        dbSQLCEWRAPPER.Close()
+        Assert.ThrowsAny(Of Exception)(Sub() dbSQLCEWRAPPER.Open("Data Source=" & Path.Combine(DatabaseFile, "missing", "IxreZo.sdf")))
+        dbSQLCEWRAPPER.Open("Data Source=" & DatabaseFile)
+        Assert.Equal("0", Scalar("SELECT COUNT(*) FROM DataLoggerInfo"))
+    End Sub
+
+    <Fact>
     Public Sub UpdateDB_from_SystemSettings_updates_the_logger_with_that_serial_number()
         Dim id = Add_Logger("Old name", "SN-1")
         Dim info As New DB_DL_info With {.UnitSN = "sn-1", .AppName = "App", .AppFV = "2.5", .ConnectionMethod = 2, .ConnectionInfo = "127.0.0.1:11111"}

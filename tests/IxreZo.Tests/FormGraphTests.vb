@@ -1,5 +1,11 @@
 Public Class FormGraphTests
+    Implements IDisposable
+
     Private ReadOnly Day As New Date(2026, 3, 2)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Finish()
+    End Sub
 
     ''' <summary>
     ''' A logger whose channel 1 is analog (records at 9, 10, 11 and 12 o'clock) and channel 2
@@ -64,5 +70,21 @@ Public Class FormGraphTests
             form.Button_Graph_page_prev.PerformClick()
             Assert.True(charts(0).Visible)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_rebuild_into_one_page_saves_that_page()
+        Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString & ".png")
+        Using form = Show_Graph(0)
+            form.Button_Graph_page_next.PerformClick()
+            form.Button_Prev.PerformClick()
+            form.ComboBox_Grouped_Graphs_Count.SelectedIndex = 1
+            form.Button_Next.PerformClick()
+            Assert.True(Assert.Single(Pages(form)).Visible)
+            On_Next_File_Dialog(file)
+            form.Button_Save.PerformClick()
+        End Using
+        Assert.True(IO.File.Exists(file))
+        IO.File.Delete(file)
     End Sub
 End Class

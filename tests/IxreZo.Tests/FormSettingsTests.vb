@@ -96,4 +96,20 @@ Public Class FormSettingsTests
         Assert.Contains("105,12,""0""", lines)
         Assert.Contains("106,12,1,""0""", lines)
     End Sub
+
+    <Fact>
+    Public Sub Voice_message_takes_the_double_clicked_sample_and_nothing_without_a_selection()
+        Open_Fresh()
+        Dim double_click = GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Using form As New frm_voice_description With {.Voice_Message_Type = 0, .Voice_Message_Language = 1, .Voice_Message_Setting_String = "5"}
+            form.Show()
+            form.Grid_usersamples.ClearSelection()
+            double_click.Invoke(form.Grid_usersamples, {EventArgs.Empty})
+            Assert.Equal("5", form.Voice_Message_Setting_String)
+            form.Grid_usersamples.Rows(11).Selected = True
+            double_click.Invoke(form.Grid_usersamples, {EventArgs.Empty})
+            Assert.Equal("5,c12", form.Voice_Message_Setting_String)
+            form.Close()
+        End Using
+    End Sub
 End Class
