@@ -315,14 +315,14 @@ Partial Public Class Form_Settings
     ''' </summary>
     Private Sub RadioButton_CH_analogmode_recording_interval_seconds_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton_CH_analogmode_recording_interval_seconds.Click
         Dim Temp_delay As UInteger = 0
-        If IsNumeric(TextBox_CH_analogmode_recording_interval.Text) Then
+        If IsNumeric(TextBox_CH_analogmode_recording_interval.Text) AndAlso CDbl(TextBox_CH_analogmode_recording_interval.Text) >= 0 Then
             Temp_delay = CUInt(TextBox_CH_analogmode_recording_interval.Text)
             If RadioButton_CH_analogmode_recording_interval_minutes.Checked Then
                 Temp_delay *= 60
             End If
         End If
-        ' Empty or non-numeric text and a typed 0 all end up as 1 second, so a stored delay is
-        ' never 0.
+        ' Empty, non-numeric or negative text and a typed 0 all end up as 1 second, so a stored
+        ' delay is never 0.
         If Temp_delay = 0 Then Temp_delay = 1           'Minimum is 1 second
 
         ' Writes only to the channel currently selected in ComboBox_Channel_Number; the other
@@ -332,7 +332,7 @@ Partial Public Class Form_Settings
 
     Private Sub RadioButton_CH_analogmode_recording_interval_minutes_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton_CH_analogmode_recording_interval_minutes.Click
         Dim Temp_delay As UInteger = 0
-        If IsNumeric(TextBox_CH_analogmode_recording_interval.Text) Then
+        If IsNumeric(TextBox_CH_analogmode_recording_interval.Text) AndAlso CDbl(TextBox_CH_analogmode_recording_interval.Text) >= 0 Then
             Temp_delay = CUInt(TextBox_CH_analogmode_recording_interval.Text)
             If RadioButton_CH_analogmode_recording_interval_minutes.Checked Then
                 Temp_delay *= 60
@@ -345,7 +345,7 @@ Partial Public Class Form_Settings
 
     Private Sub RadioButton_CH_analogmode_normal_state_delay_seconds_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton_CH_analogmode_normal_state_delay_seconds.Click
         Dim Temp_delay As UInteger = 0
-        If IsNumeric(TextBox_CH_analogmode_normal_state_delay.Text) Then
+        If IsNumeric(TextBox_CH_analogmode_normal_state_delay.Text) AndAlso CDbl(TextBox_CH_analogmode_normal_state_delay.Text) >= 0 Then
             Temp_delay = CUInt(TextBox_CH_analogmode_normal_state_delay.Text)
             If RadioButton_CH_analogmode_normal_state_delay_minutes.Checked Then
                 Temp_delay *= 60
@@ -358,7 +358,7 @@ Partial Public Class Form_Settings
 
     Private Sub RadioButton_CH_analogmode_normal_state_delay_minutes_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton_CH_analogmode_normal_state_delay_minutes.Click
         Dim Temp_delay As UInteger = 0
-        If IsNumeric(TextBox_CH_analogmode_normal_state_delay.Text) Then
+        If IsNumeric(TextBox_CH_analogmode_normal_state_delay.Text) AndAlso CDbl(TextBox_CH_analogmode_normal_state_delay.Text) >= 0 Then
             Temp_delay = CUInt(TextBox_CH_analogmode_normal_state_delay.Text)
             If RadioButton_CH_analogmode_normal_state_delay_minutes.Checked Then
                 Temp_delay *= 60
@@ -371,7 +371,7 @@ Partial Public Class Form_Settings
 
     Private Sub RadioButton_CH_analogmode_max_limit_delay_seconds_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton_CH_analogmode_max_limit_delay_seconds.Click
         Dim Temp_delay As UInteger = 0
-        If IsNumeric(TextBox_CH_analogmode_max_limit_delay.Text) Then
+        If IsNumeric(TextBox_CH_analogmode_max_limit_delay.Text) AndAlso CDbl(TextBox_CH_analogmode_max_limit_delay.Text) >= 0 Then
             Temp_delay = CUInt(TextBox_CH_analogmode_max_limit_delay.Text)
             If RadioButton_CH_analogmode_max_limit_delay_minutes.Checked Then
                 Temp_delay *= 60
@@ -384,7 +384,7 @@ Partial Public Class Form_Settings
 
     Private Sub RadioButton_CH_analogmode_max_limit_delay_minutes_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton_CH_analogmode_max_limit_delay_minutes.Click
         Dim Temp_delay As UInteger = 0
-        If IsNumeric(TextBox_CH_analogmode_max_limit_delay.Text) Then
+        If IsNumeric(TextBox_CH_analogmode_max_limit_delay.Text) AndAlso CDbl(TextBox_CH_analogmode_max_limit_delay.Text) >= 0 Then
             Temp_delay = CUInt(TextBox_CH_analogmode_max_limit_delay.Text)
             If RadioButton_CH_analogmode_max_limit_delay_minutes.Checked Then
                 Temp_delay *= 60
@@ -397,7 +397,7 @@ Partial Public Class Form_Settings
 
     Private Sub RadioButton_CH_analogmode_min_limit_delay_seconds_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton_CH_analogmode_min_limit_delay_seconds.Click
         Dim Temp_delay As UInteger = 0
-        If IsNumeric(TextBox_CH_analogmode_min_limit_delay.Text) Then
+        If IsNumeric(TextBox_CH_analogmode_min_limit_delay.Text) AndAlso CDbl(TextBox_CH_analogmode_min_limit_delay.Text) >= 0 Then
             Temp_delay = CUInt(TextBox_CH_analogmode_min_limit_delay.Text)
             If RadioButton_CH_analogmode_min_limit_delay_minutes.Checked Then
                 Temp_delay *= 60
@@ -410,7 +410,7 @@ Partial Public Class Form_Settings
 
     Private Sub RadioButton_CH_analogmode_min_limit_delay_minutes_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton_CH_analogmode_min_limit_delay_minutes.Click
         Dim Temp_delay As UInteger = 0
-        If IsNumeric(TextBox_CH_analogmode_min_limit_delay.Text) Then
+        If IsNumeric(TextBox_CH_analogmode_min_limit_delay.Text) AndAlso CDbl(TextBox_CH_analogmode_min_limit_delay.Text) >= 0 Then
             Temp_delay = CUInt(TextBox_CH_analogmode_min_limit_delay.Text)
             If RadioButton_CH_analogmode_min_limit_delay_minutes.Checked Then
                 Temp_delay *= 60
@@ -423,7 +423,7 @@ Partial Public Class Form_Settings
 
     Private Sub RadioButton_CH_digitalmode_alarm_state_delay_seconds_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton_CH_digitalmode_alarm_state_delay_seconds.Click
         Dim Temp_delay As UInteger = 0
-        If IsNumeric(TextBox_CH_digitalmode_alarm_state_delay.Text) Then
+        If IsNumeric(TextBox_CH_digitalmode_alarm_state_delay.Text) AndAlso CDbl(TextBox_CH_digitalmode_alarm_state_delay.Text) >= 0 Then
             Temp_delay = CUInt(TextBox_CH_digitalmode_alarm_state_delay.Text)
             If RadioButton_CH_digitalmode_alarm_state_delay_minutes.Checked Then
                 Temp_delay *= 60
@@ -436,7 +436,7 @@ Partial Public Class Form_Settings
 
     Private Sub RadioButton_CH_digitalmode_alarm_state_delay_minutes_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton_CH_digitalmode_alarm_state_delay_minutes.Click
         Dim Temp_delay As UInteger = 0
-        If IsNumeric(TextBox_CH_digitalmode_alarm_state_delay.Text) Then
+        If IsNumeric(TextBox_CH_digitalmode_alarm_state_delay.Text) AndAlso CDbl(TextBox_CH_digitalmode_alarm_state_delay.Text) >= 0 Then
             Temp_delay = CUInt(TextBox_CH_digitalmode_alarm_state_delay.Text)
             If RadioButton_CH_digitalmode_alarm_state_delay_minutes.Checked Then
                 Temp_delay *= 60
@@ -449,7 +449,7 @@ Partial Public Class Form_Settings
 
     Private Sub RadioButton_CH_digitalmode_normal_state_delay_seconds_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton_CH_digitalmode_normal_state_delay_seconds.Click
         Dim Temp_delay As UInteger = 0
-        If IsNumeric(TextBox_CH_digitalmode_normal_state_delay.Text) Then
+        If IsNumeric(TextBox_CH_digitalmode_normal_state_delay.Text) AndAlso CDbl(TextBox_CH_digitalmode_normal_state_delay.Text) >= 0 Then
             Temp_delay = CUInt(TextBox_CH_digitalmode_normal_state_delay.Text)
             If RadioButton_CH_digitalmode_normal_state_delay_minutes.Checked Then
                 Temp_delay *= 60
@@ -462,7 +462,7 @@ Partial Public Class Form_Settings
 
     Private Sub RadioButton_CH_digitalmode_normal_state_delay_minutes_Click(sender As System.Object, e As System.EventArgs) Handles RadioButton_CH_digitalmode_normal_state_delay_minutes.Click
         Dim Temp_delay As UInteger = 0
-        If IsNumeric(TextBox_CH_digitalmode_normal_state_delay.Text) Then
+        If IsNumeric(TextBox_CH_digitalmode_normal_state_delay.Text) AndAlso CDbl(TextBox_CH_digitalmode_normal_state_delay.Text) >= 0 Then
             Temp_delay = CUInt(TextBox_CH_digitalmode_normal_state_delay.Text)
             If RadioButton_CH_digitalmode_normal_state_delay_minutes.Checked Then
                 Temp_delay *= 60

@@ -282,17 +282,17 @@ Partial Public Class Form_Settings
     End Sub
 
     ''' <summary>
-    ''' Cleans up the edited cell, then copies it into Recording_Memory_Config. Empty or non-numeric
-    ''' text and negative values become "0", and 1 becomes "2", so an allocation is either zero or
-    ''' at least two blocks. Each correction assigns the cell again, which raises this event once
-    ''' more with the corrected value.
+    ''' Cleans up the edited cell, then copies it into Recording_Memory_Config. Empty text, text that
+    ''' is not a whole number and negative values become "0", and 1 becomes "2", so an allocation is
+    ''' either zero or at least two blocks. Each correction assigns the cell again, which raises this
+    ''' event once more with the corrected value.
     ''' </summary>
     Private Sub DataGridView_Memory_CellValueChanged(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView_Memory.CellValueChanged
         ' The handler works on the current cell, not on e. Values set while no cell is current,
         ' such as rows filled from code, are not stored here.
         If (DataGridView_Memory.CurrentCell IsNot Nothing) Then
             Dim Test_Error As Boolean
-            If (DataGridView_Memory.CurrentCell.Value IsNot Nothing) AndAlso (IsNumeric(DataGridView_Memory.CurrentCell.Value)) Then
+            If (DataGridView_Memory.CurrentCell.Value IsNot Nothing) AndAlso (Int32.TryParse(DataGridView_Memory.CurrentCell.Value.ToString, Nothing)) Then
                 Test_Error = False
             Else
                 Test_Error = True

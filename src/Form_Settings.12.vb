@@ -353,11 +353,11 @@ Partial Public Class Form_Settings
     End Sub
 
     ''' <summary>
-    ''' Only values of 1 or more are stored; "0" leaves the previous timeout in place. The buzzer
-    ''' timeout below follows the same rule.
+    ''' Only values of 1 or more are stored; "0" or a negative number leaves the previous timeout in
+    ''' place. The buzzer timeout below follows the same rule.
     ''' </summary>
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
-        If IsNumeric(TextBox1.Text) Then
+        If IsNumeric(TextBox1.Text) AndAlso CDbl(TextBox1.Text) >= 0 Then
             If CUInt(TextBox1.Text) >= 1 Then
                 Onboard_Relay_Config(ComboBox6.SelectedIndex).Function_alarm_mode_timeout_seconds = CUInt(TextBox1.Text)
             End If
@@ -398,7 +398,7 @@ Partial Public Class Form_Settings
     End Sub
 
     Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
-        If IsNumeric(TextBox2.Text) Then
+        If IsNumeric(TextBox2.Text) AndAlso CDbl(TextBox2.Text) >= 0 Then
             If CUInt(TextBox2.Text) >= 1 Then
                 Buzzer_Config.Function_alarm_mode_timeout_seconds = CUInt(TextBox2.Text)
             End If

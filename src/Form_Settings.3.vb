@@ -698,6 +698,7 @@ Partial Public Class Form_Settings
                 Onboard_DI_Pulseedgedetection_radiobarray(i).Location = New System.Drawing.Point(6, 25 + (i * 28))
 
                 Me.GroupBox17.Controls.Add(Onboard_DI_Pulseedgedetection_radiobarray(i))
+                AddHandler Onboard_DI_Pulseedgedetection_radiobarray(i).CheckedChanged, AddressOf GroupBox17_MouseLeave
 
             Next
 
@@ -733,6 +734,7 @@ Partial Public Class Form_Settings
                 Onboard_AI_TemperatureUnits_radiobarray(i).Location = New System.Drawing.Point(6, 25 + (i * 28))
 
                 Me.GroupBox11.Controls.Add(Onboard_AI_TemperatureUnits_radiobarray(i))
+                AddHandler Onboard_AI_TemperatureUnits_radiobarray(i).CheckedChanged, AddressOf GroupBox11_MouseLeave
 
             Next
 
@@ -766,6 +768,7 @@ Partial Public Class Form_Settings
                 Onboard_TS_TemperatureUnits_radiobarray(i).Location = New System.Drawing.Point(6, 25 + (i * 28))
 
                 Me.GroupBox23.Controls.Add(Onboard_TS_TemperatureUnits_radiobarray(i))
+                AddHandler Onboard_TS_TemperatureUnits_radiobarray(i).CheckedChanged, AddressOf GroupBox23_MouseLeave
 
             Next
 
@@ -809,6 +812,7 @@ Partial Public Class Form_Settings
                 CH_AnalogMode_Recording_Method_radiobarray(i).Location = New System.Drawing.Point(6, 25 + (i * 28))
 
                 Me.GroupBox30.Controls.Add(CH_AnalogMode_Recording_Method_radiobarray(i))
+                AddHandler CH_AnalogMode_Recording_Method_radiobarray(i).CheckedChanged, AddressOf GroupBox30_MouseLeave
             Next
 
             CH_AnalogMode_Recording_Method_radiobarray(0).Text = Multilang_Message(100)
@@ -828,6 +832,7 @@ Partial Public Class Form_Settings
                 CH_DigitalMode_Recording_Method_radiobarray(i).Location = New System.Drawing.Point(6, 25 + (i * 28))
 
                 Me.GroupBox51.Controls.Add(CH_DigitalMode_Recording_Method_radiobarray(i))
+                AddHandler CH_DigitalMode_Recording_Method_radiobarray(i).CheckedChanged, AddressOf GroupBox51_MouseLeave
             Next
 
             CH_DigitalMode_Recording_Method_radiobarray(0).Text = Multilang_Message(100)
@@ -848,6 +853,7 @@ Partial Public Class Form_Settings
                 CH_DigitalMode_Alarm_State_radiobarray(i).AutoSize = True
 
                 Me.GroupBox49.Controls.Add(CH_DigitalMode_Alarm_State_radiobarray(i))
+                AddHandler CH_DigitalMode_Alarm_State_radiobarray(i).CheckedChanged, AddressOf GroupBox49_MouseLeave
             Next
 
             ' These buttons sit side by side at x 6, 106 and 220 rather than stacked, so their

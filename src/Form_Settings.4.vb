@@ -83,9 +83,9 @@ Partial Public Class Form_Settings
     End Sub
 
     ''' <summary>
-    ''' The checked pulse-edge radio is copied into the selected input only when the pointer leaves
-    ''' GroupBox17. The first checked button wins, and if none is checked the stored edge stays
-    ''' unchanged.
+    ''' The checked pulse-edge radio is copied into the selected input when a radio's checked state
+    ''' changes or the pointer leaves GroupBox17. The first checked button wins, and if none is
+    ''' checked the stored edge stays unchanged.
     ''' </summary>
     Private Sub GroupBox17_MouseLeave(sender As System.Object, e As System.EventArgs) Handles GroupBox17.MouseLeave
         For i = 0 To UBound(Onboard_DI_Pulseedgedetection_radiobarray)
@@ -147,8 +147,8 @@ Partial Public Class Form_Settings
     End Sub
 
     ''' <summary>
-    ''' As with the pulse edge, the temperature units reach the selected analog input only on
-    ''' MouseLeave of GroupBox11.
+    ''' As with the pulse edge, the temperature units reach the selected analog input when a radio
+    ''' changes or on MouseLeave of GroupBox11.
     ''' </summary>
     Private Sub GroupBox11_MouseLeave(sender As System.Object, e As System.EventArgs) Handles GroupBox11.MouseLeave
         For i = 0 To UBound(Onboard_AI_TemperatureUnits_radiobarray)
@@ -160,7 +160,7 @@ Partial Public Class Form_Settings
     End Sub
 
     ''' <summary>
-    ''' The internal sensor's units are stored only when the pointer leaves GroupBox23.
+    ''' The internal sensor's units are stored when a radio changes or the pointer leaves GroupBox23.
     ''' </summary>
     Private Sub GroupBox23_MouseLeave(sender As System.Object, e As System.EventArgs) Handles GroupBox23.MouseLeave
         For i = 0 To UBound(Onboard_TS_TemperatureUnits_radiobarray)

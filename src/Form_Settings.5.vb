@@ -222,8 +222,8 @@ Partial Public Class Form_Settings
 
 
     ''' <summary>
-    ''' The checked radio is copied into the channel only when the pointer leaves this group box,
-    ''' not when the choice changes.
+    ''' The checked radio is copied into the channel when the choice changes or the pointer leaves
+    ''' this group box.
     ''' </summary>
     Private Sub GroupBox51_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox51.MouseLeave
 
@@ -249,16 +249,16 @@ Partial Public Class Form_Settings
     End Sub
 
     ''' <summary>
-    ''' Empty, non-numeric or zero input gives 1 second, the smallest delay stored. CUInt rounds the
-    ''' typed number before the unit is applied, so 1.5 minutes gives 2 x 60 = 120 seconds, not 90.
-    ''' Negative input, or more than 71582788 minutes, does not fit UInt32 and throws
+    ''' Empty, non-numeric, negative or zero input gives 1 second, the smallest delay stored. CUInt
+    ''' rounds the typed number before the unit is applied, so 1.5 minutes gives 2 x 60 = 120
+    ''' seconds, not 90. More than 71582788 minutes does not fit UInt32 and throws
     ''' OverflowException.
     ''' </summary>
     Private Sub TextBox_CH_digitalmode_alarm_state_delay_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_CH_digitalmode_alarm_state_delay.TextChanged
 
         Dim delay As UInt32 = 0
 
-        If IsNumeric(TextBox_CH_digitalmode_alarm_state_delay.Text) Then
+        If IsNumeric(TextBox_CH_digitalmode_alarm_state_delay.Text) AndAlso CDbl(TextBox_CH_digitalmode_alarm_state_delay.Text) >= 0 Then
             delay = CUInt(TextBox_CH_digitalmode_alarm_state_delay.Text)
             If RadioButton_CH_digitalmode_alarm_state_delay_minutes.Checked Then delay = CUInt(delay * 60)
         End If
@@ -277,7 +277,7 @@ Partial Public Class Form_Settings
 
         Dim delay As UInt32 = 0
 
-        If IsNumeric(TextBox_CH_digitalmode_normal_state_delay.Text) Then
+        If IsNumeric(TextBox_CH_digitalmode_normal_state_delay.Text) AndAlso CDbl(TextBox_CH_digitalmode_normal_state_delay.Text) >= 0 Then
             delay = CUInt(TextBox_CH_digitalmode_normal_state_delay.Text)
             If RadioButton_CH_digitalmode_normal_state_delay_minutes.Checked Then delay = CUInt(delay * 60)
         End If
@@ -300,8 +300,8 @@ Partial Public Class Form_Settings
     End Sub
 
     ''' <summary>
-    ''' The recording mode is saved, and the groups are enabled, only when the pointer leaves this
-    ''' group box.
+    ''' The recording mode is saved, and the groups are enabled, when the choice changes or the
+    ''' pointer leaves this group box.
     ''' </summary>
     Private Sub GroupBox30_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox30.MouseLeave
 
@@ -340,7 +340,7 @@ Partial Public Class Form_Settings
 
         Dim interval As UInt32 = 0
 
-        If IsNumeric(TextBox_CH_analogmode_recording_interval.Text) Then
+        If IsNumeric(TextBox_CH_analogmode_recording_interval.Text) AndAlso CDbl(TextBox_CH_analogmode_recording_interval.Text) >= 0 Then
             interval = CUInt(TextBox_CH_analogmode_recording_interval.Text)
             If RadioButton_CH_analogmode_recording_interval_minutes.Checked Then interval = CUInt(interval * 60)
         End If
@@ -422,7 +422,7 @@ Partial Public Class Form_Settings
 
         Dim laydelay As UInt32 = 0
 
-        If IsNumeric(TextBox_CH_analogmode_max_limit_delay.Text) Then
+        If IsNumeric(TextBox_CH_analogmode_max_limit_delay.Text) AndAlso CDbl(TextBox_CH_analogmode_max_limit_delay.Text) >= 0 Then
             laydelay = CUInt(TextBox_CH_analogmode_max_limit_delay.Text)
             If RadioButton_CH_analogmode_max_limit_delay_minutes.Checked Then laydelay = CUInt(laydelay * 60)
         End If
@@ -467,7 +467,7 @@ Partial Public Class Form_Settings
 
         Dim laydelay As UInt32 = 0
 
-        If IsNumeric(TextBox_CH_analogmode_min_limit_delay.Text) Then
+        If IsNumeric(TextBox_CH_analogmode_min_limit_delay.Text) AndAlso CDbl(TextBox_CH_analogmode_min_limit_delay.Text) >= 0 Then
             laydelay = CUInt(TextBox_CH_analogmode_min_limit_delay.Text)
             If RadioButton_CH_analogmode_min_limit_delay_minutes.Checked Then laydelay = CUInt(laydelay * 60)
         End If
@@ -487,7 +487,7 @@ Partial Public Class Form_Settings
 
         Dim delay As UInt32 = 0
 
-        If IsNumeric(TextBox_CH_analogmode_normal_state_delay.Text) Then
+        If IsNumeric(TextBox_CH_analogmode_normal_state_delay.Text) AndAlso CDbl(TextBox_CH_analogmode_normal_state_delay.Text) >= 0 Then
             delay = CUInt(TextBox_CH_analogmode_normal_state_delay.Text)
             If RadioButton_CH_analogmode_normal_state_delay_minutes.Checked Then delay = CUInt(delay * 60)
         End If

@@ -115,6 +115,17 @@ Public Class Form_UserConfig
                 End If
             End If
 
+            If TextBox_Tel2.Text <> "" Then 'Telefonnummer überprüfen
+                If Telnumber_is_valid(TextBox_Tel2.Text) = False Then
+                    MsgBox(Multilang_Message(141), 16, Multilang_Message(86))
+                    Exit Sub
+                End If
+                If Len(TextBox_Tel2.Text) > 32 Then
+                    MsgBox(Multilang_Message(142), 16, Multilang_Message(86))
+                    Exit Sub
+                End If
+            End If
+
             If TextBox_email1.Text <> "" Then 'E-Mail überprüfen
                 If Email_is_valid(TextBox_email1.Text) = False Then
                     MsgBox(Multilang_Message(143), 16, Multilang_Message(86))
@@ -141,16 +152,19 @@ Public Class Form_UserConfig
 
         'Daten übernehmen
         Frm_UserCfg_user_settings.ID = TextBox_ID.Text
-        Frm_UserCfg_user_settings.Password = TextBox_Password.Text
-        Frm_UserCfg_user_settings.Voice_call_ID = TextBox_VCID.Text
-        Frm_UserCfg_user_settings.Voice_call_PIN = TextBox_VCPIN.Text
-        Frm_UserCfg_user_settings.Tel_number(0) = TextBox_Tel1.Text
-        Frm_UserCfg_user_settings.Tel_number(1) = TextBox_Tel2.Text
-        Frm_UserCfg_user_settings.Email_address(0) = TextBox_email1.Text
-        Frm_UserCfg_user_settings.Email_address(1) = TextBox_email2.Text
-        If CheckBox_flg_cancel_vc.Checked = True Then
-            Frm_UserCfg_user_settings.Flag_voice_call_cancel_recipients = 1
-        Else : Frm_UserCfg_user_settings.Flag_voice_call_cancel_recipients = 0
+        ' With an empty ID the fields cleared above stay empty.
+        If TextBox_ID.Text <> "" Then
+            Frm_UserCfg_user_settings.Password = TextBox_Password.Text
+            Frm_UserCfg_user_settings.Voice_call_ID = TextBox_VCID.Text
+            Frm_UserCfg_user_settings.Voice_call_PIN = TextBox_VCPIN.Text
+            Frm_UserCfg_user_settings.Tel_number(0) = TextBox_Tel1.Text
+            Frm_UserCfg_user_settings.Tel_number(1) = TextBox_Tel2.Text
+            Frm_UserCfg_user_settings.Email_address(0) = TextBox_email1.Text
+            Frm_UserCfg_user_settings.Email_address(1) = TextBox_email2.Text
+            If CheckBox_flg_cancel_vc.Checked = True Then
+                Frm_UserCfg_user_settings.Flag_voice_call_cancel_recipients = 1
+            Else : Frm_UserCfg_user_settings.Flag_voice_call_cancel_recipients = 0
+            End If
         End If
         ' Saves the index, which is the same as the retry count, e.g. "3" is index 3.
         Frm_UserCfg_user_settings.Voice_call_retries = ComboBox_voice_call_retries.SelectedIndex
@@ -191,7 +205,8 @@ Public Class Form_UserConfig
             Email_is_valid = False
         Else
             posi_point = InStr(posi_at + 1, str, ".")
-            If posi_point = posi_at + 1 Then
+            ' 0 means there is no dot after the at-sign.
+            If posi_point = 0 Or posi_point = posi_at + 1 Then
                 Email_is_valid = False
             Else
 

@@ -706,7 +706,8 @@ Module Publics
         If startchar > 0 Then
             'Parameter #1 exists means that the Setting number is present, so check for the number
             coma_separated_string = Split(setting_str, ",", 2)
-            If IsNumeric(coma_separated_string(0)) Then
+            ' A line with no comma after the number, such as a truncated one, has no fields.
+            If UBound(coma_separated_string) = 1 AndAlso IsNumeric(coma_separated_string(0)) Then
                 SettingNumber = coma_separated_string(0)
             Else
                 Return False

@@ -28,7 +28,8 @@ Public Class DatabaseTests
             SETTINGS_MISC_SYSTEM_NAME & ",11,""" & SYS_SETTINGS_Convert_string_2_settingsUstring_datatype("Cold room") & """",
             SETTINGS_CH_ENABLED & ",4,2,""1""",
             SETTINGS_CH_NAME & ",4,2,""" & SYS_SETTINGS_Convert_string_2_settingsUstring_datatype("Freezer") & """",
-            "not a setting"}
+            "not a setting",
+            SETTINGS_CH_ENABLED.ToString}
 
         UpdateDB_from_SystemSettings(info, settings, False)
 

@@ -98,6 +98,81 @@ Public Class FormSettingsTests
     End Sub
 
     <Fact>
+    Public Sub Radio_choices_made_without_the_mouse_are_saved_for_their_input_and_channel()
+        Dim lines = New_Configuration_Saved(
+            Sub(form)
+                form.TabControl_SystemConfig.SelectedTab = form.TabPage_DI
+                form.CheckBox_DI_Enabled.Checked = True
+                form.GroupBox17.Controls.OfType(Of RadioButton).ElementAt(2).Checked = True
+                form.TabControl_SystemConfig.SelectedTab = form.TabPage_Channels
+                form.CheckBox_CH_Enabled.Checked = True
+                form.GroupBox30.Controls.OfType(Of RadioButton).ElementAt(1).Checked = True
+                form.GroupBox51.Controls.OfType(Of RadioButton).ElementAt(1).Checked = True
+                form.GroupBox49.Controls.OfType(Of RadioButton).ElementAt(0).Checked = True
+                form.ComboBox_Channel_Number.SelectedIndex = 1
+                form.CheckBox_CH_Enabled.Checked = True
+                form.GroupBox30.Controls.OfType(Of RadioButton).ElementAt(2).Checked = True
+                Assert.True(form.GroupBox32.Enabled)
+            End Sub)
+
+        Assert.Contains("11,3,0,1,""3""", lines)
+        Assert.Contains("29,4,1,""1""", lines)
+        Assert.Contains("21,4,1,""1""", lines)
+        Assert.Contains("22,4,1,""1""", lines)
+        Assert.Contains("29,4,2,""2""", lines)
+        Assert.Contains("21,4,2,""0""", lines)
+    End Sub
+
+    <Fact>
+    Public Sub Negative_and_fractional_numbers_typed_in_number_boxes_keep_a_valid_setting()
+        Dim lines = New_Configuration_Saved(
+            Sub(form)
+                form.TabControl_SystemConfig.SelectedTab = form.TabPage_Channels
+                form.CheckBox_CH_Enabled.Checked = True
+                form.GroupBox30.Controls.OfType(Of RadioButton).ElementAt(1).Checked = True
+                form.TextBox_CH_analogmode_recording_interval.Text = "-5"
+                form.RadioButton_CH_analogmode_recording_interval_minutes.PerformClick()
+                form.TabControl_SystemConfig.SelectedTab = form.TabPage_RB
+                form.TextBox1.Text = "-5"
+                form.TextBox2.Text = "-5"
+                form.TabControl_SystemConfig.SelectedTab = form.TabPage_Memory
+                form.DataGridView_Memory.CurrentCell = form.DataGridView_Memory.Rows(1).Cells(1)
+                form.DataGridView_Memory.CurrentCell.Value = "2.5"
+                Assert.Equal("0", form.DataGridView_Memory.CurrentCell.Value)
+            End Sub)
+
+        Assert.Contains("30,4,1,""1""", lines)
+        Assert.Contains("143,18,1,""60""", lines)
+        Assert.Contains("148,19,""60""", lines)
+    End Sub
+
+    <Fact>
+    Public Sub A_user_with_a_bad_second_phone_number_is_refused_and_one_without_an_ID_is_cleared()
+        Dim messages As New List(Of String)
+        New_Configuration_Saved(
+            Sub(form)
+                form.TabControl_SystemConfig.SelectedTab = form.TabPage_Users
+                form.Users_Grid.Rows(0).Selected = True
+                Close_Message_Boxes(messages)
+                On_Next_Dialog(Of Form_UserConfig)(
+                    Sub(dialog)
+                        dialog.TextBox_ID.Text = "Anna"
+                        dialog.TextBox_Password.Text = "abcd"
+                        dialog.TextBox_Passwordretype.Text = "abcd"
+                        dialog.TextBox_Tel2.Text = "12-3"
+                        dialog.Button3.PerformClick()
+                        Assert.True(dialog.Visible)
+                        dialog.TextBox_ID.Text = ""
+                        dialog.Button3.PerformClick()
+                    End Sub)
+                form.Button_Edit_User.PerformClick()
+                Assert.Equal({"", "", ""}, {form.Users_Grid.Rows(0).Cells(1).Value, form.Users_Grid.Rows(0).Cells(2).Value, form.Users_Grid.Rows(0).Cells(6).Value})
+            End Sub)
+
+        Assert.Equal({Multilang_Message(141)}, messages)
+    End Sub
+
+    <Fact>
     Public Sub Voice_message_takes_the_double_clicked_sample_and_nothing_without_a_selection()
         Open_Fresh()
         Dim double_click = GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
