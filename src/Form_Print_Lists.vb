@@ -160,16 +160,12 @@ Public Class Form_Print_Lists
             Erase SingleCellWidth
 
 
-            intColumn = 0
             VisibleColumns.Clear()
             For j As Integer = 0 To DataGrid_to_use.ColumnCount - 1
-                If DataGrid_to_use.Columns(j).Visible Then
-                    intColumn += 1
-                    VisibleColumns.Add(j)
-                End If
+                If DataGrid_to_use.Columns(j).Visible Then VisibleColumns.Add(j)
             Next
             ' From here on intColumn is the last column index, not the column count.
-            intColumn -= 1
+            intColumn = VisibleColumns.Count - 1
 
 
             ReDim SingleCellWidth(intColumn) ' Redim ColWidth array.
