@@ -6,9 +6,6 @@ Imports System.IO
 ''' </summary>
 Public Class Form_Main
 
-    Public Const DATASTORAGE_PART1_FULL_BLOCKS As Integer = Recording_Memory_Blocks_count
-    Public Const NOMBRE_MAX_PTS_CALIBRATION_ANA_RI As Byte = Calibration_Points_max_count
-
     Private Sub Form_Main_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         dbSQLCEWRAPPER.Open("Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(Form_Main).Assembly.Location), "IxreZo.sdf"))
         Show_DataLoggers()

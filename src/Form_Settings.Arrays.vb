@@ -1,5 +1,3 @@
-Imports IxreZo.Trending
-
 Partial Public Class Form_Settings
     Inherits System.Windows.Forms.Form
 

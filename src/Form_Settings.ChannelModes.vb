@@ -1,5 +1,3 @@
-Imports System.Drawing.Printing
-
 Partial Public Class Form_Settings
     Inherits System.Windows.Forms.Form
 

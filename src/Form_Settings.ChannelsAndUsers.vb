@@ -1,11 +1,3 @@
-Imports System.Security.Principal.WindowsIdentity
-Imports System.Security.Permissions
-Imports System.Data.SqlServerCe
-Imports System.Data.OleDb
-Imports System.Net.Sockets
-Imports System.Management
-Imports System.Runtime.Serialization.Formatters.Binary
-
 Partial Public Class Form_Settings
     Inherits System.Windows.Forms.Form
 

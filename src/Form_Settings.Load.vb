@@ -1,7 +1,3 @@
-Imports System.IO.Ports
-Imports IxreZo.Publics
-Imports IxreZo.Form_Main
-
 Partial Public Class Form_Settings
     Inherits System.Windows.Forms.Form
 

@@ -1,9 +1,3 @@
-Imports System.Data.SqlServerCe
-Imports System.Data.OleDb
-Imports IxreZo.Form_Main
-
-Imports System.Management
-
 Partial Public Class Form_Settings
     Inherits System.Windows.Forms.Form
 
@@ -82,7 +76,7 @@ Partial Public Class Form_Settings
             End If
         Next
 
-        Label_MODBUS_RAI_Cal_Points.Text = Multilang_Message(66) & " " & MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Analog_Settings.Calibration_points_count & "/" & NOMBRE_MAX_PTS_CALIBRATION_ANA_RI
+        Label_MODBUS_RAI_Cal_Points.Text = Multilang_Message(66) & " " & MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Analog_Settings.Calibration_points_count & "/" & Calibration_Points_max_count
 
 
         For index As Integer = 0 To ComboBox_MODBUS_RDI_Command.Items.Count - 1
@@ -199,7 +193,7 @@ Partial Public Class Form_Settings
 
         ' Input numbers are shown one-based, so index 0 appears as 1.
         If Edit_Calibration_Points(Multilang_Message(128) & " " & (index + 1).ToString, MODBUS_Remote_Inputs(index).Analog_Settings.Calibration_points_count, MODBUS_Remote_Inputs(index).Analog_Settings.Calibration_points) Then
-            Label_MODBUS_RAI_Cal_Points.Text = Multilang_Message(66) & " " & MODBUS_Remote_Inputs(index).Analog_Settings.Calibration_points_count & "/" & NOMBRE_MAX_PTS_CALIBRATION_ANA_RI
+            Label_MODBUS_RAI_Cal_Points.Text = Multilang_Message(66) & " " & MODBUS_Remote_Inputs(index).Analog_Settings.Calibration_points_count & "/" & Calibration_Points_max_count
         End If
     End Sub
 
@@ -224,7 +218,7 @@ Partial Public Class Form_Settings
 
         ' ReDim without Preserve gives the dialog a fresh buffer of the full maximum size, so no
         ' points from a previously edited input remain in it.
-        ReDim Form_Cal_Points.Frm_Cal_Points_Calibration_Points(NOMBRE_MAX_PTS_CALIBRATION_ANA_RI - 1)
+        ReDim Form_Cal_Points.Frm_Cal_Points_Calibration_Points(Calibration_Points_max_count - 1)
 
         If (points_count > 0) Then
             For index = 0 To points_count - 1
@@ -339,7 +333,7 @@ Partial Public Class Form_Settings
 
     ''' <summary>
     ''' Sums column 1 and column 2 over every row, including the system row, and compares the sum
-    ''' with DATASTORAGE_PART1_FULL_BLOCKS. Every row that holds values must hold integer text in
+    ''' with Recording_Memory_Blocks_count. Every row that holds values must hold integer text in
     ''' both columns, or the parse throws.
     ''' </summary>
     Private Sub Update_Records_Memory_Totals()
@@ -357,19 +351,19 @@ Partial Public Class Form_Settings
 
         Label36.Text = Res_Rec_total.ToString
         Label37.Text = Res_Evt_total.ToString
-        Label38.Text = "= " & (Res_Rec_total + Res_Evt_total).ToString & "/" & DATASTORAGE_PART1_FULL_BLOCKS.ToString
+        Label38.Text = "= " & (Res_Rec_total + Res_Evt_total).ToString & "/" & Recording_Memory_Blocks_count.ToString
 
 
         ' Example with a capacity of 1000: 600 + 350 shows "= 950/1000" in blue with 50 passed to
         ' message 129. 600 + 450 shows red with 50 passed to message 130. Exactly 1000 shows black
         ' with no suffix.
-        If (Res_Rec_total + Res_Evt_total) < DATASTORAGE_PART1_FULL_BLOCKS Then
+        If (Res_Rec_total + Res_Evt_total) < Recording_Memory_Blocks_count Then
             Label38.ForeColor = Color.Blue
-            translation(0) = (DATASTORAGE_PART1_FULL_BLOCKS - (Res_Rec_total + Res_Evt_total)).ToString
+            translation(0) = (Recording_Memory_Blocks_count - (Res_Rec_total + Res_Evt_total)).ToString
             Label38.Text = Label38.Text & " " & Multilang_Message(129, translation)
-        ElseIf (Res_Rec_total + Res_Evt_total) > DATASTORAGE_PART1_FULL_BLOCKS Then
+        ElseIf (Res_Rec_total + Res_Evt_total) > Recording_Memory_Blocks_count Then
             Label38.ForeColor = Color.Red
-            translation(0) = ((Res_Rec_total + Res_Evt_total) - DATASTORAGE_PART1_FULL_BLOCKS).ToString
+            translation(0) = ((Res_Rec_total + Res_Evt_total) - Recording_Memory_Blocks_count).ToString
             Label38.Text = Label38.Text & " " & Multilang_Message(130, translation)
         Else
             Label38.ForeColor = Color.Black

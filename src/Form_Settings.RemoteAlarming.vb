@@ -1,8 +1,3 @@
-Imports System.Drawing.Drawing2D
-Imports System.Drawing.Printing
-Imports System.Math
-Imports System.Windows.Forms.DataVisualization.Charting
-
 Partial Public Class Form_Settings
     Inherits System.Windows.Forms.Form
 

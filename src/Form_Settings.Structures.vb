@@ -1,15 +1,3 @@
-#Region "IMPORTS"
-
-Imports System.Net.Mail
-Imports System.Resources
-Imports System.Drawing.Printing
-Imports System.Threading.Thread
-Imports System.Data.SqlClient
-Imports System.Data.Common
-Imports System.Reflection.Assembly
-Imports Microsoft.Win32
-#End Region
-
 Partial Public Class Form_Settings
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.IO.Ports
-
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class Form_Settings
     Inherits System.Windows.Forms.Form

@@ -3,7 +3,6 @@ Imports System.Net.Sockets
 Imports System.Threading
 Imports System.IO.Ports
 Imports System.Data.SqlServerCe
-Imports System.Text
 Imports System.IO
 
 Public Class Form_Update_System_Configuration
