@@ -229,7 +229,7 @@ Partial Class Form_Settings
         Me.ComboBox_SP_Parity = New System.Windows.Forms.ComboBox()
         Me.GroupBox61 = New System.Windows.Forms.GroupBox()
         Me.ComboBox_SP_Flow_Control = New System.Windows.Forms.ComboBox()
-        Me.TabPTabPage_Modbus_Master = New System.Windows.Forms.TabPage()
+        Me.TabPage_Modbus_Master = New System.Windows.Forms.TabPage()
         Me.GroupBox62 = New System.Windows.Forms.GroupBox()
         Me.GroupBox67 = New System.Windows.Forms.GroupBox()
         Me.TextBox_MODBUS_Master_Scan_Interval = New System.Windows.Forms.TextBox()
@@ -240,7 +240,7 @@ Partial Class Form_Settings
         Me.TextBox_MODBUS_Master_Serial_Max_Response_Time = New System.Windows.Forms.TextBox()
         Me.GroupBox66 = New System.Windows.Forms.GroupBox()
         Me.TextBox_MODBUS_Master_Serial_Delay_Between_Commands = New System.Windows.Forms.TextBox()
-        Me.TabPTabPage_Modbus_RI = New System.Windows.Forms.TabPage()
+        Me.TabPage_Modbus_RI = New System.Windows.Forms.TabPage()
         Me.GroupBox68 = New System.Windows.Forms.GroupBox()
         Me.ComboBox_MODBUS_RI_Number = New System.Windows.Forms.ComboBox()
         Me.CheckBox_MODBUS_RI_Enabled = New System.Windows.Forms.CheckBox()
@@ -273,7 +273,7 @@ Partial Class Form_Settings
         Me.TextBox_MODBUS_RDI_Register_Mask = New System.Windows.Forms.TextBox()
         Me.GroupBox120 = New System.Windows.Forms.GroupBox()
         Me.TextBox_MODBUS_RDI_Register_Value = New System.Windows.Forms.TextBox()
-        Me.ComboBox_MODBUS_RDI_State_inversion = New System.Windows.Forms.CheckBox()
+        Me.CheckBox_MODBUS_RDI_State_inversion = New System.Windows.Forms.CheckBox()
         Me.GroupBox40 = New System.Windows.Forms.GroupBox()
         Me.CheckBox_MODBUS_RI_SFD_Enabled = New System.Windows.Forms.CheckBox()
         Me.GroupBox104 = New System.Windows.Forms.GroupBox()
@@ -400,8 +400,8 @@ Partial Class Form_Settings
         Me.TabControl_SystemConfig.Controls.Add(Me.TabPage_Security)
         Me.TabControl_SystemConfig.Controls.Add(Me.TabPage_Misc)
         Me.TabControl_SystemConfig.Controls.Add(Me.TabPage_Serial_Ports)
-        Me.TabControl_SystemConfig.Controls.Add(Me.TabPTabPage_Modbus_Master)
-        Me.TabControl_SystemConfig.Controls.Add(Me.TabPTabPage_Modbus_RI)
+        Me.TabControl_SystemConfig.Controls.Add(Me.TabPage_Modbus_Master)
+        Me.TabControl_SystemConfig.Controls.Add(Me.TabPage_Modbus_RI)
         Me.TabControl_SystemConfig.Controls.Add(Me.TabPage_Memory)
         Me.TabControl_SystemConfig.Controls.Add(Me.TabPage_Ethernet)
         Me.TabControl_SystemConfig.Controls.Add(Me.TabPage_Network_Services)
@@ -1256,10 +1256,10 @@ Partial Class Form_Settings
         Me.ComboBox_SP_Flow_Control.Location = New System.Drawing.Point(6, 18)
         Me.ComboBox_SP_Flow_Control.Size = New System.Drawing.Size(150, 21)
         '
-        'TabPTabPage_Modbus_Master
+        'TabPage_Modbus_Master
         '
-        Me.TabPTabPage_Modbus_Master.Controls.Add(Me.GroupBox62)
-        Me.TabPTabPage_Modbus_Master.Text = "Modbus master"
+        Me.TabPage_Modbus_Master.Controls.Add(Me.GroupBox62)
+        Me.TabPage_Modbus_Master.Text = "Modbus master"
         Me.GroupBox62.Controls.Add(Me.GroupBox67)
         Me.GroupBox62.Controls.Add(Me.GroupBox63)
         Me.GroupBox62.Location = New System.Drawing.Point(6, 4)
@@ -1296,13 +1296,13 @@ Partial Class Form_Settings
         Me.TextBox_MODBUS_Master_Serial_Delay_Between_Commands.Location = New System.Drawing.Point(6, 18)
         Me.TextBox_MODBUS_Master_Serial_Delay_Between_Commands.Size = New System.Drawing.Size(100, 20)
         '
-        'TabPTabPage_Modbus_RI
+        'TabPage_Modbus_RI
         '
-        Me.TabPTabPage_Modbus_RI.Controls.Add(Me.GroupBox68)
-        Me.TabPTabPage_Modbus_RI.Controls.Add(Me.CheckBox_MODBUS_RI_Enabled)
-        Me.TabPTabPage_Modbus_RI.Controls.Add(Me.GroupBox69)
-        Me.TabPTabPage_Modbus_RI.Controls.Add(Me.GroupBox86)
-        Me.TabPTabPage_Modbus_RI.Text = "Modbus inputs"
+        Me.TabPage_Modbus_RI.Controls.Add(Me.GroupBox68)
+        Me.TabPage_Modbus_RI.Controls.Add(Me.CheckBox_MODBUS_RI_Enabled)
+        Me.TabPage_Modbus_RI.Controls.Add(Me.GroupBox69)
+        Me.TabPage_Modbus_RI.Controls.Add(Me.GroupBox86)
+        Me.TabPage_Modbus_RI.Text = "Modbus inputs"
         Me.CheckBox_MODBUS_RI_Enabled.AutoSize = True
         Me.CheckBox_MODBUS_RI_Enabled.Location = New System.Drawing.Point(180, 22)
         Me.CheckBox_MODBUS_RI_Enabled.Text = "Enabled"
@@ -1396,13 +1396,13 @@ Partial Class Form_Settings
         Me.GroupBox82.Controls.Add(Me.GroupBox119)
         Me.GroupBox82.Controls.Add(Me.GroupBox121)
         Me.GroupBox82.Controls.Add(Me.GroupBox120)
-        Me.GroupBox82.Controls.Add(Me.ComboBox_MODBUS_RDI_State_inversion)
+        Me.GroupBox82.Controls.Add(Me.CheckBox_MODBUS_RDI_State_inversion)
         Me.GroupBox82.Location = New System.Drawing.Point(332, 16)
         Me.GroupBox82.Size = New System.Drawing.Size(300, 256)
         Me.GroupBox82.Text = "Digital value"
-        Me.ComboBox_MODBUS_RDI_State_inversion.AutoSize = True
-        Me.ComboBox_MODBUS_RDI_State_inversion.Location = New System.Drawing.Point(8, 228)
-        Me.ComboBox_MODBUS_RDI_State_inversion.Text = "Invert the input state"
+        Me.CheckBox_MODBUS_RDI_State_inversion.AutoSize = True
+        Me.CheckBox_MODBUS_RDI_State_inversion.Location = New System.Drawing.Point(8, 228)
+        Me.CheckBox_MODBUS_RDI_State_inversion.Text = "Invert the input state"
         Me.GroupBox83.Controls.Add(Me.ComboBox_MODBUS_RDI_Command)
         Me.GroupBox83.Location = New System.Drawing.Point(8, 16)
         Me.GroupBox83.Size = New System.Drawing.Size(284, 48)

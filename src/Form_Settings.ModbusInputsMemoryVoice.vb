@@ -92,9 +92,9 @@ Partial Public Class Form_Settings
 
         ' Only a flag of exactly 1 checks the box.
         If (MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Digital_Settings.Invert_Input_State_flag = 1) Then
-            ComboBox_MODBUS_RDI_State_inversion.Checked = True
+            CheckBox_MODBUS_RDI_State_inversion.Checked = True
         Else
-            ComboBox_MODBUS_RDI_State_inversion.Checked = False
+            CheckBox_MODBUS_RDI_State_inversion.Checked = False
         End If
 
     End Sub
@@ -266,8 +266,8 @@ Partial Public Class Form_Settings
         MODBUS_Remote_Digital_Input_Error_State = ComboBox_MODBUS_RDI_Error_State.SelectedIndex
     End Sub
 
-    Private Sub ComboBox_MODBUS_RDI_State_inversion_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox_MODBUS_RDI_State_inversion.CheckStateChanged
-        If (ComboBox_MODBUS_RDI_State_inversion.Checked = True) Then
+    Private Sub CheckBox_MODBUS_RDI_State_inversion_CheckStateChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_MODBUS_RDI_State_inversion.CheckStateChanged
+        If (CheckBox_MODBUS_RDI_State_inversion.Checked = True) Then
             MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Digital_Settings.Invert_Input_State_flag = 1
         Else
             MODBUS_Remote_Inputs(ComboBox_MODBUS_RI_Number.SelectedIndex).Digital_Settings.Invert_Input_State_flag = 0

@@ -27,7 +27,7 @@ Partial Class Form_Settings
     Friend WithEvents GroupBox81 As System.Windows.Forms.GroupBox
     Friend WithEvents ComboBox_MODBUS_RDI_Error_State As System.Windows.Forms.ComboBox
     Friend WithEvents GroupBox82 As System.Windows.Forms.GroupBox
-    Friend WithEvents ComboBox_MODBUS_RDI_State_inversion As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_MODBUS_RDI_State_inversion As System.Windows.Forms.CheckBox
     Friend WithEvents GroupBox83 As System.Windows.Forms.GroupBox
     Friend WithEvents ComboBox_MODBUS_RDI_Command As System.Windows.Forms.ComboBox
     Friend WithEvents TabPage_Memory As System.Windows.Forms.TabPage

@@ -37,7 +37,7 @@ Partial Class Form_Settings
     Friend WithEvents GroupBox58 As System.Windows.Forms.GroupBox
     Friend WithEvents ComboBox_SP_BPS As System.Windows.Forms.ComboBox
     Friend WithEvents GroupBox42 As System.Windows.Forms.GroupBox
-    Friend WithEvents TabPTabPage_Modbus_Master As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage_Modbus_Master As System.Windows.Forms.TabPage
     Friend WithEvents GroupBox62 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox67 As System.Windows.Forms.GroupBox
     Friend WithEvents TextBox_MODBUS_Master_Scan_Interval As System.Windows.Forms.TextBox
@@ -48,7 +48,7 @@ Partial Class Form_Settings
     Friend WithEvents TextBox_MODBUS_Master_Serial_Max_Response_Time As System.Windows.Forms.TextBox
     Friend WithEvents GroupBox64 As System.Windows.Forms.GroupBox
     Friend WithEvents TextBox_MODBUS_Master_Serial_Attempts As System.Windows.Forms.TextBox
-    Friend WithEvents TabPTabPage_Modbus_RI As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage_Modbus_RI As System.Windows.Forms.TabPage
     Friend WithEvents CheckBox_MODBUS_RI_Enabled As System.Windows.Forms.CheckBox
     Friend WithEvents GroupBox68 As System.Windows.Forms.GroupBox
     Friend WithEvents ComboBox_MODBUS_RI_Number As System.Windows.Forms.ComboBox

@@ -88,7 +88,7 @@ Public Class FormSettingsTests
     Public Sub Modbus_digital_error_state_is_saved_as_its_own_setting()
         Dim lines = New_Configuration_Saved(
             Sub(form)
-                form.TabControl_SystemConfig.SelectedTab = form.TabPTabPage_Modbus_RI
+                form.TabControl_SystemConfig.SelectedTab = form.TabPage_Modbus_RI
                 form.CheckBox_MODBUS_RI_Enabled.Checked = True
                 form.ComboBox_MODBUS_RDI_Error_State.SelectedIndex = 0
             End Sub)
