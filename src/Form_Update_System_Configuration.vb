@@ -51,7 +51,6 @@ Public Class Form_Update_System_Configuration
         Dim sqlreader As SqlCeDataReader
         Dim wmi_obj As ManagementObject
         Dim comport_desc As String
-        Dim ret_val As Boolean
 
         ComboBox_installed_systems.Items.Clear()
         ' Only enabled loggers are listed, ordered by name. This order fixes the index shared by
@@ -93,9 +92,7 @@ Public Class Form_Update_System_Configuration
             If comport_desc <> "" AndAlso comport_desc.Contains("(COM") Then
                 ' Devices whose caption names the ULTIMA-1 USB VCom Port go to the USB tab; every
                 ' other COM device goes to the RS-232 tab.
-                ret_val = comport_desc.Contains("ULTIMA-1 USB VCom Port")
-
-                If ret_val Then
+                If comport_desc.Contains("ULTIMA-1 USB VCom Port") Then
                     ComboBox_usb_vcomport.Items.Add(comport_desc)
                 Else
                     ComboBox_rs232_port.Items.Add(comport_desc)
@@ -224,7 +221,7 @@ Public Class Form_Update_System_Configuration
                     dbdlinfo.ConnectionMethod = 1
                     ' The stored RS-232 format is port:baud:handshake, for example
                     ' "COM3:115200:None". The stored-logger branch splits it back in this order.
-                    dbdlinfo.ConnectionInfo = SerialPort1.PortName & ":" & SerialPort1.BaudRate.ToString & ":" & CType(SerialPort1.Handshake, Handshake).ToString
+                    dbdlinfo.ConnectionInfo = SerialPort1.PortName & ":" & SerialPort1.BaudRate.ToString & ":" & SerialPort1.Handshake.ToString
                     error_found = True
                 End If
             Else        'Must be TCP
@@ -360,9 +357,8 @@ Public Class Form_Update_System_Configuration
     ''' Comm_cancel_request.
     ''' </summary>
     Private Function Serial_Read_All_Settings() As Integer      'Returns 0 if completed, 1 if error, 2 if cancel (requested by user)
-        Dim init_time, current_time As DateTime, time_limit, time_delta As Double
+        Dim init_time As DateTime, time_limit, time_delta As Double
         Dim download_str As String
-        Dim userack_param_array() As String
 
         Serial_Read_All_Settings = 1
 
@@ -417,8 +413,7 @@ Public Class Form_Update_System_Configuration
                 Label_status.Text = Multilang_Message(164)       'Receiving data...
             End If
 
-            current_time = Now
-            time_delta = (current_time - init_time).TotalMilliseconds
+            time_delta = (Now - init_time).TotalMilliseconds
             ' On timeout the result stays 1.
             If time_delta >= time_limit Then
                 MsgBox(Multilang_Message(165), MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, Multilang_Message(86))      'Time out exceeded, no response from system
@@ -448,7 +443,7 @@ Public Class Form_Update_System_Configuration
         Dim read_count As Integer
         Dim stream As NetworkStream
         Dim tcp_ret_val As Integer = 1
-        Dim init_time, current_time As DateTime, time_limit, time_delta As Double
+        Dim init_time As DateTime, time_limit, time_delta As Double
 
 
         temp_array(0) = server
@@ -508,8 +503,7 @@ Public Class Form_Update_System_Configuration
                     End If
                 End If
 
-                current_time = Now
-                time_delta = (current_time - init_time).TotalMilliseconds
+                time_delta = (Now - init_time).TotalMilliseconds
                 If time_delta >= time_limit Then
                     MsgBox(Multilang_Message(165), MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, Multilang_Message(86))      'Time out exceeded, no response from system
                     Exit Do
@@ -534,12 +528,12 @@ Public Class Form_Update_System_Configuration
     ''' Returns 0 only on *OK after END; 1 on error or timeout; 2 on cancel.
     ''' </summary>
     Private Function Serial_Update_Firmware() As Integer      '0 = ok, 1 = error, 2 = cancel
-        Dim total_bytes, chunk_size, retval, temp As Integer
+        Dim total_bytes, chunk_size, temp As Integer
         Dim upload_str As String = ""
         Dim firmware_str As String
         Dim stringreader As StreamReader
         Dim bytes_sent As Integer
-        Dim init_time As DateTime, time_delta As Double
+        Dim init_time As DateTime
         Dim time_limit As Double
         Dim timeout_flag As Boolean
         Dim temp_array(), userack_param_array() As String
@@ -608,7 +602,7 @@ Public Class Form_Update_System_Configuration
                 While bytes_sent < total_bytes
                     upload_str = ""
                     If total_bytes - bytes_sent >= chunk_size Then
-                        temp = CInt(chunk_size)
+                        temp = chunk_size
                     Else
                         temp = total_bytes - bytes_sent
                     End If
@@ -713,7 +707,7 @@ Public Class Form_Update_System_Configuration
     ''' call. The file is opened only after connecting. Returns 1 if the connection cannot be made.
     ''' </summary>
     Private Function TCP_Update_Firmware(ByRef server As String, ByVal port As Integer) As Integer      'Returns 0 if completed, 1 if error, 2 if cancel (requested by user)
-        Dim total_bytes, chunk_size, retval, temp As Integer
+        Dim total_bytes, chunk_size, temp As Integer
         Dim data As Byte()
         Dim client As New TcpClient
         Dim temp_array(2), temp_array2(), userack_param_array() As String
@@ -724,7 +718,7 @@ Public Class Form_Update_System_Configuration
         Dim read_count As Integer, bytes_sent As Integer
         Dim stream As NetworkStream
         Dim tcp_ret_val As Integer = 1      'Default error found
-        Dim init_time As DateTime, time_delta As Double
+        Dim init_time As DateTime
         Dim time_limit As Double
         Dim timeout_flag As Boolean
 
@@ -797,7 +791,7 @@ Public Class Form_Update_System_Configuration
                         While bytes_sent < total_bytes
                             upload_str = ""
                             If total_bytes - bytes_sent >= chunk_size Then
-                                temp = CInt(chunk_size)
+                                temp = chunk_size
                             Else
                                 temp = total_bytes - bytes_sent
                             End If
@@ -909,12 +903,11 @@ Public Class Form_Update_System_Configuration
     ''' restart; neither step changes the return value.
     ''' </summary>
     Private Function Serial_Write_All_Settings() As Integer      '0 = ok, 1 = error, 2 = cancel
-        Dim chunk_size, settings_string_size, indexA, temp As Integer
+        Dim chunk_size, indexA As Integer
         Dim timestamp As DateTime
         Dim upload_str As String = ""
         Dim send_setting_str As String
-        Dim last_bytes_sent As Integer
-        Dim init_time As DateTime, time_delta As Double
+        Dim init_time As DateTime
         Dim time_limit As Double
         Dim timeout_flag As Boolean
         Dim temp_array(), userack_param_array() As String
@@ -970,7 +963,6 @@ Public Class Form_Update_System_Configuration
                 ' chunk_size. With 30-character lines (32 with CR LF), 44 lines fit in 1414 (1408
                 ' characters), and the 45th starts the next chunk.
                 While indexA < Frm_Updatesysconfig_sett_str_array.Length
-                    last_bytes_sent = 0
                     send_setting_str = ""
                     upload_str = ""
                     Do While True
@@ -1133,18 +1125,17 @@ Public Class Form_Update_System_Configuration
     ''' it cannot connect.
     ''' </summary>
     Private Function TCP_Write_All_Settings(ByRef server As String, ByVal port As Integer) As Integer      '0 = ok, 1 = error, 2 = cancel
-        Dim chunk_size, settings_string_size, indexA, temp As Integer
+        Dim chunk_size, indexA As Integer
         Dim timestamp As DateTime
         Dim data As Byte()
         Dim client As New TcpClient
         Dim temp_array(2), temp_array2(), userack_param_array() As String
         Dim upload_str As String = ""
-        Dim temp_str As String
         Dim buffer(1024) As Byte
-        Dim read_count As Integer, last_bytes_sent As Integer
+        Dim read_count As Integer
         Dim stream As NetworkStream
         Dim setting_str As String
-        Dim init_time As DateTime, time_delta As Double
+        Dim init_time As DateTime
         Dim time_limit As Double
         Dim timeout_flag As Boolean
         Dim tcp_ret_val As Integer = 1      'Default error found
@@ -1208,7 +1199,6 @@ Public Class Form_Update_System_Configuration
                         ' Same whole-line packing as the serial path; every line plus CR LF must
                         ' fit in chunk_size.
                         While indexA < Frm_Updatesysconfig_sett_str_array.Length
-                            last_bytes_sent = 0
                             setting_str = ""
                             upload_str = ""
                             Do While True
