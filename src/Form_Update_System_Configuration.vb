@@ -164,7 +164,7 @@ Public Class Form_Update_System_Configuration
         Dim ret_val, param1 As Integer
         Dim tcp_server As String
         Dim tcp_port As Integer
-        Dim error_found As Boolean
+        Dim parameters_found As Boolean
         Dim connection_info_array() As String
         Dim dbdlinfo As DB_DL_info
 
@@ -184,7 +184,7 @@ Public Class Form_Update_System_Configuration
         GroupBox_parameters.Enabled = False
         ' Button4_Click reads this flag to choose between hiding the form and requesting a cancel.
         Comm_in_progress_flag = True
-        error_found = False
+        parameters_found = False
 
         If RadioButton2.Checked Then            'New connection
             ' Tabs are told apart by their Name strings. Any tab other than the USB and RS-232
@@ -204,10 +204,10 @@ Public Class Form_Update_System_Configuration
                     SerialPort1.Handshake = Ports.Handshake.None
                     dbdlinfo.ConnectionMethod = 0
                     dbdlinfo.ConnectionInfo = SerialPort1.PortName
-                    ' error_found is True when the chosen source gave a complete set of
+                    ' parameters_found is True when the chosen source gave a complete set of
                     ' parameters. The communication block below runs only then; otherwise the
                     ' controls are re-enabled and nothing is sent.
-                    error_found = True
+                    parameters_found = True
                 End If
             ElseIf TabControl1.SelectedTab.Name = "TabPage_RS232" Then
                 If ComboBox_rs232_port.SelectedIndex <> -1 Then
@@ -222,12 +222,12 @@ Public Class Form_Update_System_Configuration
                     ' The stored RS-232 format is port:baud:handshake, for example
                     ' "COM3:115200:None". The stored-logger branch splits it back in this order.
                     dbdlinfo.ConnectionInfo = SerialPort1.PortName & ":" & SerialPort1.BaudRate.ToString & ":" & SerialPort1.Handshake.ToString
-                    error_found = True
+                    parameters_found = True
                 End If
             Else        'Must be TCP
                 If TextBox_ip_address.Text <> "" Then
                     ' The port must be numeric and within 1 to 65535. An empty address leaves
-                    ' error_found False without a message, while a bad port also shows message
+                    ' parameters_found False without a message, while a bad port also shows message
                     ' 216.
                     If IsNumeric(TextBox_port.Text) AndAlso CType(TextBox_port.Text, Integer) >= 1 AndAlso CType(TextBox_port.Text, Integer) <= 65535 Then
                         tcp_server = TextBox_ip_address.Text
@@ -236,7 +236,7 @@ Public Class Form_Update_System_Configuration
                         ' The stored TCP format is host:port. The stored-logger branch splits on
                         ' ":" and takes the first two fields.
                         dbdlinfo.ConnectionInfo = TextBox_ip_address.Text & ":" & CType(TextBox_port.Text, Integer).ToString
-                        error_found = True
+                        parameters_found = True
                     Else
                         MsgBox(Multilang_Message(216), MsgBoxStyle.Exclamation, Multilang_Message(86))
                     End If
@@ -266,11 +266,11 @@ Public Class Form_Update_System_Configuration
                 ' the same connection settings.
                 dbdlinfo.ConnectionMethod = Installed_systems(ComboBox_installed_systems.SelectedIndex).ConnectionMethod
                 dbdlinfo.ConnectionInfo = Installed_systems(ComboBox_installed_systems.SelectedIndex).ConnectionInfo
-                error_found = True
+                parameters_found = True
             End If
         End If
 
-        If error_found Then      'All required parameters were given
+        If parameters_found Then      'All required parameters were given
             ' Default 1 means error: if an exception skips the assignment, the form stays open for
             ' another try.
             ret_val = 1         'Set default error condition
@@ -528,7 +528,7 @@ Public Class Form_Update_System_Configuration
     ''' Returns 0 only on *OK after END; 1 on error or timeout; 2 on cancel.
     ''' </summary>
     Private Function Serial_Update_Firmware() As Integer      '0 = ok, 1 = error, 2 = cancel
-        Dim total_bytes, chunk_size, temp As Integer
+        Dim total_bytes, chunk_size, chunk_len As Integer
         Dim upload_str As String = ""
         Dim firmware_str As String
         Dim stringreader As StreamReader
@@ -602,11 +602,11 @@ Public Class Form_Update_System_Configuration
                 While bytes_sent < total_bytes
                     upload_str = ""
                     If total_bytes - bytes_sent >= chunk_size Then
-                        temp = chunk_size
+                        chunk_len = chunk_size
                     Else
-                        temp = total_bytes - bytes_sent
+                        chunk_len = total_bytes - bytes_sent
                     End If
-                    SerialPort1.Write(Mid(firmware_str, bytes_sent + 1, temp) & Chr(3))
+                    SerialPort1.Write(Mid(firmware_str, bytes_sent + 1, chunk_len) & Chr(3))
                     ' The bar shows characters acknowledged before this chunk.
                     ProgressBar_status.Value = bytes_sent
 
@@ -645,7 +645,7 @@ Public Class Form_Update_System_Configuration
 
                     ' bytes_sent advances only after *ACK, so the bar and the next Mid start never
                     ' pass unacknowledged data.
-                    bytes_sent = bytes_sent + temp
+                    bytes_sent = bytes_sent + chunk_len
                 End While
 
                 Label_status.Text = Multilang_Message(155)      'Waiting for response
@@ -707,7 +707,7 @@ Public Class Form_Update_System_Configuration
     ''' call. The file is opened only after connecting. Returns 1 if the connection cannot be made.
     ''' </summary>
     Private Function TCP_Update_Firmware(ByRef server As String, ByVal port As Integer) As Integer      'Returns 0 if completed, 1 if error, 2 if cancel (requested by user)
-        Dim total_bytes, chunk_size, temp As Integer
+        Dim total_bytes, chunk_size, chunk_len As Integer
         Dim data As Byte()
         Dim client As New TcpClient
         Dim temp_array(2), temp_array2(), userack_param_array() As String
@@ -791,11 +791,11 @@ Public Class Form_Update_System_Configuration
                         While bytes_sent < total_bytes
                             upload_str = ""
                             If total_bytes - bytes_sent >= chunk_size Then
-                                temp = chunk_size
+                                chunk_len = chunk_size
                             Else
-                                temp = total_bytes - bytes_sent
+                                chunk_len = total_bytes - bytes_sent
                             End If
-                            data = System.Text.Encoding.ASCII.GetBytes(Mid(firmware_str, bytes_sent + 1, temp) & Chr(3))
+                            data = System.Text.Encoding.ASCII.GetBytes(Mid(firmware_str, bytes_sent + 1, chunk_len) & Chr(3))
                             stream.Write(data, 0, data.Length)
                             ProgressBar_status.Value = bytes_sent
 
@@ -834,7 +834,7 @@ Public Class Form_Update_System_Configuration
                                 Exit Do
                             End If
 
-                            bytes_sent = bytes_sent + temp
+                            bytes_sent = bytes_sent + chunk_len
                         End While
 
                         Label_status.Text = Multilang_Message(155)      'Waiting for response
