@@ -117,10 +117,10 @@ Public Class Form_Update_System_Configuration
 
         TextBox_port.Text = "11111"
 
-        If Frm_Updatesysconfig_Action = 1 Then      'Update logger settings
+        If Frm_Updatesysconfig_Action = Frm_Updatesysconfig_read Then      'Update logger settings
             Text = Multilang_Message(146)
             Button_Connect.Text = Multilang_Message(148)
-        ElseIf Frm_Updatesysconfig_Action = 2 Then  'Update logger system type
+        ElseIf Frm_Updatesysconfig_Action = Frm_Updatesysconfig_write Then  'Update logger system type
             Text = Multilang_Message(147)
             Button_Connect.Text = Multilang_Message(149)
         Else        'Firmware update
@@ -202,7 +202,7 @@ Public Class Form_Update_System_Configuration
                     ' is 115200 from the designer, or the rate of an earlier RS-232 attempt made
                     ' from this form.
                     SerialPort1.Handshake = Ports.Handshake.None
-                    dbdlinfo.ConnectionMethod = 0
+                    dbdlinfo.ConnectionMethod = ConnectionMethod_USB_ACTIVE
                     dbdlinfo.ConnectionInfo = SerialPort1.PortName
                     ' parameters_found is True when the chosen source gave a complete set of
                     ' parameters. The communication block below runs only then; otherwise the
@@ -218,7 +218,7 @@ Public Class Form_Update_System_Configuration
                     SerialPort1.PortName = Mid(ComboBox_rs232_port.Items.Item(ComboBox_rs232_port.SelectedIndex).ToString, param1 + 1, ret_val - (param1 + 1))
                     SerialPort1.BaudRate = ComboBox_rs232_baudrate.Items.Item(ComboBox_rs232_baudrate.SelectedIndex).ToString
                     SerialPort1.Handshake = Ports.Handshake.None
-                    dbdlinfo.ConnectionMethod = 1
+                    dbdlinfo.ConnectionMethod = ConnectionMethod_RS232_ACTIVE
                     ' The stored RS-232 format is port:baud:handshake, for example
                     ' "COM3:115200:None". The stored-logger branch splits it back in this order.
                     dbdlinfo.ConnectionInfo = SerialPort1.PortName & ":" & SerialPort1.BaudRate.ToString & ":" & SerialPort1.Handshake.ToString
@@ -232,7 +232,7 @@ Public Class Form_Update_System_Configuration
                     If IsNumeric(TextBox_port.Text) AndAlso CType(TextBox_port.Text, Integer) >= 1 AndAlso CType(TextBox_port.Text, Integer) <= 65535 Then
                         tcp_server = TextBox_ip_address.Text
                         tcp_port = CType(TextBox_port.Text, Integer)
-                        dbdlinfo.ConnectionMethod = 2
+                        dbdlinfo.ConnectionMethod = ConnectionMethod_TCP_ACTIVE
                         ' The stored TCP format is host:port. The stored-logger branch splits on
                         ' ":" and takes the first two fields.
                         dbdlinfo.ConnectionInfo = TextBox_ip_address.Text & ":" & CType(TextBox_port.Text, Integer).ToString
@@ -246,10 +246,10 @@ Public Class Form_Update_System_Configuration
             If ComboBox_installed_systems.SelectedIndex <> -1 Then
                 ' ConnectionInfo is decoded by ConnectionMethod: 0 holds a bare port name, 1 holds
                 ' port:baud:handshake, and any other value is treated as host:port for TCP.
-                If Installed_systems(ComboBox_installed_systems.SelectedIndex).ConnectionMethod = 0 Then        'VCom connection
+                If Installed_systems(ComboBox_installed_systems.SelectedIndex).ConnectionMethod = ConnectionMethod_USB_ACTIVE Then        'VCom connection
                     SerialPort1.PortName = Installed_systems(ComboBox_installed_systems.SelectedIndex).ConnectionInfo
                     SerialPort1.Handshake = Ports.Handshake.None
-                ElseIf Installed_systems(ComboBox_installed_systems.SelectedIndex).ConnectionMethod = 1 Then    'Serial connection
+                ElseIf Installed_systems(ComboBox_installed_systems.SelectedIndex).ConnectionMethod = ConnectionMethod_RS232_ACTIVE Then    'Serial connection
                     connection_info_array = Split(Installed_systems(ComboBox_installed_systems.SelectedIndex).ConnectionInfo, ":")
                     SerialPort1.PortName = connection_info_array(0)
                     SerialPort1.BaudRate = CType(connection_info_array(1), Integer)
@@ -276,10 +276,10 @@ Public Class Form_Update_System_Configuration
             ret_val = 1         'Set default error condition
             Try
                 ' Method 2 goes over TCP; every other method value uses SerialPort1.
-                If dbdlinfo.ConnectionMethod = 2 Then
-                    If Frm_Updatesysconfig_Action = 1 Then      'Update logger settings
+                If dbdlinfo.ConnectionMethod = ConnectionMethod_TCP_ACTIVE Then
+                    If Frm_Updatesysconfig_Action = Frm_Updatesysconfig_read Then      'Update logger settings
                         ret_val = TCP_Read_All_Settings(tcp_server, tcp_port)
-                    ElseIf Frm_Updatesysconfig_Action = 2 Then  'Update logger system type
+                    ElseIf Frm_Updatesysconfig_Action = Frm_Updatesysconfig_write Then  'Update logger system type
                         Try
                             ' Action 2 identifies the logger first, so dbdlinfo holds the identity
                             ' fields needed for the database update after the write.
@@ -304,9 +304,9 @@ Public Class Form_Update_System_Configuration
                     ' rethrow, so the close after the Try runs after success, failure and caught
                     ' exceptions alike.
                     SerialPort1.Open()
-                    If Frm_Updatesysconfig_Action = 1 Then      'Update logger settings
+                    If Frm_Updatesysconfig_Action = Frm_Updatesysconfig_read Then      'Update logger settings
                         ret_val = Serial_Read_All_Settings()
-                    ElseIf Frm_Updatesysconfig_Action = 2 Then  'Update logger system type
+                    ElseIf Frm_Updatesysconfig_Action = Frm_Updatesysconfig_write Then  'Update logger system type
                         Try
                             param1 = Serial_Read_DB_DL_info(dbdlinfo)     'Read the system identification from the logger
                         Catch ex As Exception
@@ -322,9 +322,9 @@ Public Class Form_Update_System_Configuration
                     End If
                 End If
             Catch ex As Exception
-                If Frm_Updatesysconfig_Action = 1 Then      'Update logger settings
+                If Frm_Updatesysconfig_Action = Frm_Updatesysconfig_read Then      'Update logger settings
                     MsgBox(Multilang_Message(152) & " " & ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, Multilang_Message(86))
-                ElseIf Frm_Updatesysconfig_Action = 2 Then  'Update logger system type
+                ElseIf Frm_Updatesysconfig_Action = Frm_Updatesysconfig_write Then  'Update logger system type
                     MsgBox(Multilang_Message(153) & " " & ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, Multilang_Message(86))
                 Else                'Firmware update
                     MsgBox(Multilang_Message(221) & " " & ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, Multilang_Message(86))
