@@ -277,7 +277,7 @@ st1:
         Dim LegendDockedToChartArea As String
         Dim AlignChartArea As String
         Dim Legends() As Legend
-        Dim Legend_flag As Boolean
+        Dim PageHasArea As Boolean
         Dim labels() As CustomLabel
         Dim labels_count As Integer
         Dim BackColor_Value As Color = Color.FromArgb(211, 223, 240)
@@ -524,7 +524,7 @@ GotGraph_Analog_Group:
                     ' filled, not as an analog or digital array index; every area added below goes
                     ' onto this chart until the next page starts.
                     latestDatagraph = k
-                    Legend_flag = False
+                    PageHasArea = False
 
                 End If
 
@@ -540,10 +540,10 @@ GotGraph_Analog_Group:
                     ' with the one added just before it, and AlignChartArea is only updated after
                     ' this check, so it still holds that previous area's name. Vertical alignment
                     ' keeps the time axes of stacked areas lined up.
-                    If Legend_flag Then
+                    If PageHasArea Then
                         Chartarray(latestDatagraph).ChartAreas(LegendDockedToChartArea).AlignWithChartArea = AlignChartArea
                     Else
-                        Legend_flag = True
+                        PageHasArea = True
                     End If
 
                     If (Legends Is Nothing) Then
@@ -653,10 +653,10 @@ GotGraph_Analog_Group:
                         Chartarray(latestDatagraph).ChartAreas.Add(LegendDockedToChartArea)
                         Chartarray(latestDatagraph).ChartAreas(LegendDockedToChartArea).InnerPlotPosition.Auto = True
 
-                        If Legend_flag Then
+                        If PageHasArea Then
                             Chartarray(latestDatagraph).ChartAreas(LegendDockedToChartArea).AlignWithChartArea = AlignChartArea
                         Else
-                            Legend_flag = True
+                            PageHasArea = True
                         End If
 
                         If (Legends Is Nothing) Then

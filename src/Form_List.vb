@@ -216,7 +216,7 @@ Do_Populate_Grid:
         Dim iFirstRow As Integer
         Dim iColumn As Integer
         Dim iRow As Integer
-        Dim DblRecords As DateTime
+        Dim dtRecordTimeStamp As DateTime
         Dim rRowRect2 As Rectangle = Rectangle.Empty
         Dim rModelSF As New StringFormat()
         Dim sStr(2) As String
@@ -594,11 +594,11 @@ RecordsFound:
                 For iRow = 0 To iRowsCount
                     If iChannelType = Channel_Type_Analog Then
                         'Reading Values Type Analog
-                        DblRecords = ReaderRecords.GetSqlDateTime(0)
+                        dtRecordTimeStamp = ReaderRecords.GetSqlDateTime(0)
                         rRowRect2.X = Column_left_X
                         rRowRect2.Y = RowTop_Y
                         rRowRect2.Width = rColumnSize.Width
-                        e.Graphics.DrawString(DblRecords.ToString("G"), Font, Brushes.Black, rRowRect2, rModelSF)
+                        e.Graphics.DrawString(dtRecordTimeStamp.ToString("G"), Font, Brushes.Black, rRowRect2, rModelSF)
 
                         rRowRect2.X = Column_right_X
                         rRowRect2.Width = rLogSet_Bounds.Width
@@ -608,11 +608,11 @@ RecordsFound:
 
                     Else
                         'Reading Values Type Digital
-                        DblRecords = ReaderRecords.GetSqlDateTime(0)
+                        dtRecordTimeStamp = ReaderRecords.GetSqlDateTime(0)
                         rRowRect2.X = Column_left_X
                         rRowRect2.Y = RowTop_Y
                         rRowRect2.Width = rColumnSize.Width
-                        e.Graphics.DrawString(DblRecords.ToString("G"), Font, Brushes.Black, rRowRect2, rModelSF)
+                        e.Graphics.DrawString(dtRecordTimeStamp.ToString("G"), Font, Brushes.Black, rRowRect2, rModelSF)
 
                         rRowRect2.X = Column_right_X
                         rRowRect2.Width = rLogSet_Bounds.Width

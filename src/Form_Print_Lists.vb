@@ -219,29 +219,29 @@ Public Class Form_Print_Lists
 
         End If
 
-        Dim j1, row, column As Integer
+        Dim lineIndex, col, prevCol As Integer
         Dim PageNumberingLeft As Object = leftMargin
         Dim PageNumberingTop As Object = topMargin
 
-        For row = 0 To intColumn
+        For col = 0 To intColumn
             ' Define current cell's height and width.
-            cell.Height = SingleCellWidth(row).Height
-            cell.Width = SingleCellWidth(row).Width
+            cell.Height = SingleCellWidth(col).Height
+            cell.Width = SingleCellWidth(col).Width
 
 
             cell.X = CInt(PageNumberingLeft)
-            For j1 = 0 To row - 1
-                cell.X += SingleCellWidth(j1).Width
+            For prevCol = 0 To col - 1
+                cell.X += SingleCellWidth(prevCol).Width
 
             Next
 
             cell.Y = CInt(PageNumberingTop)
             ' The rules are drawn for the full page height even when fewer records remain.
-            For column = 0 To intMaxRowsPerPage
-                If column = 0 Then e.Graphics.FillRectangle(Brushes.LightGray, cell)
+            For lineIndex = 0 To intMaxRowsPerPage
+                If lineIndex = 0 Then e.Graphics.FillRectangle(Brushes.LightGray, cell)
 
                 e.Graphics.DrawRectangle(Pens.DarkGray, cell)
-                cell.Y += SingleCellWidth(row).Height
+                cell.Y += SingleCellWidth(col).Height
 
             Next
         Next
@@ -249,43 +249,43 @@ Public Class Form_Print_Lists
         end_flag = False
 
         cell.Y = CInt(PageNumberingTop)
-        For j1 = 0 To intMaxRowsPerPage
-            If j1 = 0 Then
+        For lineIndex = 0 To intMaxRowsPerPage
+            If lineIndex = 0 Then
                 drawFormat.Alignment = StringAlignment.Center
 
-            ElseIf j1 = 1 Then
+            ElseIf lineIndex = 1 Then
                 drawFormat.Alignment = StringAlignment.Near
 
 
             End If
 
-            For row = 0 To intColumn
+            For col = 0 To intColumn
                 'Calculate text's location in the cell.
-                cell.Height = SingleCellWidth(row).Height
-                cell.Width = SingleCellWidth(row).Width
+                cell.Height = SingleCellWidth(col).Height
+                cell.Width = SingleCellWidth(col).Width
 
 
                 cell.X = CInt(PageNumberingLeft)
 
-                For column = 0 To row - 1
-                    cell.X += SingleCellWidth(column).Width
+                For prevCol = 0 To col - 1
+                    cell.X += SingleCellWidth(prevCol).Width
 
                 Next
 
 
                 'Draw text in cells.
-                If j1 = 0 Then
-                    e.Graphics.DrawString(DataGrid_to_use.Columns(VisibleColumns(row)).HeaderText, Me.Font,
+                If lineIndex = 0 Then
+                    e.Graphics.DrawString(DataGrid_to_use.Columns(VisibleColumns(col)).HeaderText, Me.Font,
                                       Brushes.Black, cell, drawFormat)
                 Else
-                    e.Graphics.DrawString(DataGrid_to_use.Item(VisibleColumns(row), intCurrentRow).Value.ToString, Me.Font,
+                    e.Graphics.DrawString(DataGrid_to_use.Item(VisibleColumns(col), intCurrentRow).Value.ToString, Me.Font,
                                        Brushes.Black, cell, drawFormat)
 
                 End If
             Next
 
             cell.Y += SingleCellWidth(0).Height
-            If j1 > 0 Then intCurrentRow += 1
+            If lineIndex > 0 Then intCurrentRow += 1
 
             ' With an empty grid this is true right after the heading line, so one page with
             ' headings only is printed.
