@@ -947,8 +947,7 @@ GotGraph_Analog_Group:
         ' The chart is rendered to a BMP in memory and loaded as a Bitmap, because the clipboard
         ' takes an image object rather than the chart control.
         Chartarray(Current_Charts_Page).SaveImage(m, Imaging.ImageFormat.Bmp)
-        Dim image As New Bitmap(m)
-        Clipboard.SetDataObject(image)
+        Clipboard.SetDataObject(New Bitmap(m))
     End Sub
 
     Private Sub Button_Save_Click(sender As System.Object, e As System.EventArgs) Handles Button_Save.Click

@@ -220,8 +220,6 @@ Public Class Form_Print_Lists
         End If
 
         Dim lineIndex, col, prevCol As Integer
-        Dim PageNumberingLeft As Object = leftMargin
-        Dim PageNumberingTop As Object = topMargin
 
         For col = 0 To intColumn
             ' Define current cell's height and width.
@@ -229,13 +227,13 @@ Public Class Form_Print_Lists
             cell.Width = SingleCellWidth(col).Width
 
 
-            cell.X = CInt(PageNumberingLeft)
+            cell.X = CInt(leftMargin)
             For prevCol = 0 To col - 1
                 cell.X += SingleCellWidth(prevCol).Width
 
             Next
 
-            cell.Y = CInt(PageNumberingTop)
+            cell.Y = CInt(topMargin)
             ' The rules are drawn for the full page height even when fewer records remain.
             For lineIndex = 0 To intMaxRowsPerPage
                 If lineIndex = 0 Then e.Graphics.FillRectangle(Brushes.LightGray, cell)
@@ -248,7 +246,7 @@ Public Class Form_Print_Lists
         Dim end_flag As Boolean
         end_flag = False
 
-        cell.Y = CInt(PageNumberingTop)
+        cell.Y = CInt(topMargin)
         For lineIndex = 0 To intMaxRowsPerPage
             If lineIndex = 0 Then
                 drawFormat.Alignment = StringAlignment.Center
@@ -265,7 +263,7 @@ Public Class Form_Print_Lists
                 cell.Width = SingleCellWidth(col).Width
 
 
-                cell.X = CInt(PageNumberingLeft)
+                cell.X = CInt(leftMargin)
 
                 For prevCol = 0 To col - 1
                     cell.X += SingleCellWidth(prevCol).Width
