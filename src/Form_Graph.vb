@@ -191,10 +191,9 @@ st1:
         Select Case CurrentState
 
             Case 0
-                ' With no channel chosen, message 189 is shown and the state stays at 0. Style 48
-                ' is the exclamation icon.
+                ' With no channel chosen, message 189 is shown and the state stays at 0.
                 If Grid_Graph.Rows.Count = 0 Then
-                    MsgBox(Publics.Multilang_Message(189), 48 + 0, Publics.Multilang_Message(86))
+                    MsgBox(Publics.Multilang_Message(189), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, Publics.Multilang_Message(86))
                 Else
                     CurrentState = 1
                     Button_Prev.Enabled = True
@@ -228,7 +227,7 @@ st1:
 
 
                 If DateFrom = DateTo Then
-                    MsgBox(Publics.Multilang_Message(190), 48 + 0, Publics.Multilang_Message(86))
+                    MsgBox(Publics.Multilang_Message(190), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, Publics.Multilang_Message(86))
                 Else
                     ' Charts are rebuilt only when an input has changed since the last build.
                     If ParametersChanged Then
@@ -906,7 +905,7 @@ GotGraph_Analog_Group:
         Catch ex As Exception
             ' Printing errors are shown with message 192, 193 or 194 followed by the exception
             ' text, and are not passed on.
-            MsgBox(Publics.Multilang_Message(192) & " " & ex.Message, 16, Publics.Multilang_Message(86))
+            MsgBox(Publics.Multilang_Message(192) & " " & ex.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Publics.Multilang_Message(86))
         End Try
     End Sub
 
@@ -914,7 +913,7 @@ GotGraph_Analog_Group:
         Try
             Chartarray(Current_Charts_Page).Printing.PrintPreview()
         Catch ex As Exception
-            MsgBox(Publics.Multilang_Message(193) & " " & ex.Message, 16, Publics.Multilang_Message(86))
+            MsgBox(Publics.Multilang_Message(193) & " " & ex.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Publics.Multilang_Message(86))
         End Try
     End Sub
 
@@ -922,7 +921,7 @@ GotGraph_Analog_Group:
         Try
             Chartarray(Current_Charts_Page).Printing.Print(True)
         Catch ex As Exception
-            MsgBox(Publics.Multilang_Message(194) & " " & ex.Message, 16, Publics.Multilang_Message(86))
+            MsgBox(Publics.Multilang_Message(194) & " " & ex.Message, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, Publics.Multilang_Message(86))
         End Try
     End Sub
 

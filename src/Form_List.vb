@@ -707,8 +707,7 @@ Records_End:
 
     Private Sub Button_print_preview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_print_preview.Click
         If Grid_List.Rows.Count = 0 Then
-            ' 48 is MsgBoxStyle.Exclamation.
-            MsgBox(Multilang_Message(202), 48 + 0, Multilang_Message(86))
+            MsgBox(Multilang_Message(202), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, Multilang_Message(86))
             Exit Sub
         End If
         ' The start is the date part of the date picker plus the hour, minute and second of the
@@ -752,7 +751,7 @@ Records_End:
     ''' </summary>
     Private Sub Button_print_print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_print_print.Click
         If Grid_List.Rows.Count = 0 Then
-            MsgBox(Multilang_Message(202), 48 + 0, Multilang_Message(86))
+            MsgBox(Multilang_Message(202), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, Multilang_Message(86))
             Exit Sub
         End If
 
