@@ -948,7 +948,7 @@ Module Publics
         Dim settingNumber As Integer
         Dim settingvaluestr As String
         Dim coma_separated_string() As String
-        Dim totalstrchars As Integer
+        Dim value_field_index As Integer
         Dim value As String
         Dim channelnumber As Integer
 
@@ -1090,11 +1090,11 @@ Module Publics
                     ' fields splits into "17", "0", "5" and ""1"". Element 2 is the channel number
                     ' the channel handlers below use.
                     coma_separated_string = Split(DL_Settings(x), ",", Setting_Info_Table(settingNumber - 1, 0) + 2)
-                    totalstrchars = Setting_Info_Table(settingNumber - 1, 0) + 1
+                    value_field_index = Setting_Info_Table(settingNumber - 1, 0) + 1
                     ' channelnumber here holds the length of the quoted element. It is used to
                     ' drop the opening and closing quote, so value is the text between them.
-                    channelnumber = Len(coma_separated_string(totalstrchars))
-                    value = Mid(coma_separated_string(totalstrchars), 2, channelnumber - 2)
+                    channelnumber = Len(coma_separated_string(value_field_index))
+                    value = Mid(coma_separated_string(value_field_index), 2, channelnumber - 2)
 
                     'Find the table to modify:
                     Select Case settingNumber

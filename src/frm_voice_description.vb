@@ -5,7 +5,7 @@ Public Class frm_voice_description
     Public Voice_Message_Setting_String As String
 
     Private Sub frm_voice_description_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
-        Dim selfcomma As Integer
+        Dim sample_number As Integer
 
         Dim dbCMD As New SqlCeCommand()
         Dim Temp_DataReader As SqlCeDataReader
@@ -34,8 +34,8 @@ Public Class frm_voice_description
         Grid_usersamples.Rows.Clear()
         ' Offers a fixed list of 100 sample slots. Column 1 holds the bare number, and the "c"
         ' prefix is added when a sample is picked.
-        For selfcomma = 1 To 100
-            Grid_usersamples.Rows.Add("[c-" + selfcomma.ToString + ".wav]", selfcomma.ToString)
+        For sample_number = 1 To 100
+            Grid_usersamples.Rows.Add("[c-" + sample_number.ToString + ".wav]", sample_number.ToString)
         Next
         MaskedTextBox_Number.Text = ""
 
