@@ -905,13 +905,12 @@ Module Publics
     Public Function SYS_SETTINGS_Parse_settingsreal_datatype_2_Double(ByRef value_str As String) As Double
         'Settings values between the machine and settings db file must remain culture independent,
         'so the settings real datatype value is parsed using "." as decimal separator and "+" / "-" as signs.
-        Dim info As System.Globalization.CultureInfo = System.Globalization.CultureInfo.InstalledUICulture
-        Dim local_Format As System.Globalization.NumberFormatInfo = CType(info.NumberFormat.Clone(), System.Globalization.NumberFormatInfo)
+        Dim local_Format As System.Globalization.NumberFormatInfo = CType(System.Globalization.CultureInfo.InstalledUICulture.NumberFormat.Clone(), System.Globalization.NumberFormatInfo)
         ' Sets NumberDecimalSeparator property of local_Format.
         local_Format.NumberDecimalSeparator = "."
         local_Format.NegativeSign = "-"
         local_Format.PositiveSign = "+"
-        Return CDbl(Double.Parse(value_str, local_Format))
+        Return Double.Parse(value_str, local_Format)
     End Function
 
     ''' <summary>
@@ -920,8 +919,7 @@ Module Publics
     ''' exponent form such as "1E+20" for large magnitudes, which Double.Parse also accepts.
     ''' </summary>
     Public Function SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(ByRef value As Double) As String
-        Dim info As System.Globalization.CultureInfo = System.Globalization.CultureInfo.InstalledUICulture
-        Dim local_Format As System.Globalization.NumberFormatInfo = CType(info.NumberFormat.Clone(), System.Globalization.NumberFormatInfo)
+        Dim local_Format As System.Globalization.NumberFormatInfo = CType(System.Globalization.CultureInfo.InstalledUICulture.NumberFormat.Clone(), System.Globalization.NumberFormatInfo)
         local_Format.NumberDecimalSeparator = "."
         local_Format.NegativeSign = "-"
         local_Format.PositiveSign = "+"
@@ -1797,7 +1795,7 @@ Module Publics
                 cmd.CommandText = "SELECT MsgText FROM VoiceFiles WHERE MsgNo=" & CInt(str_array(i)).ToString & " AND MsgType=" & VoiceMsgType.ToString & " AND Languages_id=" & Language.ToString
                 SqlCeDR = dbSQLCEWRAPPER.SqlCeDataReader(cmd)
                 If SqlCeDR.Read Then
-                    ret_str = ret_str & CStr(SqlCeDR.GetSqlString(0).ToString & " ")
+                    ret_str = ret_str & SqlCeDR.GetSqlString(0).ToString & " "
                 End If
                 SqlCeDR.Close()
             End If
@@ -1928,7 +1926,6 @@ Module Publics
         Dim sleeptime_ms As Integer 'Sleep in between connect() trials from 1000ms to 2000ms
         Dim timeoutexpired_ms As Double
         Dim exectimemeasurestart As DateTime
-        Dim execeventduration As TimeSpan
         Dim execeventdurationms As Double
         Dim tcpcliseterr As Boolean
 
@@ -1949,8 +1946,7 @@ Module Publics
                 If e.NativeErrorCode = 10061 Then
                     'The app should sleep and let some time for the tcp srv to raise
                     'Before sleeping check the elapsed time
-                    execeventduration = DateTime.Now - exectimemeasurestart
-                    execeventdurationms = execeventduration.TotalMilliseconds
+                    execeventdurationms = (DateTime.Now - exectimemeasurestart).TotalMilliseconds
 
                     ' With timeout_sec = 0 the first refusal ends the call.
                     If execeventdurationms >= timeoutexpired_ms Then

@@ -80,7 +80,6 @@ Public Class frm_voice_description
 
     Private Sub Button_Add_Number_Click(sender As System.Object, e As System.EventArgs) Handles Button_Add_Number.Click
         Dim Message_length As Integer
-        Dim selected_values As Integer
 
         If MaskedTextBox_Number.Text = "" Then
             Exit Sub
@@ -89,10 +88,9 @@ Public Class frm_voice_description
             Exit Sub
         End If
 
-        selected_values = CInt(MaskedTextBox_Number.Text)
         ' Adds 2 for the "n" prefix and the comma. The length is taken from the parsed value, so
         ' leading zeros typed in the box are not counted.
-        Message_length = Len(selected_values.ToString) + 2
+        Message_length = Len(CInt(MaskedTextBox_Number.Text).ToString) + 2
         If Message_length + Len(Voice_Message_Setting_String) > 32 Then
             Call MsgBox(Multilang_Message(209), 48, Multilang_Message(210))
         Else
