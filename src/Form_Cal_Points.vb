@@ -26,7 +26,7 @@ Public Class Form_Cal_Points
         End If
 
         'manage plus button
-        If Frm_Cal_Points_Calpointcount >= 3 Then Button_Add_Calpoint.Enabled = False Else Button_Add_Calpoint.Enabled = True
+        If Frm_Cal_Points_Calpointcount >= Calibration_Points_max_count Then Button_Add_Calpoint.Enabled = False Else Button_Add_Calpoint.Enabled = True
     End Sub
 
 #Region "ADD CAL POINT"

@@ -39,7 +39,7 @@ Public Class Form_Schedule
             ' Sunday is counted as the first day, so row 0 is Sunday and row 6 is Saturday. The
             ' row index is always the first array index.
             col(0) = WeekdayName(x + 1, , FirstDayOfWeek.Sunday)
-            For y = 1 To 2
+            For y = 1 To Schedule_Periods_Per_Day_max_count
                 If (Frm_Schedule_schedule_enabled(x, y - 1)) Then
                     col(y) = Frm_Schedule_schedule(x, y - 1, 0).ToString("HH:mm:ss") & " -> " & _
                                    Frm_Schedule_schedule(x, y - 1, 1).ToString("HH:mm:ss")

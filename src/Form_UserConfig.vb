@@ -30,7 +30,7 @@ Public Class Form_UserConfig
         ComboBox_voice_call_retries.Items.Add(Multilang_Message(237))
         ' Index 0 is the text entry and index n is the count n, so the stored value equals the
         ' index, from 0 to 250.
-        For n = 1 To 250
+        For n = 1 To ALMSEND_VOICE_VOICE_CALL_MAX_RETRIES
             ComboBox_voice_call_retries.Items.Add(CStr(n))
         Next n
         ' A stored value outside 0 to 250 makes this assignment throw.
@@ -61,7 +61,7 @@ Public Class Form_UserConfig
             Frm_UserCfg_user_settings.Email_address(1) = ""
             Frm_UserCfg_user_settings.Flag_voice_call_cancel_recipients = 0
         Else
-            If Len(TextBox_ID.Text) > 32 Then 'ID überprüfen
+            If Len(TextBox_ID.Text) > Max_Ascii_String_Length Then 'ID überprüfen
                 MsgBox(Multilang_Message(133), 16, Multilang_Message(86))
                 Exit Sub
             End If
@@ -69,7 +69,7 @@ Public Class Form_UserConfig
                 MsgBox(Multilang_Message(134), 16, Multilang_Message(86))
                 Exit Sub
             End If
-            If Len(TextBox_Password.Text) < 4 Or Len(TextBox_Password.Text) > 32 Then
+            If Len(TextBox_Password.Text) < 4 Or Len(TextBox_Password.Text) > Max_Ascii_String_Length Then
                 MsgBox(Multilang_Message(135), 16, Multilang_Message(86))
                 Exit Sub
             End If
@@ -81,7 +81,7 @@ Public Class Form_UserConfig
                         Exit Sub
                     End If
                 Next n
-                If Len(TextBox_VCID.Text) > 32 Then
+                If Len(TextBox_VCID.Text) > Max_Ascii_String_Length Then
                     MsgBox(Multilang_Message(137), 16, Multilang_Message(86))
                     Exit Sub
                 End If
@@ -94,7 +94,7 @@ Public Class Form_UserConfig
                     Exit Sub
                 End If
 
-                If Len(TextBox_VCPIN.Text) < 4 Or Len(TextBox_VCPIN.Text) > 32 Then
+                If Len(TextBox_VCPIN.Text) < 4 Or Len(TextBox_VCPIN.Text) > Max_Ascii_String_Length Then
                     MsgBox(Multilang_Message(140), 16, Multilang_Message(86))
                     Exit Sub
                 End If
@@ -109,7 +109,7 @@ Public Class Form_UserConfig
                     MsgBox(Multilang_Message(141), 16, Multilang_Message(86))
                     Exit Sub
                 End If
-                If Len(TextBox_Tel1.Text) > 32 Then
+                If Len(TextBox_Tel1.Text) > Max_Ascii_String_Length Then
                     MsgBox(Multilang_Message(142), 16, Multilang_Message(86))
                     Exit Sub
                 End If
@@ -120,7 +120,7 @@ Public Class Form_UserConfig
                     MsgBox(Multilang_Message(141), 16, Multilang_Message(86))
                     Exit Sub
                 End If
-                If Len(TextBox_Tel2.Text) > 32 Then
+                If Len(TextBox_Tel2.Text) > Max_Ascii_String_Length Then
                     MsgBox(Multilang_Message(142), 16, Multilang_Message(86))
                     Exit Sub
                 End If
@@ -131,7 +131,7 @@ Public Class Form_UserConfig
                     MsgBox(Multilang_Message(143), 16, Multilang_Message(86))
                     Exit Sub
                 End If
-                If Len(TextBox_email1.Text) > 32 Then
+                If Len(TextBox_email1.Text) > Max_Ascii_String_Length Then
                     MsgBox(Multilang_Message(144), 16, Multilang_Message(86))
                     Exit Sub
                 End If
@@ -142,7 +142,7 @@ Public Class Form_UserConfig
                     MsgBox(Multilang_Message(143), 16, Multilang_Message(86))
                     Exit Sub
                 End If
-                If Len(TextBox_email2.Text) > 32 Then
+                If Len(TextBox_email2.Text) > Max_Ascii_String_Length Then
                     MsgBox(Multilang_Message(144), 16, Multilang_Message(86))
                     Exit Sub
                 End If

@@ -13,7 +13,7 @@ Public Class frm_voice_description
         Label_main.Text = Convert_VoiceMsg_Setting_to_String(Voice_Message_Type, Voice_Message_Language, Voice_Message_Setting_String)
 
         ' Number entry is offered only for message type 0.
-        If Voice_Message_Type = 0 Then
+        If Voice_Message_Type = VoiceMsgType_VOCABULARY Then
             Label_info.Text = Multilang_Message(208)
             GroupBox2.Visible = True
         Else
@@ -34,7 +34,7 @@ Public Class frm_voice_description
         Grid_usersamples.Rows.Clear()
         ' Offers a fixed list of 100 sample slots. Column 1 holds the bare number, and the "c"
         ' prefix is added when a sample is picked.
-        For sample_number = 1 To 100
+        For sample_number = 1 To Max_User_Defined_Sound_File_number
             Grid_usersamples.Rows.Add("[c-" + sample_number.ToString + ".wav]", sample_number.ToString)
         Next
         MaskedTextBox_Number.Text = ""
@@ -54,7 +54,7 @@ Public Class frm_voice_description
         Message_length = Len(Grid_predefined.Item(1, Grid_predefined.SelectedRows(0).Index).Value.ToString) + 1
         ' The check always counts one separating comma, even when the string is empty, so an entry
         ' is accepted only if the result stays within 32 characters with that comma included.
-        If Message_length + Len(Voice_Message_Setting_String) > 32 Then
+        If Message_length + Len(Voice_Message_Setting_String) > Max_Ascii_String_Length Then
             Call MsgBox(Multilang_Message(209), 48, Multilang_Message(210))
         Else
             If Voice_Message_Setting_String <> "" Then Voice_Message_Setting_String += ","
@@ -69,7 +69,7 @@ Public Class frm_voice_description
         ' Adds 2 for the "c" prefix and the comma. For example, "5,c3" (4 characters) plus sample
         ' 12 checks 4 + 4 = 8 and gives "5,c3,c12".
         Message_length = Len(Grid_usersamples.Item(1, Grid_usersamples.SelectedRows(0).Index).Value.ToString) + 2
-        If Message_length + Len(Voice_Message_Setting_String) > 32 Then
+        If Message_length + Len(Voice_Message_Setting_String) > Max_Ascii_String_Length Then
             Call MsgBox(Multilang_Message(209), 48, Multilang_Message(210))
         Else
             If Voice_Message_Setting_String <> "" Then Voice_Message_Setting_String += ","
@@ -91,7 +91,7 @@ Public Class frm_voice_description
         ' Adds 2 for the "n" prefix and the comma. The length is taken from the parsed value, so
         ' leading zeros typed in the box are not counted.
         Message_length = Len(CInt(MaskedTextBox_Number.Text).ToString) + 2
-        If Message_length + Len(Voice_Message_Setting_String) > 32 Then
+        If Message_length + Len(Voice_Message_Setting_String) > Max_Ascii_String_Length Then
             Call MsgBox(Multilang_Message(209), 48, Multilang_Message(210))
         Else
             If Voice_Message_Setting_String <> "" Then Voice_Message_Setting_String += ","
