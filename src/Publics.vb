@@ -431,174 +431,174 @@ Module Publics
     'Publics Constructor function
     Sub New()
         'Initialize SYSTEM settings information table
-        Setting_Info_Table(0, 0) = 1 : Setting_Info_Table(0, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(1, 0) = 3 : Setting_Info_Table(1, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(2, 0) = 3 : Setting_Info_Table(2, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(3, 0) = 3 : Setting_Info_Table(3, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(4, 0) = 3 : Setting_Info_Table(4, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(5, 0) = 3 : Setting_Info_Table(5, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(6, 0) = 4 : Setting_Info_Table(6, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(7, 0) = 4 : Setting_Info_Table(7, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(8, 0) = 3 : Setting_Info_Table(8, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(9, 0) = 3 : Setting_Info_Table(9, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(10, 0) = 3 : Setting_Info_Table(10, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(11, 0) = 3 : Setting_Info_Table(11, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(12, 0) = 3 : Setting_Info_Table(12, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(13, 0) = 3 : Setting_Info_Table(13, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(14, 0) = 4 : Setting_Info_Table(14, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(15, 0) = 4 : Setting_Info_Table(15, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(16, 0) = 2 : Setting_Info_Table(16, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(17, 0) = 2 : Setting_Info_Table(17, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(18, 0) = 2 : Setting_Info_Table(18, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(19, 0) = 2 : Setting_Info_Table(19, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(20, 0) = 2 : Setting_Info_Table(20, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_RECORDING_MODE_CONFIG, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_RECORDING_MODE_CONFIG, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_ALARM_STATE_CONFIG, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_ALARM_STATE_CONFIG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_ALARM_STATE_DELAY, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_ALARM_STATE_DELAY, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_GENERATE_EVENT_ON_ALARM_STATE, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_GENERATE_EVENT_ON_ALARM_STATE, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_GENERATE_EVENT_ON_NORMAL_STATE, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_GENERATE_EVENT_ON_NORMAL_STATE, 1) = Setting_Data_Type_Unicode_String
-        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_LOW_STATE_DESCRIPTION, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_LOW_STATE_DESCRIPTION, 1) = Setting_Data_Type_Unicode_String
-        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_HIGH_STATE_DESCRIPTION, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_HIGH_STATE_DESCRIPTION, 1) = Setting_Data_Type_Unicode_String
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_UNITS_DESCRIPTION, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_UNITS_DESCRIPTION, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_MODE_CONFIG, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_MODE_CONFIG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_PERIOD, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_PERIOD, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_VALUE_CHANGE_STEP, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_VALUE_CHANGE_STEP, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_FRACTIONAL_PART_PRECISION, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_FRACTIONAL_PART_PRECISION, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_USE_MAX_ALARM, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_USE_MAX_ALARM, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_USE_MIN_ALARM, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_USE_MIN_ALARM, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_VALUE, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_VALUE, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_VALUE, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_VALUE, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_HYSTERISIS, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_HYSTERISIS, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_HYSTERISIS, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_HYSTERISIS, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_DELAY, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_DELAY, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_DELAY, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_DELAY, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_MAX_ALARM_STATE, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_MAX_ALARM_STATE, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_MIN_ALARM_STATE, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_MIN_ALARM_STATE, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_NORMAL_STATE, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_NORMAL_STATE, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_LIMITS_USE_MAX, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_LIMITS_USE_MAX, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_LIMITS_USE_MIN, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_LIMITS_USE_MIN, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_MAX_LIMIT_VALUE, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_MAX_LIMIT_VALUE, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_MIN_LIMIT_VALUE, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_MIN_LIMIT_VALUE, 1) = Setting_Data_Type_Unicode_String
-        Setting_Info_Table(SETTINGS_CH_NAME, 0) = 5 : Setting_Info_Table(SETTINGS_CH_NAME, 1) = Setting_Data_Type_Time
-        Setting_Info_Table(SETTINGS_RECORDING_SCHEDULE, 0) = 5 : Setting_Info_Table(SETTINGS_RECORDING_SCHEDULE, 1) = Setting_Data_Type_Time
-        Setting_Info_Table(SETTINGS_EVENT_GENERATION_SCHEDULE, 0) = 1 : Setting_Info_Table(SETTINGS_EVENT_GENERATION_SCHEDULE, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CP_USER_PASSWORD, 0) = 1 : Setting_Info_Table(SETTINGS_CP_USER_PASSWORD, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CP_ADMIN_PASSWORD, 0) = 3 : Setting_Info_Table(SETTINGS_CP_ADMIN_PASSWORD, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CONTACT_TEL_NUMBER, 0) = 3 : Setting_Info_Table(SETTINGS_CONTACT_TEL_NUMBER, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CONTACT_EMAIL_ADDRESS, 0) = 4 : Setting_Info_Table(SETTINGS_CONTACT_EMAIL_ADDRESS, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_ALARM_VOICE_CALL, 0) = 4 : Setting_Info_Table(SETTINGS_CH_ALARM_VOICE_CALL, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_ALARM_SMS, 0) = 4 : Setting_Info_Table(SETTINGS_CH_ALARM_SMS, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CH_ALARM_EMAIL, 0) = 1 : Setting_Info_Table(SETTINGS_CH_ALARM_EMAIL, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_RINGS_TO_ANSWER, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_RINGS_TO_ANSWER, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_UNITS, 0) = 1 : Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_UNITS, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINTS_CONFIG, 0) = 2 : Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINTS_CONFIG, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINT_SYS_VAL, 0) = 2 : Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINT_SYS_VAL, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINT_CORRECTED_VAL, 0) = 2 : Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINT_CORRECTED_VAL, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_CH_NORMAL_STATE_DELAY, 0) = 1 : Setting_Info_Table(SETTINGS_CH_NORMAL_STATE_DELAY, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_SYSTEM_EVENTS_MEMORY_USAGE, 0) = 3 : Setting_Info_Table(SETTINGS_SYSTEM_EVENTS_MEMORY_USAGE, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_CHANNEL_MEMORY_USAGE, 0) = 3 : Setting_Info_Table(SETTINGS_CHANNEL_MEMORY_USAGE, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_SYSTEM_ALARM_VOICE_CALL, 0) = 3 : Setting_Info_Table(SETTINGS_SYSTEM_ALARM_VOICE_CALL, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_SYSTEM_ALARM_SMS, 0) = 3 : Setting_Info_Table(SETTINGS_SYSTEM_ALARM_SMS, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_SYSTEM_ALARM_EMAIL, 0) = 1 : Setting_Info_Table(SETTINGS_SYSTEM_ALARM_EMAIL, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODULE_INSTALLED, 0) = 2 : Setting_Info_Table(SETTINGS_MODULE_INSTALLED, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CONTACT_UN, 0) = 2 : Setting_Info_Table(SETTINGS_CONTACT_UN, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CONTACT_PW, 0) = 2 : Setting_Info_Table(SETTINGS_CONTACT_PW, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CONTACT_VOICE_CALL_UN, 0) = 2 : Setting_Info_Table(SETTINGS_CONTACT_VOICE_CALL_UN, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CONTACT_VOICE_CALL_PW, 0) = 2 : Setting_Info_Table(SETTINGS_CONTACT_VOICE_CALL_PW, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_CONTACT_FLG_VOICE_CALL_CANCEL_OTHER_RECIPIENTS, 0) = 2 : Setting_Info_Table(SETTINGS_CONTACT_FLG_VOICE_CALL_CANCEL_OTHER_RECIPIENTS, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_LOW_STATE_DESCRIPTION_VOICE_FILENAME, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_LOW_STATE_DESCRIPTION_VOICE_FILENAME, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_HIGH_STATE_DESCRIPTION_VOICE_FILENAME, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_HIGH_STATE_DESCRIPTION_VOICE_FILENAME, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_UNITS_DESCRIPTION_VOICE_FILENAME, 0) = 1 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_UNITS_DESCRIPTION_VOICE_FILENAME, 1) = Setting_Data_Type_Unicode_String
-        Setting_Info_Table(SETTINGS_MISC_SYSTEM_NAME, 0) = 2 : Setting_Info_Table(SETTINGS_MISC_SYSTEM_NAME, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_NORMAL_STATE_DELAY, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_NORMAL_STATE_DELAY, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_NORMAL_STATE_DELAY, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_NORMAL_STATE_DELAY, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_ENABLED, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_ENABLED, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_COM_MODE, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_COM_MODE, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_MODE_SERIAL_SLAVE_ADDRESS, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_MODE_SERIAL_SLAVE_ADDRESS, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_REGISTER_START_ADDRESS, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_REGISTER_START_ADDRESS, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_REGISTER_DATA_TYPE, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_REGISTER_DATA_TYPE, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_REGISTER_BYTE_ORDER, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_REGISTER_BYTE_ORDER, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_REGISTER_WORD_ORDER, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_REGISTER_WORD_ORDER, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINTS_CONFIG, 0) = 3 : Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINTS_CONFIG, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINT_SYS_VAL, 0) = 3 : Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINT_SYS_VAL, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINT_CORRECTED_VAL, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINT_CORRECTED_VAL, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_SP_SP_MODE, 0) = 2 : Setting_Info_Table(SETTINGS_SP_SP_MODE, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_SP_SP_BPS, 0) = 2 : Setting_Info_Table(SETTINGS_SP_SP_BPS, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_SP_SP_PARITY, 0) = 2 : Setting_Info_Table(SETTINGS_SP_SP_PARITY, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_SP_SP_FLOW_CONTROL, 0) = 2 : Setting_Info_Table(SETTINGS_SP_SP_FLOW_CONTROL, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_CH_VALUE_SOURCE_MODBRI_NUMBER, 0) = 2 : Setting_Info_Table(SETTINGS_CH_VALUE_SOURCE_MODBRI_NUMBER, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_TYPE, 0) = 1 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_TYPE, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBM_SCAN_INTERVAL, 0) = 1 : Setting_Info_Table(SETTINGS_MODBM_SCAN_INTERVAL, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBM_SERIAL_ATTEMPTS, 0) = 1 : Setting_Info_Table(SETTINGS_MODBM_SERIAL_ATTEMPTS, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBM_SERIAL_MAX_RESPONSE_TIME, 0) = 1 : Setting_Info_Table(SETTINGS_MODBM_SERIAL_MAX_RESPONSE_TIME, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBM_SERIAL_DELAY_BETWEEN_COMMANDS, 0) = 1 : Setting_Info_Table(SETTINGS_MODBM_SERIAL_DELAY_BETWEEN_COMMANDS, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_ERROR_VALUE, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_ERROR_VALUE, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_SP_SP_STOP_BITS, 0) = 2 : Setting_Info_Table(SETTINGS_SP_SP_STOP_BITS, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_COMMAND, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_COMMAND, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_COMMAND, 0) = 1 : Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_COMMAND, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_ERROR_STATE, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_ERROR_STATE, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_INVERT_INPUT_STATE, 0) = 1 : Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_INVERT_INPUT_STATE, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_NETWORK_LOCAL_HOST_NAME, 0) = 1 : Setting_Info_Table(SETTINGS_NETWORK_LOCAL_HOST_NAME, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_ETHERNET_LOCAL_IP, 0) = 1 : Setting_Info_Table(SETTINGS_ETHERNET_LOCAL_IP, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_ETHERNET_SUBNET_MASK, 0) = 1 : Setting_Info_Table(SETTINGS_ETHERNET_SUBNET_MASK, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_ETHERNET_DEFAULT_GATEWAY, 0) = 1 : Setting_Info_Table(SETTINGS_ETHERNET_DEFAULT_GATEWAY, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_ETHERNET_PRIMARY_DNS, 0) = 1 : Setting_Info_Table(SETTINGS_ETHERNET_PRIMARY_DNS, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_ETHERNET_SECONDARY_DNS, 0) = 1 : Setting_Info_Table(SETTINGS_ETHERNET_SECONDARY_DNS, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_ETHERNET_DHCP_ENABLED, 0) = 1 : Setting_Info_Table(SETTINGS_ETHERNET_DHCP_ENABLED, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_NETWORK_CP_TCP_ENABLED, 0) = 1 : Setting_Info_Table(SETTINGS_NETWORK_CP_TCP_ENABLED, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_NETWORK_CP_TCP_PORT, 0) = 2 : Setting_Info_Table(SETTINGS_NETWORK_CP_TCP_PORT, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_LOW_STATE_DESCRIPTION_VOICE, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_LOW_STATE_DESCRIPTION_VOICE, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_HIGH_STATE_DESCRIPTION_VOICE, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_HIGH_STATE_DESCRIPTION_VOICE, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_UNITS_DESCRIPTION_VOICE, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_UNITS_DESCRIPTION_VOICE, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_CH_NAME_VOICE, 0) = 1 : Setting_Info_Table(SETTINGS_CH_NAME_VOICE, 1) = Setting_Data_Type_Ascii_String
-        Setting_Info_Table(SETTINGS_MISC_SYSTEM_NAME_VOICE, 0) = 2 : Setting_Info_Table(SETTINGS_MISC_SYSTEM_NAME_VOICE, 1) = Setting_Data_Type_Unicode_String
-        Setting_Info_Table(SETTINGS_RP_GROUP_NAME, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_NAME, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_TYPE, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_TYPE, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_PERIOD, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_PERIOD, 1) = Setting_Data_Type_Time
-        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_PERIOD_PREDEFINED_START, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_PERIOD_PREDEFINED_START, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_AUTOMATIC_VALUE_RANGE_FLAG, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_AUTOMATIC_VALUE_RANGE_FLAG, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MANUAL_VALUE_RANGE_MIN, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MANUAL_VALUE_RANGE_MIN, 1) = Setting_Data_Type_Real
-        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MANUAL_VALUE_RANGE_MAX, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MANUAL_VALUE_RANGE_MAX, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MANUAL_FRACTIONAL_PART_PRECISION, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MANUAL_FRACTIONAL_PART_PRECISION, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MM_PER_HOUR, 0) = 3 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MM_PER_HOUR, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_RP_GROUP_CHANNEL_IS_MEMBER_FLAG, 0) = 1 : Setting_Info_Table(SETTINGS_RP_GROUP_CHANNEL_IS_MEMBER_FLAG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MISC_SYSTEM_LANGUAGE, 0) = 2 : Setting_Info_Table(SETTINGS_MISC_SYSTEM_LANGUAGE, 1) = Setting_Data_Type_Signed_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_FLAG, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_FLAG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_ADDRESS, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_ADDRESS, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_REGISTER_MASK, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_REGISTER_MASK, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_REGISTER_VALUE, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_REGISTER_VALUE, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_COMMAND, 0) = 1 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_COMMAND, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_DTMF_RX_SENSITIVITY, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_DTMF_RX_SENSITIVITY, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_TONE_RX_SENSITIVITY, 0) = 2 : Setting_Info_Table(SETTINGS_VOICE_CALL_TONE_RX_SENSITIVITY, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_RELAY_FUNCTION, 0) = 3 : Setting_Info_Table(SETTINGS_RELAY_FUNCTION, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_CHANNEL_TRIGGER, 0) = 2 : Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_CHANNEL_TRIGGER, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_SYSTEM_TRIGGER, 0) = 2 : Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_SYSTEM_TRIGGER, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_WORKING_MODE, 0) = 2 : Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_WORKING_MODE, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_MODE_TIMEOUT_SECONDS, 0) = 1 : Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_MODE_TIMEOUT_SECONDS, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_BUZZER_FUNCTION, 0) = 2 : Setting_Info_Table(SETTINGS_BUZZER_FUNCTION, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_BUZZER_CHANNEL_TRIGGER, 0) = 1 : Setting_Info_Table(SETTINGS_BUZZER_CHANNEL_TRIGGER, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_BUZZER_SYSTEM_TRIGGER, 0) = 1 : Setting_Info_Table(SETTINGS_BUZZER_SYSTEM_TRIGGER, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_BUZZER_WORKING_MODE, 0) = 1 : Setting_Info_Table(SETTINGS_BUZZER_WORKING_MODE, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_BUZZER_MODE_TIMEOUT_SECONDS, 0) = 1 : Setting_Info_Table(SETTINGS_BUZZER_MODE_TIMEOUT_SECONDS, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_TODAY_FLG, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_TODAY_FLG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_DURATION_SECONDS_FLG, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_DURATION_SECONDS_FLG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_VALUE_FLG, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_VALUE_FLG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_LIMIT_FLG, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_LIMIT_FLG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_DURATION_FLG, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_DURATION_FLG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_VALUE_FLG, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_VALUE_FLG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_LIMIT_FLG, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_LIMIT_FLG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_DURATION_FLG, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_DURATION_FLG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_DIGITAL_ALARM_DURATION_FLG, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_DIGITAL_ALARM_DURATION_FLG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_DIGITAL_NORMAL_DURATION_FLG, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_DIGITAL_NORMAL_DURATION_FLG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_REALTIME_ANALOG_ALARM_LIMIT_FLG, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_REALTIME_ANALOG_ALARM_LIMIT_FLG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_REALTIME_ANALOG_ALARM_DURATION_FLG, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_REALTIME_ANALOG_ALARM_DURATION_FLG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_REALTIME_DIGITAL_ALARM_DURATION_FLG, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_REALTIME_DIGITAL_ALARM_DURATION_FLG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_VOICE_CALL_CHANNEL_NUMBER_FLG, 0) = 2 : Setting_Info_Table(SETTINGS_VOICE_CALL_CHANNEL_NUMBER_FLG, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_CMD_COIL_QUANTITY, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_CMD_COIL_QUANTITY, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_CMD_COIL_QUANTITY, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_CMD_COIL_QUANTITY, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_REGISTER_MASK, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_REGISTER_MASK, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_REGISTER_VALUE, 0) = 3 : Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_REGISTER_VALUE, 1) = Setting_Data_Type_Unsigned_Integer
-        Setting_Info_Table(SETTINGS_EVENT_GENERATION_SCHEDULE_MODE, 0) = 2 : Setting_Info_Table(SETTINGS_EVENT_GENERATION_SCHEDULE_MODE, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_RTC_FOLLOW_DAYLIGHT_SAVING_CHANGES - 1, 0) = 1 : Setting_Info_Table(SETTINGS_RTC_FOLLOW_DAYLIGHT_SAVING_CHANGES - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_AI_SENSOR_TYPE - 1, 0) = 3 : Setting_Info_Table(SETTINGS_AI_SENSOR_TYPE - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_AI_SENSOR_TYPE_TEMPERATURE_UNITS - 1, 0) = 3 : Setting_Info_Table(SETTINGS_AI_SENSOR_TYPE_TEMPERATURE_UNITS - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_AI_VALUE_AT_LOWER_INPUT - 1, 0) = 3 : Setting_Info_Table(SETTINGS_AI_VALUE_AT_LOWER_INPUT - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_AI_VALUE_AT_HIGHER_INPUT - 1, 0) = 3 : Setting_Info_Table(SETTINGS_AI_VALUE_AT_HIGHER_INPUT - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_AI_CALIBRATION_POINTS_CONFIG - 1, 0) = 3 : Setting_Info_Table(SETTINGS_AI_CALIBRATION_POINTS_CONFIG - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_AI_AI_CALIBRATION_POINT_SYS_VAL - 1, 0) = 4 : Setting_Info_Table(SETTINGS_AI_AI_CALIBRATION_POINT_SYS_VAL - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_AI_CALIBRATION_POINT_CORRECTED_VAL - 1, 0) = 4 : Setting_Info_Table(SETTINGS_AI_CALIBRATION_POINT_CORRECTED_VAL - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_DI_WORKING_MODE_CONFIG - 1, 0) = 3 : Setting_Info_Table(SETTINGS_DI_WORKING_MODE_CONFIG - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_DI_MODE_STATE_INVERT_INPUT_STATE - 1, 0) = 3 : Setting_Info_Table(SETTINGS_DI_MODE_STATE_INVERT_INPUT_STATE - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_DI_MODE_COUNTER_PULSE_EDGE - 1, 0) = 3 : Setting_Info_Table(SETTINGS_DI_MODE_COUNTER_PULSE_EDGE - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_DI_MODE_COUNTER_PULSES_PER_VALUE_STEP - 1, 0) = 3 : Setting_Info_Table(SETTINGS_DI_MODE_COUNTER_PULSES_PER_VALUE_STEP - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_DI_MODE_COUNTER_VALUE_STEP - 1, 0) = 3 : Setting_Info_Table(SETTINGS_DI_MODE_COUNTER_VALUE_STEP - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_DI_MODE_FREQUENCY_RAMPS_CONFIG - 1, 0) = 3 : Setting_Info_Table(SETTINGS_DI_MODE_FREQUENCY_RAMPS_CONFIG - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_DI_MODE_FREQUENCY_POINT_HZ - 1, 0) = 4 : Setting_Info_Table(SETTINGS_DI_MODE_FREQUENCY_POINT_HZ - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_DI_MODE_FREQUENCY_POINT_VALUE - 1, 0) = 4 : Setting_Info_Table(SETTINGS_DI_MODE_FREQUENCY_POINT_VALUE - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_CH_ENABLED - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_ENABLED - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_VALUE_SOURCE_CONFIG - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_VALUE_SOURCE_CONFIG - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_VALUE_SOURCE_SINGLE_INPUT_BOARD - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_VALUE_SOURCE_SINGLE_INPUT_BOARD - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_VALUE_SOURCE_SINGLE_INPUT_NUMBER - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_VALUE_SOURCE_SINGLE_INPUT_NUMBER - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_RECORDING_MODE_CONFIG - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_RECORDING_MODE_CONFIG - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_ALARM_STATE_CONFIG - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_ALARM_STATE_CONFIG - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_ALARM_STATE_DELAY - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_ALARM_STATE_DELAY - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_GENERATE_EVENT_ON_ALARM_STATE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_GENERATE_EVENT_ON_ALARM_STATE - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_GENERATE_EVENT_ON_NORMAL_STATE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_GENERATE_EVENT_ON_NORMAL_STATE - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_LOW_STATE_DESCRIPTION - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_LOW_STATE_DESCRIPTION - 1, 1) = Setting_Data_Type_Unicode_String
+        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_HIGH_STATE_DESCRIPTION - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_HIGH_STATE_DESCRIPTION - 1, 1) = Setting_Data_Type_Unicode_String
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_UNITS_DESCRIPTION - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_UNITS_DESCRIPTION - 1, 1) = Setting_Data_Type_Unicode_String
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_MODE_CONFIG - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_MODE_CONFIG - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_PERIOD - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_PERIOD - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_VALUE_CHANGE_STEP - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_VALUE_CHANGE_STEP - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_FRACTIONAL_PART_PRECISION - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_FRACTIONAL_PART_PRECISION - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_USE_MAX_ALARM - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_USE_MAX_ALARM - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_USE_MIN_ALARM - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_USE_MIN_ALARM - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_VALUE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_VALUE - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_VALUE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_VALUE - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_HYSTERISIS - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_HYSTERISIS - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_HYSTERISIS - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_HYSTERISIS - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_DELAY - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_DELAY - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_DELAY - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_DELAY - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_MAX_ALARM_STATE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_MAX_ALARM_STATE - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_MIN_ALARM_STATE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_MIN_ALARM_STATE - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_NORMAL_STATE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_NORMAL_STATE - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_LIMITS_USE_MAX - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_LIMITS_USE_MAX - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_LIMITS_USE_MIN - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_LIMITS_USE_MIN - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_MAX_LIMIT_VALUE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_MAX_LIMIT_VALUE - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_MIN_LIMIT_VALUE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_RECORDING_MIN_LIMIT_VALUE - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_CH_NAME - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_NAME - 1, 1) = Setting_Data_Type_Unicode_String
+        Setting_Info_Table(SETTINGS_RECORDING_SCHEDULE - 1, 0) = 5 : Setting_Info_Table(SETTINGS_RECORDING_SCHEDULE - 1, 1) = Setting_Data_Type_Time
+        Setting_Info_Table(SETTINGS_EVENT_GENERATION_SCHEDULE - 1, 0) = 5 : Setting_Info_Table(SETTINGS_EVENT_GENERATION_SCHEDULE - 1, 1) = Setting_Data_Type_Time
+        Setting_Info_Table(SETTINGS_CP_USER_PASSWORD - 1, 0) = 1 : Setting_Info_Table(SETTINGS_CP_USER_PASSWORD - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_CP_ADMIN_PASSWORD - 1, 0) = 1 : Setting_Info_Table(SETTINGS_CP_ADMIN_PASSWORD - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_CONTACT_TEL_NUMBER - 1, 0) = 3 : Setting_Info_Table(SETTINGS_CONTACT_TEL_NUMBER - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_CONTACT_EMAIL_ADDRESS - 1, 0) = 3 : Setting_Info_Table(SETTINGS_CONTACT_EMAIL_ADDRESS - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_CH_ALARM_VOICE_CALL - 1, 0) = 4 : Setting_Info_Table(SETTINGS_CH_ALARM_VOICE_CALL - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_ALARM_SMS - 1, 0) = 4 : Setting_Info_Table(SETTINGS_CH_ALARM_SMS - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_ALARM_EMAIL - 1, 0) = 4 : Setting_Info_Table(SETTINGS_CH_ALARM_EMAIL - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_RINGS_TO_ANSWER - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_RINGS_TO_ANSWER - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_UNITS - 1, 0) = 1 : Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_UNITS - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINTS_CONFIG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINTS_CONFIG - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINT_SYS_VAL - 1, 0) = 2 : Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINT_SYS_VAL - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINT_CORRECTED_VAL - 1, 0) = 2 : Setting_Info_Table(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINT_CORRECTED_VAL - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_CH_NORMAL_STATE_DELAY - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_NORMAL_STATE_DELAY - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_SYSTEM_EVENTS_MEMORY_USAGE - 1, 0) = 1 : Setting_Info_Table(SETTINGS_SYSTEM_EVENTS_MEMORY_USAGE - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_CHANNEL_MEMORY_USAGE - 1, 0) = 3 : Setting_Info_Table(SETTINGS_CHANNEL_MEMORY_USAGE - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_SYSTEM_ALARM_VOICE_CALL - 1, 0) = 3 : Setting_Info_Table(SETTINGS_SYSTEM_ALARM_VOICE_CALL - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_SYSTEM_ALARM_SMS - 1, 0) = 3 : Setting_Info_Table(SETTINGS_SYSTEM_ALARM_SMS - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_SYSTEM_ALARM_EMAIL - 1, 0) = 3 : Setting_Info_Table(SETTINGS_SYSTEM_ALARM_EMAIL - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_MODULE_INSTALLED - 1, 0) = 1 : Setting_Info_Table(SETTINGS_MODULE_INSTALLED - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_CONTACT_UN - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CONTACT_UN - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_CONTACT_PW - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CONTACT_PW - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_CONTACT_VOICE_CALL_UN - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CONTACT_VOICE_CALL_UN - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_CONTACT_VOICE_CALL_PW - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CONTACT_VOICE_CALL_PW - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_CONTACT_FLG_VOICE_CALL_CANCEL_OTHER_RECIPIENTS - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CONTACT_FLG_VOICE_CALL_CANCEL_OTHER_RECIPIENTS - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_LOW_STATE_DESCRIPTION_VOICE_FILENAME - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_LOW_STATE_DESCRIPTION_VOICE_FILENAME - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_HIGH_STATE_DESCRIPTION_VOICE_FILENAME - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_HIGH_STATE_DESCRIPTION_VOICE_FILENAME - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_UNITS_DESCRIPTION_VOICE_FILENAME - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_UNITS_DESCRIPTION_VOICE_FILENAME - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_MISC_SYSTEM_NAME - 1, 0) = 1 : Setting_Info_Table(SETTINGS_MISC_SYSTEM_NAME - 1, 1) = Setting_Data_Type_Unicode_String
+        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_NORMAL_STATE_DELAY - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_NORMAL_STATE_DELAY - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_NORMAL_STATE_DELAY - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_NORMAL_STATE_DELAY - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_ENABLED - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_ENABLED - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_COM_MODE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_COM_MODE - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_MODE_SERIAL_SLAVE_ADDRESS - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_MODE_SERIAL_SLAVE_ADDRESS - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_REGISTER_START_ADDRESS - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_REGISTER_START_ADDRESS - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_REGISTER_DATA_TYPE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_REGISTER_DATA_TYPE - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_REGISTER_BYTE_ORDER - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_REGISTER_BYTE_ORDER - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_REGISTER_WORD_ORDER - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_REGISTER_WORD_ORDER - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINTS_CONFIG - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINTS_CONFIG - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINT_SYS_VAL - 1, 0) = 3 : Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINT_SYS_VAL - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINT_CORRECTED_VAL - 1, 0) = 3 : Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINT_CORRECTED_VAL - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_SP_SP_MODE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_SP_SP_MODE - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_SP_SP_BPS - 1, 0) = 2 : Setting_Info_Table(SETTINGS_SP_SP_BPS - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_SP_SP_PARITY - 1, 0) = 2 : Setting_Info_Table(SETTINGS_SP_SP_PARITY - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_SP_SP_FLOW_CONTROL - 1, 0) = 2 : Setting_Info_Table(SETTINGS_SP_SP_FLOW_CONTROL - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_CH_VALUE_SOURCE_MODBRI_NUMBER - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_VALUE_SOURCE_MODBRI_NUMBER - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_TYPE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_TYPE - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_MODBM_SCAN_INTERVAL - 1, 0) = 1 : Setting_Info_Table(SETTINGS_MODBM_SCAN_INTERVAL - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBM_SERIAL_ATTEMPTS - 1, 0) = 1 : Setting_Info_Table(SETTINGS_MODBM_SERIAL_ATTEMPTS - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBM_SERIAL_MAX_RESPONSE_TIME - 1, 0) = 1 : Setting_Info_Table(SETTINGS_MODBM_SERIAL_MAX_RESPONSE_TIME - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBM_SERIAL_DELAY_BETWEEN_COMMANDS - 1, 0) = 1 : Setting_Info_Table(SETTINGS_MODBM_SERIAL_DELAY_BETWEEN_COMMANDS - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_ERROR_VALUE - 1, 0) = 1 : Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_ERROR_VALUE - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_SP_SP_STOP_BITS - 1, 0) = 2 : Setting_Info_Table(SETTINGS_SP_SP_STOP_BITS - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_COMMAND - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRAI_COMMAND - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_COMMAND - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_COMMAND - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_ERROR_STATE - 1, 0) = 1 : Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_ERROR_STATE - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_INVERT_INPUT_STATE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_INVERT_INPUT_STATE - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_NETWORK_LOCAL_HOST_NAME - 1, 0) = 1 : Setting_Info_Table(SETTINGS_NETWORK_LOCAL_HOST_NAME - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_ETHERNET_LOCAL_IP - 1, 0) = 1 : Setting_Info_Table(SETTINGS_ETHERNET_LOCAL_IP - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_ETHERNET_SUBNET_MASK - 1, 0) = 1 : Setting_Info_Table(SETTINGS_ETHERNET_SUBNET_MASK - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_ETHERNET_DEFAULT_GATEWAY - 1, 0) = 1 : Setting_Info_Table(SETTINGS_ETHERNET_DEFAULT_GATEWAY - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_ETHERNET_PRIMARY_DNS - 1, 0) = 1 : Setting_Info_Table(SETTINGS_ETHERNET_PRIMARY_DNS - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_ETHERNET_SECONDARY_DNS - 1, 0) = 1 : Setting_Info_Table(SETTINGS_ETHERNET_SECONDARY_DNS - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_ETHERNET_DHCP_ENABLED - 1, 0) = 1 : Setting_Info_Table(SETTINGS_ETHERNET_DHCP_ENABLED - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_NETWORK_CP_TCP_ENABLED - 1, 0) = 1 : Setting_Info_Table(SETTINGS_NETWORK_CP_TCP_ENABLED - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_NETWORK_CP_TCP_PORT - 1, 0) = 1 : Setting_Info_Table(SETTINGS_NETWORK_CP_TCP_PORT - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_LOW_STATE_DESCRIPTION_VOICE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_LOW_STATE_DESCRIPTION_VOICE - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_HIGH_STATE_DESCRIPTION_VOICE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_DIGITAL_HIGH_STATE_DESCRIPTION_VOICE - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_UNITS_DESCRIPTION_VOICE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_MODE_ANALOG_UNITS_DESCRIPTION_VOICE - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_CH_NAME_VOICE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CH_NAME_VOICE - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_MISC_SYSTEM_NAME_VOICE - 1, 0) = 1 : Setting_Info_Table(SETTINGS_MISC_SYSTEM_NAME_VOICE - 1, 1) = Setting_Data_Type_Ascii_String
+        Setting_Info_Table(SETTINGS_RP_GROUP_NAME - 1, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_NAME - 1, 1) = Setting_Data_Type_Unicode_String
+        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_TYPE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_TYPE - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_PERIOD - 1, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_PERIOD - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_PERIOD_PREDEFINED_START - 1, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_PERIOD_PREDEFINED_START - 1, 1) = Setting_Data_Type_Time
+        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_AUTOMATIC_VALUE_RANGE_FLAG - 1, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_AUTOMATIC_VALUE_RANGE_FLAG - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MANUAL_VALUE_RANGE_MIN - 1, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MANUAL_VALUE_RANGE_MIN - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MANUAL_VALUE_RANGE_MAX - 1, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MANUAL_VALUE_RANGE_MAX - 1, 1) = Setting_Data_Type_Real
+        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MANUAL_FRACTIONAL_PART_PRECISION - 1, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MANUAL_FRACTIONAL_PART_PRECISION - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MM_PER_HOUR - 1, 0) = 2 : Setting_Info_Table(SETTINGS_RP_GROUP_PRINTOUT_GRAPH_MM_PER_HOUR - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_RP_GROUP_CHANNEL_IS_MEMBER_FLAG - 1, 0) = 3 : Setting_Info_Table(SETTINGS_RP_GROUP_CHANNEL_IS_MEMBER_FLAG - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_MISC_SYSTEM_LANGUAGE - 1, 0) = 1 : Setting_Info_Table(SETTINGS_MISC_SYSTEM_LANGUAGE - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_FLAG - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_FLAG - 1, 1) = Setting_Data_Type_Signed_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_ADDRESS - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_ADDRESS - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_REGISTER_MASK - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_REGISTER_MASK - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_REGISTER_VALUE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_REGISTER_VALUE - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_COMMAND - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_COMMAND - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_DTMF_RX_SENSITIVITY - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_DTMF_RX_SENSITIVITY - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_TONE_RX_SENSITIVITY - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_TONE_RX_SENSITIVITY - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_RELAY_FUNCTION - 1, 0) = 2 : Setting_Info_Table(SETTINGS_RELAY_FUNCTION - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_CHANNEL_TRIGGER - 1, 0) = 3 : Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_CHANNEL_TRIGGER - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_SYSTEM_TRIGGER - 1, 0) = 2 : Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_SYSTEM_TRIGGER - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_WORKING_MODE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_WORKING_MODE - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_MODE_TIMEOUT_SECONDS - 1, 0) = 2 : Setting_Info_Table(SETTINGS_RELAY_FUNCTION_ALARM_MODE_TIMEOUT_SECONDS - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_BUZZER_FUNCTION - 1, 0) = 1 : Setting_Info_Table(SETTINGS_BUZZER_FUNCTION - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_BUZZER_CHANNEL_TRIGGER - 1, 0) = 2 : Setting_Info_Table(SETTINGS_BUZZER_CHANNEL_TRIGGER - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_BUZZER_SYSTEM_TRIGGER - 1, 0) = 1 : Setting_Info_Table(SETTINGS_BUZZER_SYSTEM_TRIGGER - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_BUZZER_WORKING_MODE - 1, 0) = 1 : Setting_Info_Table(SETTINGS_BUZZER_WORKING_MODE - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_BUZZER_MODE_TIMEOUT_SECONDS - 1, 0) = 1 : Setting_Info_Table(SETTINGS_BUZZER_MODE_TIMEOUT_SECONDS - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_TODAY_FLG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_TODAY_FLG - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_DURATION_SECONDS_FLG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_DURATION_SECONDS_FLG - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_VALUE_FLG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_VALUE_FLG - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_LIMIT_FLG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_LIMIT_FLG - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_DURATION_FLG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_DURATION_FLG - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_VALUE_FLG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_VALUE_FLG - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_LIMIT_FLG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_LIMIT_FLG - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_DURATION_FLG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_DURATION_FLG - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_DIGITAL_ALARM_DURATION_FLG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_DIGITAL_ALARM_DURATION_FLG - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_DIGITAL_NORMAL_DURATION_FLG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_EVENT_DIGITAL_NORMAL_DURATION_FLG - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_REALTIME_ANALOG_ALARM_LIMIT_FLG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_REALTIME_ANALOG_ALARM_LIMIT_FLG - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_REALTIME_ANALOG_ALARM_DURATION_FLG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_REALTIME_ANALOG_ALARM_DURATION_FLG - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_REALTIME_DIGITAL_ALARM_DURATION_FLG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_REALTIME_DIGITAL_ALARM_DURATION_FLG - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_VOICE_CALL_CHANNEL_NUMBER_FLG - 1, 0) = 1 : Setting_Info_Table(SETTINGS_VOICE_CALL_CHANNEL_NUMBER_FLG - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_CMD_COIL_QUANTITY - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_CMD_COIL_QUANTITY - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_CMD_COIL_QUANTITY - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_CMD_COIL_QUANTITY - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_REGISTER_MASK - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_REGISTER_MASK - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_REGISTER_VALUE - 1, 0) = 2 : Setting_Info_Table(SETTINGS_MODBRI_MODBRDI_REGISTER_VALUE - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_EVENT_GENERATION_SCHEDULE_MODE - 1, 0) = 3 : Setting_Info_Table(SETTINGS_EVENT_GENERATION_SCHEDULE_MODE - 1, 1) = Setting_Data_Type_Unsigned_Integer
+        Setting_Info_Table(SETTINGS_CONTACT_VOICE_CALL_RETRIES - 1, 0) = 2 : Setting_Info_Table(SETTINGS_CONTACT_VOICE_CALL_RETRIES - 1, 1) = Setting_Data_Type_Unsigned_Integer
 
         'Create publics variables
         dbSQLCEWRAPPER = New SqlCEWrapper
