@@ -1509,10 +1509,7 @@ Module Publics
 
     ''' <summary>
     ''' Parameters is a comma list whose first field is the fault code, "0" to "28". Texts come from
-    ''' the Messages table. The SETTINGS_ constants are used here only for their numeric values as
-    ''' message numbers, so code "0" shows message 37
-    ''' (SETTINGS_CH_MODE_ANALOG_MAX_ALARM_HYSTERISIS). Renumbering those constants changes the
-    ''' texts shown. An unknown code leaves ResultStr unchanged.
+    ''' the Messages table, so code "0" shows message 37. An unknown code leaves ResultStr unchanged.
     ''' </summary>
     Public Sub Convert_System_Fault_to_Description(ByVal Parameters As String, ByRef ResultStr As String, ByVal DataLoggerInfoTable_id As Integer)
         '
@@ -1529,90 +1526,90 @@ Module Publics
         strArr = Split(Parameters, ",")
         Select Case strArr(0)
             Case "0"
-                ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_HYSTERISIS)
+                ResultStr = Multilang_Message(37)
             Case "1"
-                ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_HYSTERISIS)
+                ResultStr = Multilang_Message(38)
             Case "2"
-                ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_DELAY)
+                ResultStr = Multilang_Message(39)
             Case "3"
-                ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_DELAY)
+                ResultStr = Multilang_Message(40)
             Case "4"
-                ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_MAX_ALARM_STATE)
+                ResultStr = Multilang_Message(41)
             Case "5"
-                ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_MIN_ALARM_STATE)
+                ResultStr = Multilang_Message(42)
             Case "6"
-                ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_NORMAL_STATE)
+                ResultStr = Multilang_Message(43)
             Case "7"
-                ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_RECORDING_LIMITS_USE_MAX)
+                ResultStr = Multilang_Message(44)
             Case "8"
-                ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_RECORDING_LIMITS_USE_MIN)
+                ResultStr = Multilang_Message(45)
             Case "9"
-                ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_RECORDING_MAX_LIMIT_VALUE)
+                ResultStr = Multilang_Message(46)
             Case "10"
-                ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_RECORDING_MIN_LIMIT_VALUE)
+                ResultStr = Multilang_Message(47)
             Case "11"
-                ResultStr = Multilang_Message(SETTINGS_CH_NAME)
+                ResultStr = Multilang_Message(48)
             Case "12"
-                ResultStr = Multilang_Message(SETTINGS_RECORDING_SCHEDULE)
+                ResultStr = Multilang_Message(49)
             Case "13"
-                ResultStr = Multilang_Message(SETTINGS_EVENT_GENERATION_SCHEDULE)
+                ResultStr = Multilang_Message(50)
             Case "14"
-                ResultStr = Multilang_Message(SETTINGS_CP_USER_PASSWORD)
+                ResultStr = Multilang_Message(51)
             Case "15"
-                ResultStr = Multilang_Message(SETTINGS_CP_ADMIN_PASSWORD)
+                ResultStr = Multilang_Message(52)
             Case "16"
-                ResultStr = Multilang_Message(SETTINGS_CONTACT_TEL_NUMBER)
+                ResultStr = Multilang_Message(53)
             Case "17"
-                ResultStr = Multilang_Message(SETTINGS_CONTACT_EMAIL_ADDRESS)
+                ResultStr = Multilang_Message(54)
             Case "18"
                 ReDim strArr2(0)
                 strArr2(0) = strArr(1)
-                ResultStr = Multilang_Message(SETTINGS_CH_ALARM_VOICE_CALL, strArr2)
+                ResultStr = Multilang_Message(55, strArr2)
             Case "19"
                 ' Codes 19 to 22 read two more fields. Field 1 equal to "0" picks message 57; any
                 ' other value picks message 58 followed by that value. Field 2 is then appended
                 ' after AIN or DIN.
-                ResultStr = Multilang_Message(SETTINGS_CH_ALARM_SMS) & " "
+                ResultStr = Multilang_Message(56) & " "
                 If strArr(1) = "0" Then
-                    ResultStr = ResultStr & Multilang_Message(SETTINGS_CH_ALARM_EMAIL) & " /"
+                    ResultStr = ResultStr & Multilang_Message(57) & " /"
                 Else
-                    ResultStr = ResultStr & Multilang_Message(SETTINGS_VOICE_CALL_RINGS_TO_ANSWER) & " " & strArr(1) & " /"
+                    ResultStr = ResultStr & Multilang_Message(58) & " " & strArr(1) & " /"
                 End If
                 ResultStr = ResultStr & " AIN" & strArr(2)
             Case "20"
-                ResultStr = Multilang_Message(SETTINGS_TEMPERATURE_SENSOR_UNITS) & " "
+                ResultStr = Multilang_Message(59) & " "
                 If strArr(1) = "0" Then
-                    ResultStr = ResultStr & Multilang_Message(SETTINGS_CH_ALARM_EMAIL) & " /"
+                    ResultStr = ResultStr & Multilang_Message(57) & " /"
                 Else
-                    ResultStr = ResultStr & Multilang_Message(SETTINGS_VOICE_CALL_RINGS_TO_ANSWER) & " " & strArr(1) & " /"
+                    ResultStr = ResultStr & Multilang_Message(58) & " " & strArr(1) & " /"
                 End If
                 ResultStr = ResultStr & " DIN" & strArr(2)
             Case "21"
-                ResultStr = Multilang_Message(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINTS_CONFIG) & " "
+                ResultStr = Multilang_Message(60) & " "
                 If strArr(1) = "0" Then
-                    ResultStr = ResultStr & Multilang_Message(SETTINGS_CH_ALARM_EMAIL) & " /"
+                    ResultStr = ResultStr & Multilang_Message(57) & " /"
                 Else
-                    ResultStr = ResultStr & Multilang_Message(SETTINGS_VOICE_CALL_RINGS_TO_ANSWER) & " " & strArr(1) & " /"
+                    ResultStr = ResultStr & Multilang_Message(58) & " " & strArr(1) & " /"
                 End If
                 ResultStr = ResultStr & " AIN" & strArr(2)
             Case "22"
-                ResultStr = Multilang_Message(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINT_SYS_VAL) & " "
+                ResultStr = Multilang_Message(61) & " "
                 If strArr(1) = "0" Then
-                    ResultStr = ResultStr & Multilang_Message(SETTINGS_CH_ALARM_EMAIL) & " /"
+                    ResultStr = ResultStr & Multilang_Message(57) & " /"
                 Else
-                    ResultStr = ResultStr & Multilang_Message(SETTINGS_VOICE_CALL_RINGS_TO_ANSWER) & " " & strArr(1) & " /"
+                    ResultStr = ResultStr & Multilang_Message(58) & " " & strArr(1) & " /"
                 End If
                 ResultStr = ResultStr & " DIN" & strArr(2)
             Case "23"
                 ReDim strArr2(0)
                 strArr2(0) = strArr(1)
-                ResultStr = Multilang_Message(SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINT_CORRECTED_VAL, strArr2)
+                ResultStr = Multilang_Message(62, strArr2)
             Case "24"
                 ReDim strArr2(0)
                 strArr2(0) = strArr(1)
-                ResultStr = Multilang_Message(SETTINGS_CH_NORMAL_STATE_DELAY, strArr2)
+                ResultStr = Multilang_Message(63, strArr2)
             Case "25"
-                ResultStr = Multilang_Message(SETTINGS_SYSTEM_EVENTS_MEMORY_USAGE)
+                ResultStr = Multilang_Message(64)
             Case "26"
                 ReDim strArr2(0)
                 strArr2(0) = strArr(1)
@@ -1670,7 +1667,7 @@ Module Publics
             strArr = Split(Parameters, ",")
             temp_str = strArr(0)
             If temp_str = "1" Then
-                ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_RECORDING_VALUE_CHANGE_STEP)
+                ResultStr = Multilang_Message(31)
             ElseIf temp_str = "2" Then
                 'Build date from its parameters
                 Date.TryParseExact(strArr(3), "yyyy", Nothing, System.Globalization.DateTimeStyles.None, tempDate)
@@ -1696,17 +1693,17 @@ Module Publics
                 If strArr(1) = "0" Then
                     ReDim strArr2(0)
                     strArr2(0) = strArr(2)
-                    ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_USE_MAX_ALARM, strArr2)
+                    ResultStr = Multilang_Message(33, strArr2)
                     If strArr(4) = "1" Then
-                        ResultStr = ResultStr & " " & Multilang_Message(SETTINGS_CH_MODE_ANALOG_USE_MIN_ALARM)
+                        ResultStr = ResultStr & " " & Multilang_Message(34)
                     End If
                 Else
                     ReDim strArr2(1)
                     strArr2(0) = strArr(2)
                     strArr2(1) = strArr(3)
-                    ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_MAX_ALARM_VALUE, strArr2)
+                    ResultStr = Multilang_Message(35, strArr2)
                     If strArr(4) = "1" Then
-                        ResultStr = ResultStr & " " & Multilang_Message(SETTINGS_CH_MODE_ANALOG_USE_MIN_ALARM)
+                        ResultStr = ResultStr & " " & Multilang_Message(34)
                     End If
                 End If
             ElseIf temp_str2 = "2" Then
@@ -1718,7 +1715,7 @@ Module Publics
                 ResultStr = Multilang_Message(236, strArr2)
             End If
         Else
-            ResultStr = Multilang_Message(SETTINGS_CH_MODE_ANALOG_MIN_ALARM_VALUE)
+            ResultStr = Multilang_Message(36)
         End If
 
     End Sub
