@@ -13,16 +13,15 @@ Partial Public Class Form_Settings
         frm_voice_description.Voice_Message_Setting_String = Channels(ComboBox_Channel_Number.SelectedIndex).Digital_mode_settings.Low_state_voice
 
         frm_voice_description.Text = Multilang_Message(213)
-        Dim ctl_type_name As String = ""
         ' The caption shows the 1-based channel number. For example, index 2 gives message 71
         ' followed by "3", and with a channel name it continues with "    /    ", message 72, ": "
         ' and the name.
-        ctl_type_name = Multilang_Message(71) & " " & (ComboBox_Channel_Number.SelectedIndex + 1)
+        Dim group_text As String = Multilang_Message(71) & " " & (ComboBox_Channel_Number.SelectedIndex + 1)
         If TextBox_CH_Name.Text <> "" Then
-            ctl_type_name = ctl_type_name + "    /    " + Multilang_Message(72) + ": " + TextBox_CH_Name.Text
+            group_text = group_text + "    /    " + Multilang_Message(72) + ": " + TextBox_CH_Name.Text
         End If
 
-        frm_voice_description.GroupBox5.Text = ctl_type_name
+        frm_voice_description.GroupBox5.Text = group_text
 
         ' frm_voice_description is one shared dialog, so type, language, setting string, title and
         ' group caption are all set before every ShowDialog. Otherwise values left by another
@@ -46,13 +45,12 @@ Partial Public Class Form_Settings
         frm_voice_description.Voice_Message_Setting_String = Channels(ComboBox_Channel_Number.SelectedIndex).Digital_mode_settings.High_state_voice
 
         frm_voice_description.Text = Multilang_Message(214)
-        Dim ctl_type_name As String = ""
-        ctl_type_name = Multilang_Message(71) & " " & (ComboBox_Channel_Number.SelectedIndex + 1)
+        Dim group_text As String = Multilang_Message(71) & " " & (ComboBox_Channel_Number.SelectedIndex + 1)
         If TextBox_CH_Name.Text <> "" Then
-            ctl_type_name = ctl_type_name + "    /    " + Multilang_Message(72) + ": " + TextBox_CH_Name.Text
+            group_text = group_text + "    /    " + Multilang_Message(72) + ": " + TextBox_CH_Name.Text
         End If
 
-        frm_voice_description.GroupBox5.Text = ctl_type_name
+        frm_voice_description.GroupBox5.Text = group_text
 
         Dim user_selection As DialogResult = frm_voice_description.ShowDialog
         If user_selection = Windows.Forms.DialogResult.OK Then
@@ -513,9 +511,9 @@ Partial Public Class Form_Settings
         Private myDisplay_string As String
         Private mySetting_value As String
 
-        Public Sub New(ByVal strDisplayString As String, ByVal intSettingValue As String)
+        Public Sub New(ByVal strDisplayString As String, ByVal strSettingValue As String)
             myDisplay_string = strDisplayString
-            mySetting_value = intSettingValue
+            mySetting_value = strSettingValue
         End Sub
 
         Public ReadOnly Property DisplayString() As String
