@@ -396,7 +396,6 @@ Partial Public Class Form_Settings
 
 
     Private Sub Button_Ch_Voice_Call_Label_Click(sender As System.Object, e As System.EventArgs) Handles Button_Ch_Voice_Call_Label.Click
-        Dim Result As System.Windows.Forms.DialogResult
         Dim translation() As String
 
         ' The same type 0 and language 1 are passed to Convert_VoiceMsg_Setting_to_String below,
@@ -424,10 +423,8 @@ Partial Public Class Form_Settings
         frm_voice_description.GroupBox5.Text = Group_Text
 
 
-        Result = frm_voice_description.ShowDialog
-
         ' A cancelled dialog keeps both the stored string and the label.
-        If (Result = System.Windows.Forms.DialogResult.OK) Then
+        If (frm_voice_description.ShowDialog = System.Windows.Forms.DialogResult.OK) Then
             Channels(ComboBox_Channel_Number.SelectedIndex).Label_voice = frm_voice_description.Voice_Message_Setting_String
             Label_Ch_Voice_Call_Label.Text = Convert_VoiceMsg_Setting_to_String(0, 1, frm_voice_description.Voice_Message_Setting_String)
         End If
@@ -435,7 +432,6 @@ Partial Public Class Form_Settings
     End Sub
 
     Private Sub Button_Ch_Analog_Voice_Call_Units_Click(sender As System.Object, e As System.EventArgs) Handles Button_Ch_Analog_Voice_Call_Units.Click
-        Dim Result As System.Windows.Forms.DialogResult
         Dim translation() As String
 
         ' Type 1 selects the units message. Keep it equal to the first argument of
@@ -460,9 +456,7 @@ Partial Public Class Form_Settings
         frm_voice_description.GroupBox5.Text = Group_Text
 
 
-        Result = frm_voice_description.ShowDialog
-
-        If (Result = System.Windows.Forms.DialogResult.OK) Then
+        If (frm_voice_description.ShowDialog = System.Windows.Forms.DialogResult.OK) Then
             Channels(ComboBox_Channel_Number.SelectedIndex).Analog_mode_settings.Units_voice = frm_voice_description.Voice_Message_Setting_String
             Label_Ch_Analog_Voice_Call_Units.Text = Convert_VoiceMsg_Setting_to_String(1, 1, frm_voice_description.Voice_Message_Setting_String)
         End If

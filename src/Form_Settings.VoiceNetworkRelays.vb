@@ -26,10 +26,9 @@ Partial Public Class Form_Settings
         ' frm_voice_description is one shared dialog, so type, language, setting string, title and
         ' group caption are all set before every ShowDialog. Otherwise values left by another
         ' button would carry over.
-        Dim user_selection As DialogResult = frm_voice_description.ShowDialog
         ' Only OK stores the edited string. Cancel or closing the dialog leaves the stored voice
         ' setting and the label untouched.
-        If user_selection = Windows.Forms.DialogResult.OK Then
+        If frm_voice_description.ShowDialog = Windows.Forms.DialogResult.OK Then
             Channels(ComboBox_Channel_Number.SelectedIndex).Digital_mode_settings.Low_state_voice = frm_voice_description.Voice_Message_Setting_String
             Label_Ch_Digital_Voice_Call_Low_State.Text = Convert_VoiceMsg_Setting_to_String(2, 1, frm_voice_description.Voice_Message_Setting_String)
         End If
@@ -52,8 +51,7 @@ Partial Public Class Form_Settings
 
         frm_voice_description.GroupBox5.Text = group_text
 
-        Dim user_selection As DialogResult = frm_voice_description.ShowDialog
-        If user_selection = Windows.Forms.DialogResult.OK Then
+        If frm_voice_description.ShowDialog = Windows.Forms.DialogResult.OK Then
             Channels(ComboBox_Channel_Number.SelectedIndex).Digital_mode_settings.High_state_voice = frm_voice_description.Voice_Message_Setting_String
             Label_Ch_Digital_Voice_Call_High_State.Text = Convert_VoiceMsg_Setting_to_String(2, 1, frm_voice_description.Voice_Message_Setting_String)
         End If
@@ -70,8 +68,7 @@ Partial Public Class Form_Settings
         ' The caption is the current system name text, which may be empty.
         frm_voice_description.GroupBox5.Text = TextBox_misc_system_name.Text
 
-        Dim user_selection As DialogResult = frm_voice_description.ShowDialog
-        If user_selection = Windows.Forms.DialogResult.OK Then
+        If frm_voice_description.ShowDialog = Windows.Forms.DialogResult.OK Then
             MISC_System_Name_voice = frm_voice_description.Voice_Message_Setting_String
             Label_System_Voice_Call_Label.Text = Convert_VoiceMsg_Setting_to_String(0, 1, frm_voice_description.Voice_Message_Setting_String)
         End If
