@@ -201,7 +201,7 @@ Partial Public Class Form_Settings
         Dim index As Integer = ComboBox_Onboard_Analog_Input_Number.SelectedIndex
 
         If Edit_Calibration_Points(Multilang_Message(65) & " " & (index + 1).ToString, Onboard_Analog_Inputs(index).Calibration_points_count, Onboard_Analog_Inputs(index).Calibration_points) Then
-            Label_Cal_Points.Text = Publics.Multilang_Message(66, Nothing) & " " & Onboard_Analog_Inputs(index).Calibration_points_count & "/" & CByte(3)
+            Label_Cal_Points.Text = Publics.Multilang_Message(66, Nothing) & " " & Onboard_Analog_Inputs(index).Calibration_points_count & "/" & Calibration_Points_max_count
         End If
     End Sub
 
@@ -398,9 +398,9 @@ Partial Public Class Form_Settings
     Private Sub Button_Ch_Voice_Call_Label_Click(sender As System.Object, e As System.EventArgs) Handles Button_Ch_Voice_Call_Label.Click
         Dim translation() As String
 
-        ' The same type 0 and language 1 are passed to Convert_VoiceMsg_Setting_to_String below,
+        ' The same type and language 1 are passed to Convert_VoiceMsg_Setting_to_String below,
         ' so change them together.
-        frm_voice_description.Voice_Message_Type = 0
+        frm_voice_description.Voice_Message_Type = VoiceMsgType_VOCABULARY
         frm_voice_description.Voice_Message_Language = 1
         frm_voice_description.Voice_Message_Setting_String = Channels(ComboBox_Channel_Number.SelectedIndex).Label_voice
         frm_voice_description.Text = Multilang_Message(211) 'Channel's phone message
@@ -426,7 +426,7 @@ Partial Public Class Form_Settings
         ' A cancelled dialog keeps both the stored string and the label.
         If (frm_voice_description.ShowDialog = System.Windows.Forms.DialogResult.OK) Then
             Channels(ComboBox_Channel_Number.SelectedIndex).Label_voice = frm_voice_description.Voice_Message_Setting_String
-            Label_Ch_Voice_Call_Label.Text = Convert_VoiceMsg_Setting_to_String(0, 1, frm_voice_description.Voice_Message_Setting_String)
+            Label_Ch_Voice_Call_Label.Text = Convert_VoiceMsg_Setting_to_String(VoiceMsgType_VOCABULARY, 1, frm_voice_description.Voice_Message_Setting_String)
         End If
 
     End Sub
@@ -434,9 +434,8 @@ Partial Public Class Form_Settings
     Private Sub Button_Ch_Analog_Voice_Call_Units_Click(sender As System.Object, e As System.EventArgs) Handles Button_Ch_Analog_Voice_Call_Units.Click
         Dim translation() As String
 
-        ' Type 1 selects the units message. Keep it equal to the first argument of
-        ' Convert_VoiceMsg_Setting_to_String below.
-        frm_voice_description.Voice_Message_Type = 1
+        ' Keep the type equal to the first argument of Convert_VoiceMsg_Setting_to_String below.
+        frm_voice_description.Voice_Message_Type = VoiceMsgType_ANALOG_UNITS_DESCRIPTION
         frm_voice_description.Voice_Message_Language = 1
         frm_voice_description.Voice_Message_Setting_String = Channels(ComboBox_Channel_Number.SelectedIndex).Analog_mode_settings.Units_voice
         frm_voice_description.Text = Multilang_Message(212) 'Channel's phone message
@@ -458,7 +457,7 @@ Partial Public Class Form_Settings
 
         If (frm_voice_description.ShowDialog = System.Windows.Forms.DialogResult.OK) Then
             Channels(ComboBox_Channel_Number.SelectedIndex).Analog_mode_settings.Units_voice = frm_voice_description.Voice_Message_Setting_String
-            Label_Ch_Analog_Voice_Call_Units.Text = Convert_VoiceMsg_Setting_to_String(1, 1, frm_voice_description.Voice_Message_Setting_String)
+            Label_Ch_Analog_Voice_Call_Units.Text = Convert_VoiceMsg_Setting_to_String(VoiceMsgType_ANALOG_UNITS_DESCRIPTION, 1, frm_voice_description.Voice_Message_Setting_String)
         End If
 
     End Sub

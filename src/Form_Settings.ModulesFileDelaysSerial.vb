@@ -11,7 +11,7 @@ Partial Public Class Form_Settings
         Internal_module_installed = CByte(ComboBox_Internal_Modules.SelectedValue)
 
         Select Case ComboBox_Internal_Modules.SelectedValue
-            Case CByte(1)
+            Case PSTN_VM_1
                 Button_Internal_Module_Config.Enabled = True
             Case Else
                 Button_Internal_Module_Config.Enabled = False
@@ -27,14 +27,14 @@ Partial Public Class Form_Settings
         Dim i As Integer
 
         Select Case ComboBox_Internal_Modules.SelectedValue
-            Case CByte(1)
+            Case PSTN_VM_1
 
                 With Form_im_PSTN_VM_1_config
                     .ComboBox_rings_to_answer.Items.Clear()
                     ' Item 0 is a message entry and items 1 to 16 are ring counts, so a list index
                     ' equals the ring count it shows.
                     .ComboBox_rings_to_answer.Items.Add(Publics.Multilang_Message(188))
-                    For i = 1 To 16 Step 1
+                    For i = 1 To ALMSEND_VOICE_MODULE_RINGS_TO_ANSWER_MAX Step 1
                         .ComboBox_rings_to_answer.Items.Add(CStr(i))
                     Next
                     ' Rings_to_answer must stay within 0 to 16; a larger stored value makes this
@@ -224,7 +224,7 @@ Partial Public Class Form_Settings
     Private Sub TextBox_misc_system_name_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox_misc_system_name.TextChanged
         ' Keeps at most the first 32 characters and stores shorter text as it is. The text box
         ' itself may still hold more.
-        MISC_System_Name = Mid(TextBox_misc_system_name.Text, 1, 32)     'NOTE: System name is 32 CHARACTERS!
+        MISC_System_Name = Mid(TextBox_misc_system_name.Text, 1, Max_Unicode_String_Length)     'NOTE: System name is 32 CHARACTERS!
     End Sub
 
     ''' <summary>
@@ -301,7 +301,7 @@ Partial Public Class Form_Settings
 
         ' The update dialog takes its action code, time source and settings array from these
         ' fields, so all of them are set before it is shown.
-        Form_Update_System_Configuration.Frm_Updatesysconfig_Action = 2
+        Form_Update_System_Configuration.Frm_Updatesysconfig_Action = Frm_Updatesysconfig_write
         Form_Update_System_Configuration.ShowDialog()
 
         Form_Update_System_Configuration.Close()

@@ -398,7 +398,7 @@ Partial Public Class Form_Settings
         ' 50,4,1,2,1,0,"…" and 50,4,1,2,1,1,"…".
         For i = 0 To UBound(Channels)
             For j = 0 To 6
-                For k = 0 To 1
+                For k = 0 To Schedule_Periods_Per_Day_max_count - 1
                     If Channels(i).Event_schedule_enabled(j, k) Then
                         For l = 0 To 1
                             ReDim Preserve settings_strarray(index)
@@ -428,7 +428,7 @@ Partial Public Class Form_Settings
         ' array position plus 1, so empty users leave gaps.
         For i = 0 To UBound(System_Users)
             If System_Users(i).ID <> "" Then
-                For j = 0 To 1
+                For j = 0 To User_Tel_Numbers_count - 1
                     If System_Users(i).Tel_number(j) <> "" Then
                         ReDim Preserve settings_strarray(index)
                         settings_strarray(index) = 53 & "," & 10 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Users(i).Tel_number(j) & Chr(34)
@@ -440,7 +440,7 @@ Partial Public Class Form_Settings
 
         For i = 0 To UBound(System_Users)
             If System_Users(i).ID <> "" Then
-                For j = 0 To 1
+                For j = 0 To User_Email_Address_count - 1
                     If System_Users(i).Email_address(j) <> "" Then
                         ReDim Preserve settings_strarray(index)
                         settings_strarray(index) = 54 & "," & 10 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Users(i).Email_address(j) & Chr(34)
@@ -453,7 +453,7 @@ Partial Public Class Form_Settings
 
         For i = 0 To UBound(System_Users)
             If System_Users(i).ID <> "" Then
-                For j = 0 To 1
+                For j = 0 To User_Email_Address_count - 1
                     If System_Users(i).Email_address(j) <> "" Then
                         ReDim Preserve settings_strarray(index)
                         settings_strarray(index) = 54 & "," & 10 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Users(i).Email_address(j) & Chr(34)
@@ -468,9 +468,9 @@ Partial Public Class Form_Settings
         ' entries in each list. The channel number comes last here, after the slot and entry
         ' numbers. Example: Channel_Remote_Alarming(0, 2).SMS_to_tel_number(1) gives
         ' 56,6,3,2,1,"…".
-        For i = 0 To 99
-            For j = 0 To 4
-                For k = 0 To 1
+        For i = 0 To Channels_max_count - 1
+            For j = 0 To System_Users_count - 1
+                For k = 0 To User_Tel_Numbers_count - 1
                     ReDim Preserve settings_strarray(index)
                     settings_strarray(index) = 55 & "," & 6 & "," & j + 1 & "," & k + 1 & "," & i + 1 & "," & Chr(34) & Channel_Remote_Alarming(i, j).Voice_call_to_tel_number(k) & Chr(34)
                     index = index + 1
@@ -478,9 +478,9 @@ Partial Public Class Form_Settings
             Next
         Next
 
-        For i = 0 To 99
-            For j = 0 To 4
-                For k = 0 To 1
+        For i = 0 To Channels_max_count - 1
+            For j = 0 To System_Users_count - 1
+                For k = 0 To User_Tel_Numbers_count - 1
                     ReDim Preserve settings_strarray(index)
                     settings_strarray(index) = 56 & "," & 6 & "," & j + 1 & "," & k + 1 & "," & i + 1 & "," & Chr(34) & Channel_Remote_Alarming(i, j).SMS_to_tel_number(k) & Chr(34)
                     index = index + 1
@@ -488,9 +488,9 @@ Partial Public Class Form_Settings
             Next
         Next
 
-        For i = 0 To 99
-            For j = 0 To 4
-                For k = 0 To 1
+        For i = 0 To Channels_max_count - 1
+            For j = 0 To System_Users_count - 1
+                For k = 0 To User_Email_Address_count - 1
                     ReDim Preserve settings_strarray(index)
                     settings_strarray(index) = 57 & "," & 6 & "," & j + 1 & "," & k + 1 & "," & i + 1 & "," & Chr(34) & Channel_Remote_Alarming(i, j).Email_to_address(k) & Chr(34)
                     index = index + 1
@@ -538,7 +538,7 @@ Partial Public Class Form_Settings
             index = index + 1
         End If
         If include_recording_memory_settings = True Then
-            For i = 0 To 99
+            For i = 0 To Channels_max_count - 1
                 ReDim Preserve settings_strarray(index)
                 ' The fourth field tells the two block counts apart: 0 is record blocks and 1 is
                 ' event blocks. Both arrays must hold 100 entries.
@@ -551,24 +551,24 @@ Partial Public Class Form_Settings
         End If
 
         ' Records 66, 67 and 68 write 5 × 2 lines each, including blank entries.
-        For i = 0 To 4
-            For j = 0 To 1
+        For i = 0 To System_Users_count - 1
+            For j = 0 To User_Tel_Numbers_count - 1
                 ReDim Preserve settings_strarray(index)
                 settings_strarray(index) = 66 & "," & 6 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Remote_Alarming(i).Voice_call_to_tel_number(j) & Chr(34)
                 index = index + 1
             Next
         Next
 
-        For i = 0 To 4
-            For j = 0 To 1
+        For i = 0 To System_Users_count - 1
+            For j = 0 To User_Tel_Numbers_count - 1
                 ReDim Preserve settings_strarray(index)
                 settings_strarray(index) = 67 & "," & 6 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Remote_Alarming(i).SMS_to_tel_number(j) & Chr(34)
                 index = index + 1
             Next
         Next
 
-        For i = 0 To 4
-            For j = 0 To 1
+        For i = 0 To System_Users_count - 1
+            For j = 0 To User_Email_Address_count - 1
                 ReDim Preserve settings_strarray(index)
                 settings_strarray(index) = 68 & "," & 6 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Remote_Alarming(i).Email_to_address(j) & Chr(34)
                 index = index + 1

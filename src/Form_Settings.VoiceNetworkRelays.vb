@@ -2,12 +2,12 @@ Partial Public Class Form_Settings
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Edits the low-state voice message of the selected channel. Type 2 and language 1 must stay
+    ''' Edits the low-state voice message of the selected channel. The type and language 1 must stay
     ''' equal to the arguments passed to Convert_VoiceMsg_Setting_to_String below, so the label is
     ''' built the same way the dialog was set up.
     ''' </summary>
     Private Sub Button_Ch_Digital_Voice_Call_Low_State_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Ch_Digital_Voice_Call_Low_State.Click
-        frm_voice_description.Voice_Message_Type = 2
+        frm_voice_description.Voice_Message_Type = VoiceMsgType_DIGITAL_STATE_DESCRIPTION
         frm_voice_description.Voice_Message_Language = 1
         ' A channel must be selected, because SelectedIndex indexes Channels directly.
         frm_voice_description.Voice_Message_Setting_String = Channels(ComboBox_Channel_Number.SelectedIndex).Digital_mode_settings.Low_state_voice
@@ -30,7 +30,7 @@ Partial Public Class Form_Settings
         ' setting and the label untouched.
         If frm_voice_description.ShowDialog = Windows.Forms.DialogResult.OK Then
             Channels(ComboBox_Channel_Number.SelectedIndex).Digital_mode_settings.Low_state_voice = frm_voice_description.Voice_Message_Setting_String
-            Label_Ch_Digital_Voice_Call_Low_State.Text = Convert_VoiceMsg_Setting_to_String(2, 1, frm_voice_description.Voice_Message_Setting_String)
+            Label_Ch_Digital_Voice_Call_Low_State.Text = Convert_VoiceMsg_Setting_to_String(VoiceMsgType_DIGITAL_STATE_DESCRIPTION, 1, frm_voice_description.Voice_Message_Setting_String)
         End If
 
     End Sub
@@ -39,7 +39,7 @@ Partial Public Class Form_Settings
     ''' Same flow as the low-state button, but for High_state_voice with title message 214.
     ''' </summary>
     Private Sub Button_Ch_Digital_Voice_Call_High_State_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Ch_Digital_Voice_Call_High_State.Click
-        frm_voice_description.Voice_Message_Type = 2
+        frm_voice_description.Voice_Message_Type = VoiceMsgType_DIGITAL_STATE_DESCRIPTION
         frm_voice_description.Voice_Message_Language = 1
         frm_voice_description.Voice_Message_Setting_String = Channels(ComboBox_Channel_Number.SelectedIndex).Digital_mode_settings.High_state_voice
 
@@ -53,15 +53,14 @@ Partial Public Class Form_Settings
 
         If frm_voice_description.ShowDialog = Windows.Forms.DialogResult.OK Then
             Channels(ComboBox_Channel_Number.SelectedIndex).Digital_mode_settings.High_state_voice = frm_voice_description.Voice_Message_Setting_String
-            Label_Ch_Digital_Voice_Call_High_State.Text = Convert_VoiceMsg_Setting_to_String(2, 1, frm_voice_description.Voice_Message_Setting_String)
+            Label_Ch_Digital_Voice_Call_High_State.Text = Convert_VoiceMsg_Setting_to_String(VoiceMsgType_DIGITAL_STATE_DESCRIPTION, 1, frm_voice_description.Voice_Message_Setting_String)
         End If
 
     End Sub
 
     Private Sub Button_System_Voice_Call_Label_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_System_Voice_Call_Label.Click
-        ' The system name uses voice type 0, and the same 0 is passed to
-        ' Convert_VoiceMsg_Setting_to_String below.
-        frm_voice_description.Voice_Message_Type = 0
+        ' The same type is passed to Convert_VoiceMsg_Setting_to_String below.
+        frm_voice_description.Voice_Message_Type = VoiceMsgType_VOCABULARY
         frm_voice_description.Voice_Message_Language = 1
         frm_voice_description.Voice_Message_Setting_String = MISC_System_Name_voice
         frm_voice_description.Text = Multilang_Message(215)
@@ -70,7 +69,7 @@ Partial Public Class Form_Settings
 
         If frm_voice_description.ShowDialog = Windows.Forms.DialogResult.OK Then
             MISC_System_Name_voice = frm_voice_description.Voice_Message_Setting_String
-            Label_System_Voice_Call_Label.Text = Convert_VoiceMsg_Setting_to_String(0, 1, frm_voice_description.Voice_Message_Setting_String)
+            Label_System_Voice_Call_Label.Text = Convert_VoiceMsg_Setting_to_String(VoiceMsgType_VOCABULARY, 1, frm_voice_description.Voice_Message_Setting_String)
         End If
 
     End Sub
@@ -402,7 +401,7 @@ Partial Public Class Form_Settings
         ' Copies the whole checkbox column back after any cell edit, not only the edited row. It
         ' reads rows 0 to 99, so the grid must hold at least 100 rows and the trigger array at
         ' least 100 entries. CBool of an unset cell gives False, which stores 0.
-        For i As Integer = 0 To 99
+        For i As Integer = 0 To Channels_max_count - 1
             If CBool(BR_Relay_Alarm_Grid.Rows(i).Cells(1).Value) Then
                 Onboard_Relay_Config(ComboBox6.SelectedIndex).Function_alarm_channel_trigger(i) = 1
             Else
@@ -414,7 +413,7 @@ Partial Public Class Form_Settings
     Private Sub DataGridView1_CellEndEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         ' Same full-column copy for the buzzer grid; Buzzer_Config is a single record, so no
         ' selection index is involved.
-        For i As Integer = 0 To 99
+        For i As Integer = 0 To Channels_max_count - 1
             If CBool(DataGridView1.Rows(i).Cells(1).Value) Then
                 Buzzer_Config.Function_alarm_channel_trigger(i) = 1
             Else
@@ -430,7 +429,7 @@ Partial Public Class Form_Settings
         ' of row 0.
         DataGridView_Memory.CurrentCell = DataGridView_Memory.Item(2, 0)
         DataGridView_Memory.CurrentCell.Value = 0
-        For i As Integer = 1 To 100
+        For i As Integer = 1 To Channels_max_count
             For ii As Integer = 1 To 2
                 DataGridView_Memory.CurrentCell = DataGridView_Memory.Item(ii, i)
                 DataGridView_Memory.CurrentCell.Value = 0
