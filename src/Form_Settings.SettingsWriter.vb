@@ -24,7 +24,7 @@ Partial Public Class Form_Settings
         ' after every step, index equals both the number of lines written and the next free slot.
         ReDim Preserve settings_strarray(index)
         ' Record 1 is a single value, so it has no index fields.
-        settings_strarray(index) = 1 & "," & 1 & "," & Chr(34) & RTC_config.Flag_Follow_DST & Chr(34)
+        settings_strarray(index) = SETTINGS_RTC_FOLLOW_DAYLIGHT_SAVING_CHANGES & "," & SETTINGS_CLASS_RTC_CONFIGURATION & "," & Chr(34) & RTC_config.Flag_Follow_DST & Chr(34)
         index = index + 1
 
         'AI Enables
@@ -34,7 +34,7 @@ Partial Public Class Form_Settings
             ' if only inputs 0 and 2 are enabled, the lines carry 1 and 3.
             If Onboard_Analog_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 2 & "," & 2 & "," & 0 & "," & i + 1 & "," & Chr(34) & Onboard_Analog_Inputs(i).Sensor_type & Chr(34)
+                settings_strarray(index) = SETTINGS_AI_SENSOR_TYPE & "," & SETTINGS_CLASS_ANALOG_INPUT_CONFIGURATION & "," & 0 & "," & i + 1 & "," & Chr(34) & Onboard_Analog_Inputs(i).Sensor_type & Chr(34)
                 index = index + 1
             End If
         Next
@@ -42,7 +42,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Onboard_Analog_Inputs)
             If Onboard_Analog_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 3 & "," & 2 & "," & 0 & "," & i + 1 & "," & Chr(34) & Onboard_Analog_Inputs(i).Temperature_settings.Temperature_units & Chr(34)
+                settings_strarray(index) = SETTINGS_AI_SENSOR_TYPE_TEMPERATURE_UNITS & "," & SETTINGS_CLASS_ANALOG_INPUT_CONFIGURATION & "," & 0 & "," & i + 1 & "," & Chr(34) & Onboard_Analog_Inputs(i).Temperature_settings.Temperature_units & Chr(34)
                 index = index + 1
             End If
         Next
@@ -50,7 +50,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Onboard_Analog_Inputs)
             If Onboard_Analog_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 4 & "," & 2 & "," & 0 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Onboard_Analog_Inputs(i).Transducer_settings.Range_min) & Chr(34)
+                settings_strarray(index) = SETTINGS_AI_VALUE_AT_LOWER_INPUT & "," & SETTINGS_CLASS_ANALOG_INPUT_CONFIGURATION & "," & 0 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Onboard_Analog_Inputs(i).Transducer_settings.Range_min) & Chr(34)
                 index = index + 1
             End If
         Next
@@ -58,7 +58,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Onboard_Analog_Inputs)
             If Onboard_Analog_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 5 & "," & 2 & "," & 0 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Onboard_Analog_Inputs(i).Transducer_settings.Range_max) & Chr(34)
+                settings_strarray(index) = SETTINGS_AI_VALUE_AT_HIGHER_INPUT & "," & SETTINGS_CLASS_ANALOG_INPUT_CONFIGURATION & "," & 0 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Onboard_Analog_Inputs(i).Transducer_settings.Range_max) & Chr(34)
                 index = index + 1
             End If
         Next
@@ -66,7 +66,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Onboard_Analog_Inputs)
             If Onboard_Analog_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 6 & "," & 2 & "," & 0 & "," & i + 1 & "," & Chr(34) & Onboard_Analog_Inputs(i).Calibration_points_count & Chr(34)
+                settings_strarray(index) = SETTINGS_AI_CALIBRATION_POINTS_CONFIG & "," & SETTINGS_CLASS_ANALOG_INPUT_CONFIGURATION & "," & 0 & "," & i + 1 & "," & Chr(34) & Onboard_Analog_Inputs(i).Calibration_points_count & Chr(34)
                 index = index + 1
             End If
         Next
@@ -80,7 +80,7 @@ Partial Public Class Form_Settings
                 If Onboard_Analog_Inputs(i).Calibration_points_count > 0 Then
                     For j = 0 To Onboard_Analog_Inputs(i).Calibration_points_count - 1
                         ReDim Preserve settings_strarray(index)
-                        settings_strarray(index) = 7 & "," & 2 & "," & 0 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Onboard_Analog_Inputs(i).Calibration_points(j).System_val) & Chr(34)
+                        settings_strarray(index) = SETTINGS_AI_AI_CALIBRATION_POINT_SYS_VAL & "," & SETTINGS_CLASS_ANALOG_INPUT_CONFIGURATION & "," & 0 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Onboard_Analog_Inputs(i).Calibration_points(j).System_val) & Chr(34)
                         index = index + 1
                     Next
                 End If
@@ -95,7 +95,7 @@ Partial Public Class Form_Settings
                 If Onboard_Analog_Inputs(i).Calibration_points_count > 0 Then
                     For j = 0 To Onboard_Analog_Inputs(i).Calibration_points_count - 1
                         ReDim Preserve settings_strarray(index)
-                        settings_strarray(index) = 8 & "," & 2 & "," & 0 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Onboard_Analog_Inputs(i).Calibration_points(j).Corrected_val) & Chr(34)
+                        settings_strarray(index) = SETTINGS_AI_CALIBRATION_POINT_CORRECTED_VAL & "," & SETTINGS_CLASS_ANALOG_INPUT_CONFIGURATION & "," & 0 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Onboard_Analog_Inputs(i).Calibration_points(j).Corrected_val) & Chr(34)
                         index = index + 1
                     Next
                 End If
@@ -108,7 +108,7 @@ Partial Public Class Form_Settings
             ' of records 9 to 13.
             If Onboard_Digital_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 9 & "," & 3 & "," & 0 & "," & i + 1 & "," & Chr(34) & Onboard_Digital_Inputs(i).Working_mode & Chr(34)
+                settings_strarray(index) = SETTINGS_DI_WORKING_MODE_CONFIG & "," & SETTINGS_CLASS_DIGITAL_INPUT_CONFIGURATION & "," & 0 & "," & i + 1 & "," & Chr(34) & Onboard_Digital_Inputs(i).Working_mode & Chr(34)
                 index = index + 1
             End If
         Next
@@ -116,7 +116,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Onboard_Digital_Inputs)
             If Onboard_Digital_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 10 & "," & 3 & "," & 0 & "," & i + 1 & "," & Chr(34) & Onboard_Digital_Inputs(i).State_mode_settings.StateInversion & Chr(34)
+                settings_strarray(index) = SETTINGS_DI_MODE_STATE_INVERT_INPUT_STATE & "," & SETTINGS_CLASS_DIGITAL_INPUT_CONFIGURATION & "," & 0 & "," & i + 1 & "," & Chr(34) & Onboard_Digital_Inputs(i).State_mode_settings.StateInversion & Chr(34)
                 index = index + 1
             End If
         Next
@@ -124,7 +124,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Onboard_Digital_Inputs)
             If Onboard_Digital_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 11 & "," & 3 & "," & 0 & "," & i + 1 & "," & Chr(34) & Onboard_Digital_Inputs(i).Counter_mode_settings.Pulse_Edge & Chr(34)
+                settings_strarray(index) = SETTINGS_DI_MODE_COUNTER_PULSE_EDGE & "," & SETTINGS_CLASS_DIGITAL_INPUT_CONFIGURATION & "," & 0 & "," & i + 1 & "," & Chr(34) & Onboard_Digital_Inputs(i).Counter_mode_settings.Pulse_Edge & Chr(34)
                 index = index + 1
             End If
         Next
@@ -133,7 +133,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Onboard_Digital_Inputs)
             If Onboard_Digital_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 13 & "," & 3 & "," & 0 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Onboard_Digital_Inputs(i).Counter_mode_settings.Value_per_count) & Chr(34)
+                settings_strarray(index) = SETTINGS_DI_MODE_COUNTER_VALUE_STEP & "," & SETTINGS_CLASS_DIGITAL_INPUT_CONFIGURATION & "," & 0 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Onboard_Digital_Inputs(i).Counter_mode_settings.Value_per_count) & Chr(34)
                 index = index + 1
             End If
         Next
@@ -143,7 +143,7 @@ Partial Public Class Form_Settings
             ' Record 17 is written for every channel, enabled or not. Most per-channel records
             ' after it are written only for enabled channels.
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 17 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Enabled & Chr(34)
+            settings_strarray(index) = SETTINGS_CH_ENABLED & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Enabled & Chr(34)
             index = index + 1
         Next
 
@@ -151,7 +151,7 @@ Partial Public Class Form_Settings
             ' Records 18 to 25 are written only for channels whose Enabled equals 1.
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 18 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Value_source_config & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_VALUE_SOURCE_CONFIG & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Value_source_config & Chr(34)
                 index = index + 1
             End If
         Next
@@ -159,7 +159,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 19 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Value_source_board & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_VALUE_SOURCE_SINGLE_INPUT_BOARD & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Value_source_board & Chr(34)
                 index = index + 1
             End If
         Next
@@ -168,7 +168,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 20 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Value_source_input_number & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_VALUE_SOURCE_SINGLE_INPUT_NUMBER & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Value_source_input_number & Chr(34)
                 index = index + 1
             End If
         Next
@@ -176,7 +176,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 21 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.Recording_mode & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_DIGITAL_RECORDING_MODE_CONFIG & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.Recording_mode & Chr(34)
                 index = index + 1
             End If
         Next
@@ -184,7 +184,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 22 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.Alarm_state_config & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_DIGITAL_ALARM_STATE_CONFIG & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.Alarm_state_config & Chr(34)
                 index = index + 1
             End If
         Next
@@ -192,7 +192,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 23 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.Alarm_state_delay & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_DIGITAL_ALARM_STATE_DELAY & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.Alarm_state_delay & Chr(34)
                 index = index + 1
             End If
         Next
@@ -200,7 +200,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 24 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.Generate_alarm_event & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_DIGITAL_GENERATE_EVENT_ON_ALARM_STATE & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.Generate_alarm_event & Chr(34)
                 index = index + 1
             End If
         Next
@@ -208,7 +208,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 25 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.Generate_normal_state_event & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_DIGITAL_GENERATE_EVENT_ON_NORMAL_STATE & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.Generate_normal_state_event & Chr(34)
                 index = index + 1
             End If
         Next
@@ -217,26 +217,26 @@ Partial Public Class Form_Settings
         ' text goes through the Ustring converter first.
         For i = 0 To UBound(Channels)
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 26 & "," & 4 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_string_2_settingsUstring_datatype(Channels(i).Digital_mode_settings.Low_state) & Chr(34)
+            settings_strarray(index) = SETTINGS_CH_MODE_DIGITAL_LOW_STATE_DESCRIPTION & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_string_2_settingsUstring_datatype(Channels(i).Digital_mode_settings.Low_state) & Chr(34)
             index = index + 1
         Next
 
         For i = 0 To UBound(Channels)
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 27 & "," & 4 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_string_2_settingsUstring_datatype(Channels(i).Digital_mode_settings.High_state) & Chr(34)
+            settings_strarray(index) = SETTINGS_CH_MODE_DIGITAL_HIGH_STATE_DESCRIPTION & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_string_2_settingsUstring_datatype(Channels(i).Digital_mode_settings.High_state) & Chr(34)
             index = index + 1
         Next
 
         For i = 0 To UBound(Channels)
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 28 & "," & 4 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_string_2_settingsUstring_datatype(Channels(i).Analog_mode_settings.Units) & Chr(34)
+            settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_UNITS_DESCRIPTION & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_string_2_settingsUstring_datatype(Channels(i).Analog_mode_settings.Units) & Chr(34)
             index = index + 1
         Next
 
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 29 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Recording_mode & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_RECORDING_MODE_CONFIG & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Recording_mode & Chr(34)
                 index = index + 1
             End If
         Next
@@ -244,7 +244,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 30 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Recording_period & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_RECORDING_PERIOD & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Recording_period & Chr(34)
                 index = index + 1
             End If
         Next
@@ -252,7 +252,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 31 & "," & 4 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Channels(i).Analog_mode_settings.Recording_val_threshold) & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_RECORDING_VALUE_CHANGE_STEP & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Channels(i).Analog_mode_settings.Recording_val_threshold) & Chr(34)
                 index = index + 1
             End If
         Next
@@ -260,7 +260,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 32 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Decimal_places_count & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_FRACTIONAL_PART_PRECISION & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Decimal_places_count & Chr(34)
                 index = index + 1
             End If
         Next
@@ -268,7 +268,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 33 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Use_max_alarm & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_USE_MAX_ALARM & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Use_max_alarm & Chr(34)
                 index = index + 1
             End If
         Next
@@ -276,7 +276,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 34 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Use_min_alarm & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_USE_MIN_ALARM & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Use_min_alarm & Chr(34)
                 index = index + 1
             End If
         Next
@@ -284,7 +284,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 35 & "," & 4 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Channels(i).Analog_mode_settings.Max_alarm_value) & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_MAX_ALARM_VALUE & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Channels(i).Analog_mode_settings.Max_alarm_value) & Chr(34)
                 index = index + 1
             End If
         Next
@@ -292,7 +292,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 36 & "," & 4 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Channels(i).Analog_mode_settings.Min_alarm_value) & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_MIN_ALARM_VALUE & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Channels(i).Analog_mode_settings.Min_alarm_value) & Chr(34)
                 index = index + 1
             End If
         Next
@@ -300,7 +300,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 37 & "," & 4 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Channels(i).Analog_mode_settings.Max_alarm_hysteresis) & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_MAX_ALARM_HYSTERISIS & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Channels(i).Analog_mode_settings.Max_alarm_hysteresis) & Chr(34)
                 index = index + 1
             End If
         Next
@@ -308,7 +308,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 38 & "," & 4 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Channels(i).Analog_mode_settings.Min_alarm_hysteresis) & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_MIN_ALARM_HYSTERISIS & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Channels(i).Analog_mode_settings.Min_alarm_hysteresis) & Chr(34)
                 index = index + 1
             End If
         Next
@@ -316,7 +316,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 39 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Max_alarm_delay & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_MAX_ALARM_DELAY & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Max_alarm_delay & Chr(34)
                 index = index + 1
             End If
         Next
@@ -324,7 +324,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 40 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Min_alarm_delay & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_MIN_ALARM_DELAY & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Min_alarm_delay & Chr(34)
                 index = index + 1
             End If
         Next
@@ -332,7 +332,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 41 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Generate_max_alarm_event & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_MAX_ALARM_STATE & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Generate_max_alarm_event & Chr(34)
                 index = index + 1
             End If
         Next
@@ -340,7 +340,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 42 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Generate_min_alarm_event & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_MIN_ALARM_STATE & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Generate_min_alarm_event & Chr(34)
                 index = index + 1
             End If
         Next
@@ -348,7 +348,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 43 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Generate_normal_state_event & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_GENERATE_EVENT_ON_NORMAL_STATE & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Generate_normal_state_event & Chr(34)
                 index = index + 1
             End If
         Next
@@ -356,7 +356,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 44 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Use_max_recording_limit & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_RECORDING_LIMITS_USE_MAX & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Use_max_recording_limit & Chr(34)
                 index = index + 1
             End If
         Next
@@ -364,7 +364,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 45 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Use_min_recording_limit & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_RECORDING_LIMITS_USE_MIN & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Use_min_recording_limit & Chr(34)
                 index = index + 1
             End If
         Next
@@ -372,7 +372,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 46 & "," & 4 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Channels(i).Analog_mode_settings.Max_recording_limit) & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_RECORDING_MAX_LIMIT_VALUE & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Channels(i).Analog_mode_settings.Max_recording_limit) & Chr(34)
                 index = index + 1
             End If
         Next
@@ -380,7 +380,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 47 & "," & 4 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Channels(i).Analog_mode_settings.Min_recording_limit) & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_RECORDING_MIN_LIMIT_VALUE & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Channels(i).Analog_mode_settings.Min_recording_limit) & Chr(34)
                 index = index + 1
             End If
         Next
@@ -388,7 +388,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             ReDim Preserve settings_strarray(index)
             ' The channel label goes through the same converter as the state and unit texts.
-            settings_strarray(index) = 48 & "," & 4 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_string_2_settingsUstring_datatype(Channels(i).Label) & Chr(34)
+            settings_strarray(index) = SETTINGS_CH_NAME & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_string_2_settingsUstring_datatype(Channels(i).Label) & Chr(34)
             index = index + 1
         Next
 
@@ -405,7 +405,7 @@ Partial Public Class Form_Settings
                             ' HH gives a 24-hour clock. In a custom .NET format, the ':' is the
                             ' current culture's time separator, so the text follows the machine's
                             ' culture settings.
-                            settings_strarray(index) = 50 & "," & 4 & "," & i + 1 & "," & j & "," & k + 1 & "," & l & "," & Chr(34) & Channels(i).Event_schedule(j, k, l).ToString("HH:mm:ss") & Chr(34)
+                            settings_strarray(index) = SETTINGS_EVENT_GENERATION_SCHEDULE & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & j & "," & k + 1 & "," & l & "," & Chr(34) & Channels(i).Event_schedule(j, k, l).ToString("HH:mm:ss") & Chr(34)
                             index = index + 1
                         Next
                     End If
@@ -417,10 +417,10 @@ Partial Public Class Form_Settings
         ReDim Preserve settings_strarray(index)
         ' Both channel passwords are always written, even when empty. They are written as stored,
         ' without the Ustring converter.
-        settings_strarray(index) = 51 & "," & 5 & "," & Chr(34) & CP_User_Password & Chr(34)
+        settings_strarray(index) = SETTINGS_CP_USER_PASSWORD & "," & SETTINGS_CLASS_SECURITY & "," & Chr(34) & CP_User_Password & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 52 & "," & 5 & "," & Chr(34) & CP_Admin_Password & Chr(34)
+        settings_strarray(index) = SETTINGS_CP_ADMIN_PASSWORD & "," & SETTINGS_CLASS_SECURITY & "," & Chr(34) & CP_Admin_Password & Chr(34)
         index = index + 1
 
         ' Users with an empty ID are skipped entirely for records 53, 54 and 70 to 73. For the
@@ -431,7 +431,7 @@ Partial Public Class Form_Settings
                 For j = 0 To User_Tel_Numbers_count - 1
                     If System_Users(i).Tel_number(j) <> "" Then
                         ReDim Preserve settings_strarray(index)
-                        settings_strarray(index) = 53 & "," & 10 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Users(i).Tel_number(j) & Chr(34)
+                        settings_strarray(index) = SETTINGS_CONTACT_TEL_NUMBER & "," & SETTINGS_CLASS_CONTACT_CONFIGURATION & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Users(i).Tel_number(j) & Chr(34)
                         index = index + 1
                     End If
                 Next
@@ -443,7 +443,7 @@ Partial Public Class Form_Settings
                 For j = 0 To User_Email_Address_count - 1
                     If System_Users(i).Email_address(j) <> "" Then
                         ReDim Preserve settings_strarray(index)
-                        settings_strarray(index) = 54 & "," & 10 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Users(i).Email_address(j) & Chr(34)
+                        settings_strarray(index) = SETTINGS_CONTACT_EMAIL_ADDRESS & "," & SETTINGS_CLASS_CONTACT_CONFIGURATION & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Users(i).Email_address(j) & Chr(34)
                         index = index + 1
                     End If
                 Next
@@ -456,7 +456,7 @@ Partial Public Class Form_Settings
                 For j = 0 To User_Email_Address_count - 1
                     If System_Users(i).Email_address(j) <> "" Then
                         ReDim Preserve settings_strarray(index)
-                        settings_strarray(index) = 54 & "," & 10 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Users(i).Email_address(j) & Chr(34)
+                        settings_strarray(index) = SETTINGS_CONTACT_EMAIL_ADDRESS & "," & SETTINGS_CLASS_CONTACT_CONFIGURATION & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Users(i).Email_address(j) & Chr(34)
                         index = index + 1
                     End If
                 Next
@@ -472,7 +472,7 @@ Partial Public Class Form_Settings
             For j = 0 To System_Users_count - 1
                 For k = 0 To User_Tel_Numbers_count - 1
                     ReDim Preserve settings_strarray(index)
-                    settings_strarray(index) = 55 & "," & 6 & "," & j + 1 & "," & k + 1 & "," & i + 1 & "," & Chr(34) & Channel_Remote_Alarming(i, j).Voice_call_to_tel_number(k) & Chr(34)
+                    settings_strarray(index) = SETTINGS_CH_ALARM_VOICE_CALL & "," & SETTINGS_CLASS_ALARM_CONFIGURATION & "," & j + 1 & "," & k + 1 & "," & i + 1 & "," & Chr(34) & Channel_Remote_Alarming(i, j).Voice_call_to_tel_number(k) & Chr(34)
                     index = index + 1
                 Next
             Next
@@ -482,7 +482,7 @@ Partial Public Class Form_Settings
             For j = 0 To System_Users_count - 1
                 For k = 0 To User_Tel_Numbers_count - 1
                     ReDim Preserve settings_strarray(index)
-                    settings_strarray(index) = 56 & "," & 6 & "," & j + 1 & "," & k + 1 & "," & i + 1 & "," & Chr(34) & Channel_Remote_Alarming(i, j).SMS_to_tel_number(k) & Chr(34)
+                    settings_strarray(index) = SETTINGS_CH_ALARM_SMS & "," & SETTINGS_CLASS_ALARM_CONFIGURATION & "," & j + 1 & "," & k + 1 & "," & i + 1 & "," & Chr(34) & Channel_Remote_Alarming(i, j).SMS_to_tel_number(k) & Chr(34)
                     index = index + 1
                 Next
             Next
@@ -492,7 +492,7 @@ Partial Public Class Form_Settings
             For j = 0 To System_Users_count - 1
                 For k = 0 To User_Email_Address_count - 1
                     ReDim Preserve settings_strarray(index)
-                    settings_strarray(index) = 57 & "," & 6 & "," & j + 1 & "," & k + 1 & "," & i + 1 & "," & Chr(34) & Channel_Remote_Alarming(i, j).Email_to_address(k) & Chr(34)
+                    settings_strarray(index) = SETTINGS_CH_ALARM_EMAIL & "," & SETTINGS_CLASS_ALARM_CONFIGURATION & "," & j + 1 & "," & k + 1 & "," & i + 1 & "," & Chr(34) & Channel_Remote_Alarming(i, j).Email_to_address(k) & Chr(34)
                     index = index + 1
                 Next
             Next
@@ -502,20 +502,20 @@ Partial Public Class Form_Settings
         ReDim Preserve settings_strarray(index)
         ' Group 7 holds the internal module options. Its records are spread through the output:
         ' 58, 69, 137 and 138, and 149 to 162.
-        settings_strarray(index) = 58 & "," & 7 & "," & Chr(34) & Internal_module_configuration.Rings_to_answer & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_RINGS_TO_ANSWER & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.Rings_to_answer & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 59 & "," & 8 & "," & Chr(34) & Onboard_Temperature_Sensor.Temperature_units & Chr(34)
+        settings_strarray(index) = SETTINGS_TEMPERATURE_SENSOR_UNITS & "," & SETTINGS_CLASS_ON_BOARD_SENSOR_CONFIGURATION & "," & Chr(34) & Onboard_Temperature_Sensor.Temperature_units & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 60 & "," & 8 & "," & Chr(34) & Onboard_Temperature_Sensor.Calibration_points_count & Chr(34)
+        settings_strarray(index) = SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINTS_CONFIG & "," & SETTINGS_CLASS_ON_BOARD_SENSOR_CONFIGURATION & "," & Chr(34) & Onboard_Temperature_Sensor.Calibration_points_count & Chr(34)
         index = index + 1
         ' Writes one line per calibration point, driven by Calibration_points_count, the same as
         ' for the analog inputs. Calibration_points must hold at least that many entries.
         If Onboard_Temperature_Sensor.Calibration_points_count > 0 Then
             For i = 0 To Onboard_Temperature_Sensor.Calibration_points_count - 1
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 61 & "," & 8 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Onboard_Temperature_Sensor.Calibration_points(i).System_val) & Chr(34)
+                settings_strarray(index) = SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINT_SYS_VAL & "," & SETTINGS_CLASS_ON_BOARD_SENSOR_CONFIGURATION & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Onboard_Temperature_Sensor.Calibration_points(i).System_val) & Chr(34)
                 index = index + 1
             Next
         End If
@@ -524,7 +524,7 @@ Partial Public Class Form_Settings
         If Onboard_Temperature_Sensor.Calibration_points_count > 0 Then
             For i = 0 To Onboard_Temperature_Sensor.Calibration_points_count - 1
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 62 & "," & 8 & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Onboard_Temperature_Sensor.Calibration_points(i).Corrected_val) & Chr(34)
+                settings_strarray(index) = SETTINGS_TEMPERATURE_SENSOR_CALIBRATION_POINT_CORRECTED_VAL & "," & SETTINGS_CLASS_ON_BOARD_SENSOR_CONFIGURATION & "," & i + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(Onboard_Temperature_Sensor.Calibration_points(i).Corrected_val) & Chr(34)
                 index = index + 1
             Next
         End If
@@ -534,7 +534,7 @@ Partial Public Class Form_Settings
             ' The recording memory lines are added only when the caller asks for them. Together
             ' they add 1 + 200 = 201 lines.
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 64 & "," & 9 & "," & Chr(34) & Recording_Memory_Config.System_Events_Blocks.ToString & Chr(34)
+            settings_strarray(index) = SETTINGS_SYSTEM_EVENTS_MEMORY_USAGE & "," & SETTINGS_CLASS_RECORDING_MEMORY_CONFIGURATION & "," & Chr(34) & Recording_Memory_Config.System_Events_Blocks.ToString & Chr(34)
             index = index + 1
         End If
         If include_recording_memory_settings = True Then
@@ -542,10 +542,10 @@ Partial Public Class Form_Settings
                 ReDim Preserve settings_strarray(index)
                 ' The fourth field tells the two block counts apart: 0 is record blocks and 1 is
                 ' event blocks. Both arrays must hold 100 entries.
-                settings_strarray(index) = 65 & "," & 9 & "," & i + 1 & ",0," & Chr(34) & Recording_Memory_Config.Channel_Records_Blocks(i).ToString & Chr(34)
+                settings_strarray(index) = SETTINGS_CHANNEL_MEMORY_USAGE & "," & SETTINGS_CLASS_RECORDING_MEMORY_CONFIGURATION & "," & i + 1 & ",0," & Chr(34) & Recording_Memory_Config.Channel_Records_Blocks(i).ToString & Chr(34)
                 index = index + 1
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 65 & "," & 9 & "," & i + 1 & ",1," & Chr(34) & Recording_Memory_Config.Channel_Events_Blocks(i).ToString & Chr(34)
+                settings_strarray(index) = SETTINGS_CHANNEL_MEMORY_USAGE & "," & SETTINGS_CLASS_RECORDING_MEMORY_CONFIGURATION & "," & i + 1 & ",1," & Chr(34) & Recording_Memory_Config.Channel_Events_Blocks(i).ToString & Chr(34)
                 index = index + 1
             Next
         End If
@@ -554,7 +554,7 @@ Partial Public Class Form_Settings
         For i = 0 To System_Users_count - 1
             For j = 0 To User_Tel_Numbers_count - 1
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 66 & "," & 6 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Remote_Alarming(i).Voice_call_to_tel_number(j) & Chr(34)
+                settings_strarray(index) = SETTINGS_SYSTEM_ALARM_VOICE_CALL & "," & SETTINGS_CLASS_ALARM_CONFIGURATION & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Remote_Alarming(i).Voice_call_to_tel_number(j) & Chr(34)
                 index = index + 1
             Next
         Next
@@ -562,7 +562,7 @@ Partial Public Class Form_Settings
         For i = 0 To System_Users_count - 1
             For j = 0 To User_Tel_Numbers_count - 1
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 67 & "," & 6 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Remote_Alarming(i).SMS_to_tel_number(j) & Chr(34)
+                settings_strarray(index) = SETTINGS_SYSTEM_ALARM_SMS & "," & SETTINGS_CLASS_ALARM_CONFIGURATION & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Remote_Alarming(i).SMS_to_tel_number(j) & Chr(34)
                 index = index + 1
             Next
         Next
@@ -570,7 +570,7 @@ Partial Public Class Form_Settings
         For i = 0 To System_Users_count - 1
             For j = 0 To User_Email_Address_count - 1
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 68 & "," & 6 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Remote_Alarming(i).Email_to_address(j) & Chr(34)
+                settings_strarray(index) = SETTINGS_SYSTEM_ALARM_EMAIL & "," & SETTINGS_CLASS_ALARM_CONFIGURATION & "," & i + 1 & "," & j + 1 & "," & Chr(34) & System_Remote_Alarming(i).Email_to_address(j) & Chr(34)
                 index = index + 1
             Next
         Next
@@ -578,7 +578,7 @@ Partial Public Class Form_Settings
         ReDim Preserve settings_strarray(index)
         ' This is written as a single value with no index, separately from the other group 7
         ' records.
-        settings_strarray(index) = 69 & "," & 7 & "," & Chr(34) & Internal_module_installed & Chr(34)
+        settings_strarray(index) = SETTINGS_MODULE_INSTALLED & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_installed & Chr(34)
         index = index + 1
 
         'System Rec Call Passwords
@@ -588,28 +588,28 @@ Partial Public Class Form_Settings
             ' voice call ID and PIN are written as stored.
             If System_Users(i).ID <> "" Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 70 & "," & 10 & "," & i + 1 & "," & Chr(34) & System_Users(i).ID & Chr(34)
+                settings_strarray(index) = SETTINGS_CONTACT_UN & "," & SETTINGS_CLASS_CONTACT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & System_Users(i).ID & Chr(34)
                 index = index + 1
             End If
         Next
         For i = 0 To UBound(System_Users)
             If System_Users(i).ID <> "" Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 71 & "," & 10 & "," & i + 1 & "," & Chr(34) & System_Users(i).Password & Chr(34)
+                settings_strarray(index) = SETTINGS_CONTACT_PW & "," & SETTINGS_CLASS_CONTACT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & System_Users(i).Password & Chr(34)
                 index = index + 1
             End If
         Next
         For i = 0 To UBound(System_Users)
             If System_Users(i).ID <> "" Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 72 & "," & 10 & "," & i + 1 & "," & Chr(34) & System_Users(i).Voice_call_ID & Chr(34)
+                settings_strarray(index) = SETTINGS_CONTACT_VOICE_CALL_UN & "," & SETTINGS_CLASS_CONTACT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & System_Users(i).Voice_call_ID & Chr(34)
                 index = index + 1
             End If
         Next
         For i = 0 To UBound(System_Users)
             If System_Users(i).ID <> "" Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 73 & "," & 10 & "," & i + 1 & "," & Chr(34) & System_Users(i).Voice_call_PIN & Chr(34)
+                settings_strarray(index) = SETTINGS_CONTACT_VOICE_CALL_PW & "," & SETTINGS_CLASS_CONTACT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & System_Users(i).Voice_call_PIN & Chr(34)
                 index = index + 1
             End If
         Next
@@ -617,13 +617,13 @@ Partial Public Class Form_Settings
             ' Record 74 is written for every user, including those with an empty ID, unlike
             ' records 70 to 73.
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 74 & "," & 10 & "," & i + 1 & "," & Chr(34) & System_Users(i).Flag_voice_call_cancel_recipients & Chr(34)
+            settings_strarray(index) = SETTINGS_CONTACT_FLG_VOICE_CALL_CANCEL_OTHER_RECIPIENTS & "," & SETTINGS_CLASS_CONTACT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & System_Users(i).Flag_voice_call_cancel_recipients & Chr(34)
             index = index + 1
         Next
         ' The system name line is left out completely when the name is empty.
         If MISC_System_Name <> "" Then
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 78 & "," & 11 & "," & Chr(34) & SYS_SETTINGS_Convert_string_2_settingsUstring_datatype(MISC_System_Name) & Chr(34)
+            settings_strarray(index) = SETTINGS_MISC_SYSTEM_NAME & "," & SETTINGS_CLASS_MISC_CONFIGURATION & "," & Chr(34) & SYS_SETTINGS_Convert_string_2_settingsUstring_datatype(MISC_System_Name) & Chr(34)
             index = index + 1
         End If
 
@@ -632,14 +632,14 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 79 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.Normal_state_delay & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_DIGITAL_NORMAL_STATE_DELAY & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.Normal_state_delay & Chr(34)
                 index = index + 1
             End If
         Next
         For i = 0 To UBound(Channels)
             If Channels(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 80 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Normal_state_delay & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_NORMAL_STATE_DELAY & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Normal_state_delay & Chr(34)
                 index = index + 1
             End If
         Next
@@ -648,14 +648,14 @@ Partial Public Class Form_Settings
             ReDim Preserve settings_strarray(index)
             ' Record 81 is written for every Modbus remote input. Records 82 to 106, 132 to 136
             ' and 163 to 166 are written only for enabled inputs.
-            settings_strarray(index) = 81 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Enabled & Chr(34)
+            settings_strarray(index) = SETTINGS_MODBRI_MODBRI_ENABLED & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Enabled & Chr(34)
             index = index + 1
         Next
 
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 82 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Protocol & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRI_COM_MODE & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Protocol & Chr(34)
                 index = index + 1
             End If
         Next
@@ -663,7 +663,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 83 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Serial_Slave_Address & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRI_MODE_SERIAL_SLAVE_ADDRESS & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Serial_Slave_Address & Chr(34)
                 index = index + 1
             End If
         Next
@@ -672,7 +672,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 84 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Register_Address & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRI_REGISTER_START_ADDRESS & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Register_Address & Chr(34)
                 index = index + 1
             End If
         Next
@@ -680,7 +680,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 85 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Analog_Settings.Register_Data_Type & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRAI_REGISTER_DATA_TYPE & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Analog_Settings.Register_Data_Type & Chr(34)
                 index = index + 1
             End If
         Next
@@ -689,7 +689,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 87 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Word_Order & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRI_REGISTER_WORD_ORDER & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Word_Order & Chr(34)
                 index = index + 1
             End If
         Next
@@ -697,7 +697,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 88 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Analog_Settings.Calibration_points_count & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINTS_CONFIG & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Analog_Settings.Calibration_points_count & Chr(34)
                 index = index + 1
             End If
         Next
@@ -710,7 +710,7 @@ Partial Public Class Form_Settings
                 If MODBUS_Remote_Inputs(i).Analog_Settings.Calibration_points_count > 0 Then
                     For j = 0 To MODBUS_Remote_Inputs(i).Analog_Settings.Calibration_points_count - 1
                         ReDim Preserve settings_strarray(index)
-                        settings_strarray(index) = 89 & "," & 12 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(MODBUS_Remote_Inputs(i).Analog_Settings.Calibration_points(j).System_val) & Chr(34)
+                        settings_strarray(index) = SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINT_SYS_VAL & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & j + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(MODBUS_Remote_Inputs(i).Analog_Settings.Calibration_points(j).System_val) & Chr(34)
                         index = index + 1
                     Next
                 End If
@@ -722,7 +722,7 @@ Partial Public Class Form_Settings
                 If MODBUS_Remote_Inputs(i).Analog_Settings.Calibration_points_count > 0 Then
                     For j = 0 To MODBUS_Remote_Inputs(i).Analog_Settings.Calibration_points_count - 1
                         ReDim Preserve settings_strarray(index)
-                        settings_strarray(index) = 90 & "," & 12 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(MODBUS_Remote_Inputs(i).Analog_Settings.Calibration_points(j).Corrected_val) & Chr(34)
+                        settings_strarray(index) = SETTINGS_MODBRI_MODBRAI_CALIBRATION_POINT_CORRECTED_VAL & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & j + 1 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(MODBUS_Remote_Inputs(i).Analog_Settings.Calibration_points(j).Corrected_val) & Chr(34)
                         index = index + 1
                     Next
                 End If
@@ -733,22 +733,22 @@ Partial Public Class Form_Settings
         ' later as record 102.
         For i = 0 To UBound(Serial_Ports)
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 91 & "," & 13 & "," & i + 1 & "," & Chr(34) & Serial_Ports(i).Working_Mode & Chr(34)
+            settings_strarray(index) = SETTINGS_SP_SP_MODE & "," & SETTINGS_CLASS_SERIAL_PORT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Serial_Ports(i).Working_Mode & Chr(34)
             index = index + 1
         Next
         For i = 0 To UBound(Serial_Ports)
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 92 & "," & 13 & "," & i + 1 & "," & Chr(34) & Serial_Ports(i).Baud_Rate & Chr(34)
+            settings_strarray(index) = SETTINGS_SP_SP_BPS & "," & SETTINGS_CLASS_SERIAL_PORT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Serial_Ports(i).Baud_Rate & Chr(34)
             index = index + 1
         Next
         For i = 0 To UBound(Serial_Ports)
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 93 & "," & 13 & "," & i + 1 & "," & Chr(34) & Serial_Ports(i).Parity & Chr(34)
+            settings_strarray(index) = SETTINGS_SP_SP_PARITY & "," & SETTINGS_CLASS_SERIAL_PORT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Serial_Ports(i).Parity & Chr(34)
             index = index + 1
         Next
         For i = 0 To UBound(Serial_Ports)
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 94 & "," & 13 & "," & i + 1 & "," & Chr(34) & Serial_Ports(i).Flow_Control & Chr(34)
+            settings_strarray(index) = SETTINGS_SP_SP_FLOW_CONTROL & "," & SETTINGS_CLASS_SERIAL_PORT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Serial_Ports(i).Flow_Control & Chr(34)
             index = index + 1
         Next
 
@@ -757,7 +757,7 @@ Partial Public Class Form_Settings
                 ReDim Preserve settings_strarray(index)
                 ' Like records 18 to 20, this value source field is written only for enabled
                 ' channels.
-                settings_strarray(index) = 95 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Value_source_MODBRI_number & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_VALUE_SOURCE_MODBRI_NUMBER & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Value_source_MODBRI_number & Chr(34)
                 index = index + 1
             End If
         Next
@@ -766,44 +766,44 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 96 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Value_Type & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRI_TYPE & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Value_Type & Chr(34)
                 index = index + 1
             End If
         Next
 
         ReDim Preserve settings_strarray(index)
         ' The Modbus master settings (records 97 to 100) are single values with no index.
-        settings_strarray(index) = 97 & "," & 14 & "," & Chr(34) & MODBUS_Master_settings.Scan_Interval & Chr(34)
+        settings_strarray(index) = SETTINGS_MODBM_SCAN_INTERVAL & "," & SETTINGS_CLASS_MODBUS_MASTER_CONFIGURATION & "," & Chr(34) & MODBUS_Master_settings.Scan_Interval & Chr(34)
         index = index + 1
 
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 98 & "," & 14 & "," & Chr(34) & MODBUS_Master_settings.Serial_Mode_Attempts & Chr(34)
+        settings_strarray(index) = SETTINGS_MODBM_SERIAL_ATTEMPTS & "," & SETTINGS_CLASS_MODBUS_MASTER_CONFIGURATION & "," & Chr(34) & MODBUS_Master_settings.Serial_Mode_Attempts & Chr(34)
         index = index + 1
 
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 99 & "," & 14 & "," & Chr(34) & MODBUS_Master_settings.Serial_Mode_Max_Response_Time & Chr(34)
+        settings_strarray(index) = SETTINGS_MODBM_SERIAL_MAX_RESPONSE_TIME & "," & SETTINGS_CLASS_MODBUS_MASTER_CONFIGURATION & "," & Chr(34) & MODBUS_Master_settings.Serial_Mode_Max_Response_Time & Chr(34)
         index = index + 1
 
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 100 & "," & 14 & "," & Chr(34) & MODBUS_Master_settings.Serial_Mode_Delay_Between_Commands & Chr(34)
+        settings_strarray(index) = SETTINGS_MODBM_SERIAL_DELAY_BETWEEN_COMMANDS & "," & SETTINGS_CLASS_MODBUS_MASTER_CONFIGURATION & "," & Chr(34) & MODBUS_Master_settings.Serial_Mode_Delay_Between_Commands & Chr(34)
         index = index + 1
 
         ReDim Preserve settings_strarray(index)
         ' This error value belongs to group 12 but has no index field, because one value covers
         ' all remote inputs.
-        settings_strarray(index) = 101 & "," & 12 & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(MODBUS_Remote_Analog_Input_Error_Value) & Chr(34)
+        settings_strarray(index) = SETTINGS_MODBRI_MODBRAI_ERROR_VALUE & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & Chr(34) & SYS_SETTINGS_Convert_Double_2_settingsreal_datatype(MODBUS_Remote_Analog_Input_Error_Value) & Chr(34)
         index = index + 1
 
         For i = 0 To UBound(Serial_Ports)
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 102 & "," & 13 & "," & i + 1 & "," & Chr(34) & Serial_Ports(i).Stop_Bits & Chr(34)
+            settings_strarray(index) = SETTINGS_SP_SP_STOP_BITS & "," & SETTINGS_CLASS_SERIAL_PORT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Serial_Ports(i).Stop_Bits & Chr(34)
             index = index + 1
         Next
 
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 103 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Analog_Settings.Command & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRAI_COMMAND & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Analog_Settings.Command & Chr(34)
                 index = index + 1
             End If
         Next
@@ -811,19 +811,19 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 104 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Digital_Settings.Command & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRDI_COMMAND & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Digital_Settings.Command & Chr(34)
                 index = index + 1
             End If
         Next
 
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 105 & "," & 12 & "," & Chr(34) & MODBUS_Remote_Digital_Input_Error_State.ToString & Chr(34)
+        settings_strarray(index) = SETTINGS_MODBRI_MODBRDI_ERROR_STATE & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & Chr(34) & MODBUS_Remote_Digital_Input_Error_State.ToString & Chr(34)
         index = index + 1
 
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 106 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Digital_Settings.Invert_Input_State_flag.ToString & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRDI_INVERT_INPUT_STATE & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Digital_Settings.Invert_Input_State_flag.ToString & Chr(34)
                 index = index + 1
             End If
         Next
@@ -832,40 +832,40 @@ Partial Public Class Form_Settings
         ' 114 and 115, which are always written.
         If Network_Services_settings.Local_hostname <> "" Then
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 107 & "," & 16 & "," & Chr(34) & Network_Services_settings.Local_hostname & Chr(34)
+            settings_strarray(index) = SETTINGS_NETWORK_LOCAL_HOST_NAME & "," & SETTINGS_CLASS_NETWORK_SERVICES & "," & Chr(34) & Network_Services_settings.Local_hostname & Chr(34)
             index = index + 1
         End If
 
         ReDim Preserve settings_strarray(index)
         ' The Ethernet fields are written as stored. Nothing here checks their format.
-        settings_strarray(index) = 108 & "," & 15 & "," & Chr(34) & Ethernet_settings.Local_IP_address & Chr(34)
+        settings_strarray(index) = SETTINGS_ETHERNET_LOCAL_IP & "," & SETTINGS_CLASS_ETHERNET_CONFIGURATION & "," & Chr(34) & Ethernet_settings.Local_IP_address & Chr(34)
         index = index + 1
 
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 109 & "," & 15 & "," & Chr(34) & Ethernet_settings.Subnet_mask & Chr(34)
+        settings_strarray(index) = SETTINGS_ETHERNET_SUBNET_MASK & "," & SETTINGS_CLASS_ETHERNET_CONFIGURATION & "," & Chr(34) & Ethernet_settings.Subnet_mask & Chr(34)
         index = index + 1
 
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 110 & "," & 15 & "," & Chr(34) & Ethernet_settings.Default_gateway & Chr(34)
+        settings_strarray(index) = SETTINGS_ETHERNET_DEFAULT_GATEWAY & "," & SETTINGS_CLASS_ETHERNET_CONFIGURATION & "," & Chr(34) & Ethernet_settings.Default_gateway & Chr(34)
         index = index + 1
 
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 111 & "," & 15 & "," & Chr(34) & Ethernet_settings.Primary_DNS & Chr(34)
+        settings_strarray(index) = SETTINGS_ETHERNET_PRIMARY_DNS & "," & SETTINGS_CLASS_ETHERNET_CONFIGURATION & "," & Chr(34) & Ethernet_settings.Primary_DNS & Chr(34)
         index = index + 1
 
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 112 & "," & 15 & "," & Chr(34) & Ethernet_settings.Secondary_DNS & Chr(34)
+        settings_strarray(index) = SETTINGS_ETHERNET_SECONDARY_DNS & "," & SETTINGS_CLASS_ETHERNET_CONFIGURATION & "," & Chr(34) & Ethernet_settings.Secondary_DNS & Chr(34)
         index = index + 1
 
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 113 & "," & 15 & "," & Chr(34) & Ethernet_settings.Use_DHCP & Chr(34)
+        settings_strarray(index) = SETTINGS_ETHERNET_DHCP_ENABLED & "," & SETTINGS_CLASS_ETHERNET_CONFIGURATION & "," & Chr(34) & Ethernet_settings.Use_DHCP & Chr(34)
         index = index + 1
 
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 114 & "," & 16 & "," & Chr(34) & Network_Services_settings.CP_enabled & Chr(34)
+        settings_strarray(index) = SETTINGS_NETWORK_CP_TCP_ENABLED & "," & SETTINGS_CLASS_NETWORK_SERVICES & "," & Chr(34) & Network_Services_settings.CP_enabled & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 115 & "," & 16 & "," & Chr(34) & Network_Services_settings.CP_tcp_port & Chr(34)
+        settings_strarray(index) = SETTINGS_NETWORK_CP_TCP_PORT & "," & SETTINGS_CLASS_NETWORK_SERVICES & "," & Chr(34) & Network_Services_settings.CP_tcp_port & Chr(34)
         index = index + 1
 
         ' Records 116 to 119 are written for any channel, enabled or not, as long as the voice
@@ -873,35 +873,35 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Channels)
             If Channels(i).Digital_mode_settings.Low_state_voice <> "" Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 116 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.Low_state_voice & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_DIGITAL_LOW_STATE_DESCRIPTION_VOICE & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.Low_state_voice & Chr(34)
                 index = index + 1
             End If
         Next
         For i = 0 To UBound(Channels)
             If Channels(i).Digital_mode_settings.High_state_voice <> "" Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 117 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.High_state_voice & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_DIGITAL_HIGH_STATE_DESCRIPTION_VOICE & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Digital_mode_settings.High_state_voice & Chr(34)
                 index = index + 1
             End If
         Next
         For i = 0 To UBound(Channels)
             If Channels(i).Analog_mode_settings.Units_voice <> "" Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 118 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Units_voice & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_MODE_ANALOG_UNITS_DESCRIPTION_VOICE & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Analog_mode_settings.Units_voice & Chr(34)
                 index = index + 1
             End If
         Next
         For i = 0 To UBound(Channels)
             If Channels(i).Label_voice <> "" Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 119 & "," & 4 & "," & i + 1 & "," & Chr(34) & Channels(i).Label_voice & Chr(34)
+                settings_strarray(index) = SETTINGS_CH_NAME_VOICE & "," & SETTINGS_CLASS_CHANNEL_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Channels(i).Label_voice & Chr(34)
                 index = index + 1
             End If
         Next
         ' The voice name is left out when empty, the same as the system name in record 78.
         If MISC_System_Name_voice <> "" Then
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 120 & "," & 11 & "," & Chr(34) & MISC_System_Name_voice & Chr(34)
+            settings_strarray(index) = SETTINGS_MISC_SYSTEM_NAME_VOICE & "," & SETTINGS_CLASS_MISC_CONFIGURATION & "," & Chr(34) & MISC_System_Name_voice & Chr(34)
             index = index + 1
         End If
 
@@ -910,7 +910,7 @@ Partial Public Class Form_Settings
                 ReDim Preserve settings_strarray(index)
                 ' Records 132 to 136 follow record 120 in the output. The IDs in between are not
                 ' written here.
-                settings_strarray(index) = 132 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).sensor_fault_detection_flag & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_FLAG & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).sensor_fault_detection_flag & Chr(34)
                 index = index + 1
             End If
         Next
@@ -918,7 +918,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 133 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).sfd_address & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_ADDRESS & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).sfd_address & Chr(34)
                 index = index + 1
             End If
         Next
@@ -926,7 +926,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 134 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).sfd_register_mask & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_REGISTER_MASK & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).sfd_register_mask & Chr(34)
                 index = index + 1
             End If
         Next
@@ -934,7 +934,7 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 135 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).sfd_register_value & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_REGISTER_VALUE & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).sfd_register_value & Chr(34)
                 index = index + 1
             End If
         Next
@@ -942,24 +942,24 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 136 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).sfd_command & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_COMMAND & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).sfd_command & Chr(34)
                 index = index + 1
             End If
         Next
 
         'vc settings
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 137 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_DTMF_RX_sensitivity & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_DTMF_RX_SENSITIVITY & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_DTMF_RX_sensitivity & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 138 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_TONE_RX_sensitivity & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_TONE_RX_SENSITIVITY & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_TONE_RX_sensitivity & Chr(34)
         index = index + 1
 
         'alert configuration
         For i = 0 To UBound(Onboard_Relay_Config)
             ReDim Preserve settings_strarray(index)
             ' Records 139 and 141 to 143 are written for every relay.
-            settings_strarray(index) = 139 & "," & 18 & "," & i + 1 & "," & Chr(34) & Onboard_Relay_Config(i).Funct & Chr(34)
+            settings_strarray(index) = SETTINGS_RELAY_FUNCTION & "," & SETTINGS_CLASS_RELAY_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Onboard_Relay_Config(i).Funct & Chr(34)
             index = index + 1
         Next
 
@@ -968,118 +968,118 @@ Partial Public Class Form_Settings
             ' Function_alarm_channel_trigger bound, so relays may give different counts.
             For j = 0 To UBound(Onboard_Relay_Config(i).Function_alarm_channel_trigger)
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 140 & "," & 18 & "," & i + 1 & "," & j + 1 & "," & Chr(34) & Onboard_Relay_Config(i).Function_alarm_channel_trigger(j) & Chr(34)
+                settings_strarray(index) = SETTINGS_RELAY_FUNCTION_ALARM_CHANNEL_TRIGGER & "," & SETTINGS_CLASS_RELAY_CONFIGURATION & "," & i + 1 & "," & j + 1 & "," & Chr(34) & Onboard_Relay_Config(i).Function_alarm_channel_trigger(j) & Chr(34)
                 index = index + 1
             Next
         Next
 
         For i = 0 To UBound(Onboard_Relay_Config)
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 141 & "," & 18 & "," & i + 1 & "," & Chr(34) & Onboard_Relay_Config(i).Function_alarm_system_trigger & Chr(34)
+            settings_strarray(index) = SETTINGS_RELAY_FUNCTION_ALARM_SYSTEM_TRIGGER & "," & SETTINGS_CLASS_RELAY_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Onboard_Relay_Config(i).Function_alarm_system_trigger & Chr(34)
             index = index + 1
         Next
 
 
         For i = 0 To UBound(Onboard_Relay_Config)
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 142 & "," & 18 & "," & i + 1 & "," & Chr(34) & Onboard_Relay_Config(i).Function_alarm_working_mode & Chr(34)
+            settings_strarray(index) = SETTINGS_RELAY_FUNCTION_ALARM_WORKING_MODE & "," & SETTINGS_CLASS_RELAY_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Onboard_Relay_Config(i).Function_alarm_working_mode & Chr(34)
             index = index + 1
         Next
 
         For i = 0 To UBound(Onboard_Relay_Config)
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 143 & "," & 18 & "," & i + 1 & "," & Chr(34) & Onboard_Relay_Config(i).Function_alarm_mode_timeout_seconds & Chr(34)
+            settings_strarray(index) = SETTINGS_RELAY_FUNCTION_ALARM_MODE_TIMEOUT_SECONDS & "," & SETTINGS_CLASS_RELAY_CONFIGURATION & "," & i + 1 & "," & Chr(34) & Onboard_Relay_Config(i).Function_alarm_mode_timeout_seconds & Chr(34)
             index = index + 1
         Next
 
         ReDim Preserve settings_strarray(index)
         ' The buzzer records (144 to 148) have no relay index. Record 145 carries only the trigger
         ' number.
-        settings_strarray(index) = 144 & "," & 19 & "," & Chr(34) & Buzzer_Config.Funct & Chr(34)
+        settings_strarray(index) = SETTINGS_BUZZER_FUNCTION & "," & SETTINGS_CLASS_BUZZER_CONFIGURATION & "," & Chr(34) & Buzzer_Config.Funct & Chr(34)
         index = index + 1
         For j = 0 To UBound(Buzzer_Config.Function_alarm_channel_trigger)
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 145 & "," & 19 & "," & j + 1 & "," & Chr(34) & Buzzer_Config.Function_alarm_channel_trigger(j) & Chr(34)
+            settings_strarray(index) = SETTINGS_BUZZER_CHANNEL_TRIGGER & "," & SETTINGS_CLASS_BUZZER_CONFIGURATION & "," & j + 1 & "," & Chr(34) & Buzzer_Config.Function_alarm_channel_trigger(j) & Chr(34)
             index = index + 1
         Next
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 146 & "," & 19 & "," & Chr(34) & Buzzer_Config.Function_alarm_system_trigger & Chr(34)
+        settings_strarray(index) = SETTINGS_BUZZER_SYSTEM_TRIGGER & "," & SETTINGS_CLASS_BUZZER_CONFIGURATION & "," & Chr(34) & Buzzer_Config.Function_alarm_system_trigger & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 147 & "," & 19 & "," & Chr(34) & Buzzer_Config.Function_alarm_working_mode & Chr(34)
+        settings_strarray(index) = SETTINGS_BUZZER_WORKING_MODE & "," & SETTINGS_CLASS_BUZZER_CONFIGURATION & "," & Chr(34) & Buzzer_Config.Function_alarm_working_mode & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 148 & "," & 19 & "," & Chr(34) & Buzzer_Config.Function_alarm_mode_timeout_seconds & Chr(34)
+        settings_strarray(index) = SETTINGS_BUZZER_MODE_TIMEOUT_SECONDS & "," & SETTINGS_CLASS_BUZZER_CONFIGURATION & "," & Chr(34) & Buzzer_Config.Function_alarm_mode_timeout_seconds & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 149 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_today_flg & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_TODAY_FLG & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_today_flg & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 150 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_duration_seconds_flg & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_DURATION_SECONDS_FLG & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_duration_seconds_flg & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 151 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_event_analog_alarm_value_flg & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_VALUE_FLG & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_event_analog_alarm_value_flg & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 152 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_event_analog_alarm_limit_flg & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_LIMIT_FLG & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_event_analog_alarm_limit_flg & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 153 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_event_analog_alarm_duration_flg & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_EVENT_ANALOG_ALARM_DURATION_FLG & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_event_analog_alarm_duration_flg & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 154 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_event_analog_normal_value_flg & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_VALUE_FLG & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_event_analog_normal_value_flg & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 155 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_event_analog_normal_limit_flg & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_LIMIT_FLG & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_event_analog_normal_limit_flg & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 156 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_event_analog_normal_duration_flg & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_EVENT_ANALOG_NORMAL_DURATION_FLG & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_event_analog_normal_duration_flg & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 157 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_event_digital_alarm_duration_flg & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_EVENT_DIGITAL_ALARM_DURATION_FLG & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_event_digital_alarm_duration_flg & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 158 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_event_digital_normal_duration_flg & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_EVENT_DIGITAL_NORMAL_DURATION_FLG & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_event_digital_normal_duration_flg & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 159 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_realtime_analog_alarm_limit_flg & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_REALTIME_ANALOG_ALARM_LIMIT_FLG & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_realtime_analog_alarm_limit_flg & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 160 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_realtime_analog_alarm_duration_flg & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_REALTIME_ANALOG_ALARM_DURATION_FLG & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_realtime_analog_alarm_duration_flg & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 161 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_realtime_digital_alarm_duration_flg & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_REALTIME_DIGITAL_ALARM_DURATION_FLG & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_realtime_digital_alarm_duration_flg & Chr(34)
         index = index + 1
         ReDim Preserve settings_strarray(index)
-        settings_strarray(index) = 162 & "," & 7 & "," & Chr(34) & Internal_module_configuration.VC_channel_number & Chr(34)
+        settings_strarray(index) = SETTINGS_VOICE_CALL_CHANNEL_NUMBER_FLG & "," & SETTINGS_CLASS_INTERNAL_MODULE_CONFIGURATION & "," & Chr(34) & Internal_module_configuration.VC_channel_number & Chr(34)
         index = index + 1
 
         'mb extra
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 163 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).sfd_cmd_coil_quantity & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRI_SENSOR_FAULT_DETECTION_CMD_COIL_QUANTITY & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).sfd_cmd_coil_quantity & Chr(34)
                 index = index + 1
             End If
         Next
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 164 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Digital_Settings.Cmd_coil_quantity & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRDI_CMD_COIL_QUANTITY & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Digital_Settings.Cmd_coil_quantity & Chr(34)
                 index = index + 1
             End If
         Next
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 165 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Digital_Settings.Register_mask & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRDI_REGISTER_MASK & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Digital_Settings.Register_mask & Chr(34)
                 index = index + 1
             End If
         Next
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             If MODBUS_Remote_Inputs(i).Enabled = 1 Then
                 ReDim Preserve settings_strarray(index)
-                settings_strarray(index) = 166 & "," & 12 & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Digital_Settings.Register_value & Chr(34)
+                settings_strarray(index) = SETTINGS_MODBRI_MODBRDI_REGISTER_VALUE & "," & SETTINGS_CLASS_MODBUS_REMOTE_INPUT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & MODBUS_Remote_Inputs(i).Digital_Settings.Register_value & Chr(34)
                 index = index + 1
             End If
         Next
@@ -1087,7 +1087,7 @@ Partial Public Class Form_Settings
         ' Record 168 is written for every user, including those with an empty ID.
         For i = 0 To UBound(System_Users)
             ReDim Preserve settings_strarray(index)
-            settings_strarray(index) = 168 & "," & 10 & "," & i + 1 & "," & Chr(34) & System_Users(i).Voice_call_retries & Chr(34)
+            settings_strarray(index) = SETTINGS_CONTACT_VOICE_CALL_RETRIES & "," & SETTINGS_CLASS_CONTACT_CONFIGURATION & "," & i + 1 & "," & Chr(34) & System_Users(i).Voice_call_retries & Chr(34)
             index = index + 1
         Next
 
