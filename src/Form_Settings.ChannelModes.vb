@@ -32,7 +32,7 @@ Partial Public Class Form_Settings
                 End If
             Next
 
-            Dim CH_EVT_combo_value As String
+            Dim CH_Input_combo_value As String
 
             ' Sources 1 and 2 are matched by a "board,input" key, so board 3 input 5 gives "3,5".
             ' Sources 4 and 5 are matched by the MODBRI number alone. Any other source leaves
@@ -41,10 +41,10 @@ Partial Public Class Form_Settings
 
                 Case 1, 2
 
-                    CH_EVT_combo_value = CStr(Channels(ComboBox_Channel_Number.SelectedIndex).Value_source_board) & "," & CStr(Channels(ComboBox_Channel_Number.SelectedIndex).Value_source_input_number)
+                    CH_Input_combo_value = CStr(Channels(ComboBox_Channel_Number.SelectedIndex).Value_source_board) & "," & CStr(Channels(ComboBox_Channel_Number.SelectedIndex).Value_source_input_number)
 
                     For i As Integer = 0 To ComboBox_CH_Input.Items.Count - 1
-                        If CType(ComboBox_CH_Input.Items(i), Combobox_selection).SettingValue = CH_EVT_combo_value Then
+                        If CType(ComboBox_CH_Input.Items(i), Combobox_selection).SettingValue = CH_Input_combo_value Then
                             ComboBox_CH_Input.SelectedIndex = i
                             Exit For
                         End If
@@ -52,10 +52,10 @@ Partial Public Class Form_Settings
 
                 Case 4, 5
 
-                    CH_EVT_combo_value = CStr(Channels(ComboBox_Channel_Number.SelectedIndex).Value_source_MODBRI_number)
+                    CH_Input_combo_value = CStr(Channels(ComboBox_Channel_Number.SelectedIndex).Value_source_MODBRI_number)
 
                     For i As Integer = 0 To ComboBox_CH_Input.Items.Count - 1
-                        If CType(ComboBox_CH_Input.Items(i), Combobox_selection).SettingValue = CH_EVT_combo_value Then
+                        If CType(ComboBox_CH_Input.Items(i), Combobox_selection).SettingValue = CH_Input_combo_value Then
                             ComboBox_CH_Input.SelectedIndex = i
                             Exit For
                         End If
@@ -418,16 +418,16 @@ Partial Public Class Form_Settings
     ''' </summary>
     Private Sub TextBox_CH_analogmode_max_limit_delay_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_CH_analogmode_max_limit_delay.TextChanged
 
-        Dim laydelay As UInt32 = 0
+        Dim delay As UInt32 = 0
 
         If IsNumeric(TextBox_CH_analogmode_max_limit_delay.Text) AndAlso CDbl(TextBox_CH_analogmode_max_limit_delay.Text) >= 0 Then
-            laydelay = CUInt(TextBox_CH_analogmode_max_limit_delay.Text)
-            If RadioButton_CH_analogmode_max_limit_delay_minutes.Checked Then laydelay = CUInt(laydelay * 60)
+            delay = CUInt(TextBox_CH_analogmode_max_limit_delay.Text)
+            If RadioButton_CH_analogmode_max_limit_delay_minutes.Checked Then delay = CUInt(delay * 60)
         End If
 
-        If laydelay = 0 Then laydelay = 1
+        If delay = 0 Then delay = 1
 
-        Channels(ComboBox_Channel_Number.SelectedIndex).Analog_mode_settings.Max_alarm_delay = laydelay
+        Channels(ComboBox_Channel_Number.SelectedIndex).Analog_mode_settings.Max_alarm_delay = delay
 
     End Sub
 
@@ -463,16 +463,16 @@ Partial Public Class Form_Settings
     ''' </summary>
     Private Sub TextBox_CH_analogmode_min_limit_delay_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_CH_analogmode_min_limit_delay.TextChanged
 
-        Dim laydelay As UInt32 = 0
+        Dim delay As UInt32 = 0
 
         If IsNumeric(TextBox_CH_analogmode_min_limit_delay.Text) AndAlso CDbl(TextBox_CH_analogmode_min_limit_delay.Text) >= 0 Then
-            laydelay = CUInt(TextBox_CH_analogmode_min_limit_delay.Text)
-            If RadioButton_CH_analogmode_min_limit_delay_minutes.Checked Then laydelay = CUInt(laydelay * 60)
+            delay = CUInt(TextBox_CH_analogmode_min_limit_delay.Text)
+            If RadioButton_CH_analogmode_min_limit_delay_minutes.Checked Then delay = CUInt(delay * 60)
         End If
 
-        If laydelay = 0 Then laydelay = 1
+        If delay = 0 Then delay = 1
 
-        Channels(ComboBox_Channel_Number.SelectedIndex).Analog_mode_settings.Min_alarm_delay = laydelay
+        Channels(ComboBox_Channel_Number.SelectedIndex).Analog_mode_settings.Min_alarm_delay = delay
 
     End Sub
 
