@@ -408,7 +408,7 @@ Partial Public Class Form_Settings
 
                 ' The reader is declared outside the Try so that Finally can see it. If the
                 ' StreamReader constructor throws, objReader stays Nothing and Close is skipped.
-                Dim objReader As System.IO.StreamReader
+                Dim objReader As System.IO.StreamReader = Nothing
 
                 Try
 
@@ -481,9 +481,6 @@ Partial Public Class Form_Settings
             If (Form_Update_System_Configuration.Frm_Updatesysconfig_Response = 1) Then
 
                 Dim parse_failures As Integer = 0
-                Dim str() As String
-
-                str = Form_Update_System_Configuration.Frm_Updatesysconfig_sett_str_array
 
                 For i As Integer = 0 To UBound(Form_Update_System_Configuration.Frm_Updatesysconfig_sett_str_array)
 
@@ -519,7 +516,6 @@ Partial Public Class Form_Settings
         Try
 
             Dim temp_val As Integer
-            Dim temp_flg As Boolean
 
             'Internal modules module
             temp_val = Internal_module_installed

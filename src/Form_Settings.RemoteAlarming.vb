@@ -73,7 +73,7 @@ Partial Public Class Form_Settings
 
             ' A label that is Nothing also compares equal to "", so the label part is left out in
             ' both cases.
-            If Not CStr(Channels(Ch).Label) = "" Then
+            If Not Channels(Ch).Label = "" Then
                 Temp_str(0) = Temp_str(0) + "    /    " + Multilang_Message(72) + " " + Channels(Ch).Label  'Channel Label
             End If
             'Create the format of the Alarm_settings_screen
@@ -137,7 +137,7 @@ Partial Public Class Form_Settings
             Form_Remote_Alarming.Text = GroupBox46.Text
             Temp_str(0) = Multilang_Message(71) + " " + (Ch + 1).ToString
 
-            If Not CStr(Channels(Ch).Label) = "" Then
+            If Not Channels(Ch).Label = "" Then
                 Temp_str(0) = Temp_str(0) + "    /    " + Multilang_Message(72) + " " + Channels(Ch).Label  'Channel Label
             End If
             'Create the format of the Alarm_settings_screen
@@ -186,7 +186,7 @@ Partial Public Class Form_Settings
             Form_Remote_Alarming.Text = GroupBox46.Text
             Temp_str(0) = Multilang_Message(71) + " " + (Ch + 1).ToString
 
-            If Not CStr(Channels(Ch).Label) = "" Then
+            If Not Channels(Ch).Label = "" Then
                 Temp_str(0) = Temp_str(0) + "    /    " + Multilang_Message(72) + " " + Channels(Ch).Label  'Channel Label
             End If
             'Create the format of the Alarm_settings_screen
