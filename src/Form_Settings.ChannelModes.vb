@@ -207,15 +207,15 @@ Partial Public Class Form_Settings
     ''' are kept.
     ''' </summary>
     Private Sub TextBox_CH_Name_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_CH_Name.TextChanged
-        Channels(ComboBox_Channel_Number.SelectedIndex).Label = Mid(TextBox_CH_Name.Text, 1, 32)
+        Channels(ComboBox_Channel_Number.SelectedIndex).Label = Mid(TextBox_CH_Name.Text, 1, Max_Unicode_String_Length)
     End Sub
 
     Private Sub TextBox_CH_digitalmode_lowstate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_CH_digitalmode_lowstate.TextChanged
-        Channels(ComboBox_Channel_Number.SelectedIndex).Digital_mode_settings.Low_state = Mid(TextBox_CH_digitalmode_lowstate.Text, 1, 32)
+        Channels(ComboBox_Channel_Number.SelectedIndex).Digital_mode_settings.Low_state = Mid(TextBox_CH_digitalmode_lowstate.Text, 1, Max_Unicode_String_Length)
     End Sub
 
     Private Sub TextBox_CH_digitalmode_highstate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_CH_digitalmode_highstate.TextChanged
-        Channels(ComboBox_Channel_Number.SelectedIndex).Digital_mode_settings.High_state = Mid(TextBox_CH_digitalmode_highstate.Text, 1, 32)
+        Channels(ComboBox_Channel_Number.SelectedIndex).Digital_mode_settings.High_state = Mid(TextBox_CH_digitalmode_highstate.Text, 1, Max_Unicode_String_Length)
     End Sub
 
 
@@ -288,7 +288,7 @@ Partial Public Class Form_Settings
 
 
     Private Sub TextBox_CH_analogmode_unit_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_CH_analogmode_unit.TextChanged
-        Channels(ComboBox_Channel_Number.SelectedIndex).Analog_mode_settings.Units = Mid(TextBox_CH_analogmode_unit.Text, 1, 32)
+        Channels(ComboBox_Channel_Number.SelectedIndex).Analog_mode_settings.Units = Mid(TextBox_CH_analogmode_unit.Text, 1, Max_Unicode_String_Length)
     End Sub
 
     Private Sub ComboBox_CH_analogmode_decimal_digits_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox_CH_analogmode_decimal_digits.SelectedIndexChanged

@@ -26,14 +26,14 @@ Partial Public Class Form_Settings
         Dim weekday As Integer, period As Integer, event_type As Integer
 
         'Initialize schedule
-        ReDim Form_Schedule.Frm_Schedule_schedule(6, 1, 1)
+        ReDim Form_Schedule.Frm_Schedule_schedule(6, Schedule_Periods_Per_Day_max_count - 1, 1)
         ' ReDim clears whatever the previous channel left. The arrays hold 7 weekdays and 2
         ' periods, and the schedule also holds 2 event types per period.
-        ReDim Form_Schedule.Frm_Schedule_schedule_enabled(6, 1)
+        ReDim Form_Schedule.Frm_Schedule_schedule_enabled(6, Schedule_Periods_Per_Day_max_count - 1)
 
         'Put schedule from sel channel into temp form
         For weekday = 0 To 6
-            For period = 0 To 1
+            For period = 0 To Schedule_Periods_Per_Day_max_count - 1
                 Form_Schedule.Frm_Schedule_schedule_enabled(weekday, period) = Channels(ComboBox_Channel_Number.SelectedIndex).Event_schedule_enabled(weekday, period)
                 For event_type = 0 To 1
                     Form_Schedule.Frm_Schedule_schedule(weekday, period, event_type) = Channels(ComboBox_Channel_Number.SelectedIndex).Event_schedule(weekday, period, event_type)
@@ -59,7 +59,7 @@ Partial Public Class Form_Settings
         If Form_Schedule.Frm_Schedule_User_Response = 1 Then
             'User clicked OK button. We can now dovnload schedule from temp form to channel
             For weekday = 0 To 6
-                For period = 0 To 1
+                For period = 0 To Schedule_Periods_Per_Day_max_count - 1
                     Channels(ComboBox_Channel_Number.SelectedIndex).Event_schedule_enabled(weekday, period) = Form_Schedule.Frm_Schedule_schedule_enabled(weekday, period)
                     For event_type = 0 To 1
                         Channels(ComboBox_Channel_Number.SelectedIndex).Event_schedule(weekday, period, event_type) = Form_Schedule.Frm_Schedule_schedule(weekday, period, event_type)
@@ -373,8 +373,8 @@ Partial Public Class Form_Settings
         Dim cell_index As Integer
 
         'Show the user window and pass on user data
-        Form_UserConfig.Frm_UserCfg_user_settings.Tel_number = New String(1) {}
-        Form_UserConfig.Frm_UserCfg_user_settings.Email_address = New String(1) {}
+        Form_UserConfig.Frm_UserCfg_user_settings.Tel_number = New String(User_Tel_Numbers_count - 1) {}
+        Form_UserConfig.Frm_UserCfg_user_settings.Email_address = New String(User_Email_Address_count - 1) {}
 
         If Users_Grid.SelectedRows.Count > 0 Then
             ' The grid row index is used as the System_Users index, so the rows must stay in array
@@ -385,10 +385,10 @@ Partial Public Class Form_Settings
             Form_UserConfig.Frm_UserCfg_user_settings.Password = System_Users(userindex).Password
             Form_UserConfig.Frm_UserCfg_user_settings.Voice_call_ID = System_Users(userindex).Voice_call_ID
             Form_UserConfig.Frm_UserCfg_user_settings.Voice_call_PIN = System_Users(userindex).Voice_call_PIN
-            For cell_index = 0 To 1
+            For cell_index = 0 To User_Tel_Numbers_count - 1
                 Form_UserConfig.Frm_UserCfg_user_settings.Tel_number(cell_index) = System_Users(userindex).Tel_number(cell_index)
             Next cell_index
-            For cell_index = 0 To 1
+            For cell_index = 0 To User_Email_Address_count - 1
                 Form_UserConfig.Frm_UserCfg_user_settings.Email_address(cell_index) = System_Users(userindex).Email_address(cell_index)
             Next cell_index
             Form_UserConfig.Frm_UserCfg_user_settings.Flag_voice_call_cancel_recipients = System_Users(userindex).Flag_voice_call_cancel_recipients
@@ -407,10 +407,10 @@ Partial Public Class Form_Settings
                 System_Users(userindex).Password = Form_UserConfig.Frm_UserCfg_user_settings.Password
                 System_Users(userindex).Voice_call_ID = Form_UserConfig.Frm_UserCfg_user_settings.Voice_call_ID
                 System_Users(userindex).Voice_call_PIN = Form_UserConfig.Frm_UserCfg_user_settings.Voice_call_PIN
-                For cell_index = 0 To 1
+                For cell_index = 0 To User_Tel_Numbers_count - 1
                     System_Users(userindex).Tel_number(cell_index) = Form_UserConfig.Frm_UserCfg_user_settings.Tel_number(cell_index)
                 Next cell_index
-                For cell_index = 0 To 1
+                For cell_index = 0 To User_Email_Address_count - 1
                     System_Users(userindex).Email_address(cell_index) = Form_UserConfig.Frm_UserCfg_user_settings.Email_address(cell_index)
                 Next cell_index
                 System_Users(userindex).Flag_voice_call_cancel_recipients = Form_UserConfig.Frm_UserCfg_user_settings.Flag_voice_call_cancel_recipients
@@ -470,7 +470,7 @@ Partial Public Class Form_Settings
         For alrm_event_type = 0 To UBound(Channel_Remote_Alarming, 2)
             strarray(1) = strarray(1) & Multilang_Message(77) & " " & (alrm_event_type + 1).ToString & ": "
             ' There are always two recipients per event type, separated by " / ".
-            For recipient = 0 To 1
+            For recipient = 0 To User_Tel_Numbers_count - 1
                 If recipient > 0 Then strarray(1) = strarray(1) & " / "
                 strarray(1) = strarray(1) & Multilang_Message(112) & (recipient + 1).ToString & "["
                 ' Only flag value 1 gives Multilang_Message(113); every other value gives 114.
@@ -483,7 +483,7 @@ Partial Public Class Form_Settings
             strarray(1) = strarray(1) & vbNewLine
 
             strarray(2) = strarray(2) & Multilang_Message(77) & " " & (alrm_event_type + 1).ToString & ": "
-            For recipient = 0 To 1
+            For recipient = 0 To User_Tel_Numbers_count - 1
                 If recipient > 0 Then strarray(2) = strarray(2) & " / "
                 strarray(2) = strarray(2) & Multilang_Message(112) & (recipient + 1).ToString & "["
                 If Channel_Remote_Alarming(channelno, alrm_event_type).SMS_to_tel_number(recipient) = 1 Then
@@ -495,7 +495,7 @@ Partial Public Class Form_Settings
             strarray(2) = strarray(2) & vbNewLine
 
             strarray(3) = strarray(3) & Multilang_Message(77) & " " & (alrm_event_type + 1).ToString & ": "
-            For recipient = 0 To 1
+            For recipient = 0 To User_Email_Address_count - 1
                 If recipient > 0 Then strarray(3) = strarray(3) & " / "
                 strarray(3) = strarray(3) & Multilang_Message(115) & (recipient + 1).ToString & "["
                 If Channel_Remote_Alarming(channelno, alrm_event_type).Email_to_address(recipient) = 1 Then

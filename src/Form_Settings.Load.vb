@@ -107,9 +107,9 @@ Partial Public Class Form_Settings
                     .Register_Data_Type = 1
                     .Command = 3
                     .Calibration_points_count = 0
-                    ' ReDim(2) creates three slots (0 to 2) while the count stays 0. The count,
+                    ' The ReDim creates three slots (0 to 2) while the count stays 0. The count,
                     ' not the array length, says how many points are valid.
-                    ReDim .Calibration_points(2)
+                    ReDim .Calibration_points(Calibration_Points_max_count - 1)
                 End With
 
                 With .Digital_Settings
@@ -182,7 +182,7 @@ Partial Public Class Form_Settings
                 .Transducer_settings.Range_min = 4
                 .Transducer_settings.Range_max = 20
                 .Calibration_points_count = 0
-                ReDim .Calibration_points(2)
+                ReDim .Calibration_points(Calibration_Points_max_count - 1)
             End With
 
         Next
@@ -203,7 +203,7 @@ Partial Public Class Form_Settings
         Onboard_Temperature_Sensor.Temperature_units = 1
         Onboard_Temperature_Sensor.Calibration_points_count = 0
         ' This gives a single slot (index 0), which is all the offset display below reads.
-        ReDim Onboard_Temperature_Sensor.Calibration_points(0)
+        ReDim Onboard_Temperature_Sensor.Calibration_points(Internal_Temperature_Sensor_Calibration_Points_max_count - 1)
 
         For i = 0 To UBound(Channels)
             With Channels(i)
@@ -247,8 +247,8 @@ Partial Public Class Form_Settings
 
                 ' Each dimension has upper bound 6, 1 and 1, giving 7 x 2 x 2 entries. The enabled
                 ' array matches the first two dimensions.
-                ReDim .Event_schedule(6, 1, 1)
-                ReDim .Event_schedule_enabled(6, 1)
+                ReDim .Event_schedule(6, Schedule_Periods_Per_Day_max_count - 1, 1)
+                ReDim .Event_schedule_enabled(6, Schedule_Periods_Per_Day_max_count - 1)
                 ' UBound with a dimension argument walks both axes, so the whole 7 x 2 grid is
                 ' cleared.
                 For j = 0 To UBound(.Event_schedule_enabled, 1)
@@ -283,15 +283,15 @@ Partial Public Class Form_Settings
             ' dimension 1.
             For j = 0 To UBound(Channel_Remote_Alarming, 2)
                 ' Each recipient array gets two slots (0 and 1), and both flags are set to 1.
-                ReDim Channel_Remote_Alarming(i, j).Email_to_address(1)
+                ReDim Channel_Remote_Alarming(i, j).Email_to_address(User_Email_Address_count - 1)
                 For k = 0 To UBound(Channel_Remote_Alarming(i, j).Email_to_address)
                     Channel_Remote_Alarming(i, j).Email_to_address(k) = 1
                 Next
-                ReDim Channel_Remote_Alarming(i, j).SMS_to_tel_number(1)
+                ReDim Channel_Remote_Alarming(i, j).SMS_to_tel_number(User_Tel_Numbers_count - 1)
                 For k = 0 To UBound(Channel_Remote_Alarming(i, j).SMS_to_tel_number)
                     Channel_Remote_Alarming(i, j).SMS_to_tel_number(k) = 1
                 Next
-                ReDim Channel_Remote_Alarming(i, j).Voice_call_to_tel_number(1)
+                ReDim Channel_Remote_Alarming(i, j).Voice_call_to_tel_number(User_Tel_Numbers_count - 1)
                 For k = 0 To UBound(Channel_Remote_Alarming(i, j).Voice_call_to_tel_number)
                     Channel_Remote_Alarming(i, j).Voice_call_to_tel_number(k) = 1
                 Next
@@ -301,21 +301,21 @@ Partial Public Class Form_Settings
         ' The copy-paste buffer must have at least as many entries as dimension 2 of
         ' Channel_Remote_Alarming. Its arrays are only sized here, not filled.
         For j = 0 To UBound(Channel_Remote_Alarming, 2)
-            ReDim Remote_Alarming_settings_copypaste(j).Email_to_address(1)
-            ReDim Remote_Alarming_settings_copypaste(j).SMS_to_tel_number(1)
-            ReDim Remote_Alarming_settings_copypaste(j).Voice_call_to_tel_number(1)
+            ReDim Remote_Alarming_settings_copypaste(j).Email_to_address(User_Email_Address_count - 1)
+            ReDim Remote_Alarming_settings_copypaste(j).SMS_to_tel_number(User_Tel_Numbers_count - 1)
+            ReDim Remote_Alarming_settings_copypaste(j).Voice_call_to_tel_number(User_Tel_Numbers_count - 1)
         Next
 
         For i = 0 To UBound(System_Remote_Alarming)
-            ReDim System_Remote_Alarming(i).Email_to_address(1)
+            ReDim System_Remote_Alarming(i).Email_to_address(User_Email_Address_count - 1)
             For j = 0 To UBound(System_Remote_Alarming(i).Email_to_address)
                 System_Remote_Alarming(i).Email_to_address(j) = 1
             Next
-            ReDim System_Remote_Alarming(i).SMS_to_tel_number(1)
+            ReDim System_Remote_Alarming(i).SMS_to_tel_number(User_Tel_Numbers_count - 1)
             For j = 0 To UBound(System_Remote_Alarming(i).SMS_to_tel_number)
                 System_Remote_Alarming(i).SMS_to_tel_number(j) = 1
             Next
-            ReDim System_Remote_Alarming(i).Voice_call_to_tel_number(1)
+            ReDim System_Remote_Alarming(i).Voice_call_to_tel_number(User_Tel_Numbers_count - 1)
             For j = 0 To UBound(System_Remote_Alarming(i).Voice_call_to_tel_number)
                 System_Remote_Alarming(i).Voice_call_to_tel_number(j) = 1
             Next
@@ -327,12 +327,12 @@ Partial Public Class Form_Settings
                 .Password = ""
                 .Voice_call_ID = ""
                 .Voice_call_PIN = ""
-                ReDim .Email_address(1)
+                ReDim .Email_address(User_Email_Address_count - 1)
                 For j = 0 To UBound(.Email_address)
                     .Email_address(j) = ""
                 Next
 
-                ReDim .Tel_number(1)
+                ReDim .Tel_number(User_Tel_Numbers_count - 1)
                 For j = 0 To UBound(.Tel_number)
                     .Tel_number(j) = ""
                 Next
@@ -353,10 +353,10 @@ Partial Public Class Form_Settings
         Recording_Memory_Config.System_Events_Blocks = 72 '(30*72)+2*(30*60)= 4.05 MB! PLEASE NOTE THAT TWO ADDITIONAL BLOCKS ARE REQUIRED FOR FTP BULK DOWNLOAD FUNCTION !!!!
         ' Upper bound 99 gives 100 channels. The loop that follows, the memory grid and the relay
         ' and buzzer triggers all assume exactly 100.
-        ReDim Recording_Memory_Config.Channel_Records_Blocks(99)
-        ReDim Recording_Memory_Config.Channel_Events_Blocks(99)
+        ReDim Recording_Memory_Config.Channel_Records_Blocks(Channels_max_count - 1)
+        ReDim Recording_Memory_Config.Channel_Events_Blocks(Channels_max_count - 1)
 
-        For j = 0 To 99
+        For j = 0 To Channels_max_count - 1
             Recording_Memory_Config.Channel_Records_Blocks(j) = 27 '(3 * 27)+2*(3*60)= 0.426 MB ---------- (100 * 0.426 = 42.6 MB + 42.6 MB) for onboard flash memory
             Recording_Memory_Config.Channel_Events_Blocks(j) = 3
         Next
@@ -366,7 +366,7 @@ Partial Public Class Form_Settings
                 .Funct = 0
                 ' One trigger flag per channel (100 entries), all set to 1, so by default every
                 ' channel triggers the relay.
-                ReDim .Function_alarm_channel_trigger(99)
+                ReDim .Function_alarm_channel_trigger(Channels_max_count - 1)
                 For j = 0 To UBound(.Function_alarm_channel_trigger)
                     .Function_alarm_channel_trigger(j) = 1
                 Next
@@ -384,7 +384,7 @@ Partial Public Class Form_Settings
         Onboard_Relay_WorkingMode_comboarray.Add(New Combobox_selection("Timeout", 1))
 
         Buzzer_Config.Funct = 1
-        ReDim Buzzer_Config.Function_alarm_channel_trigger(99)
+        ReDim Buzzer_Config.Function_alarm_channel_trigger(Channels_max_count - 1)
         For j = 0 To UBound(Buzzer_Config.Function_alarm_channel_trigger)
             Buzzer_Config.Function_alarm_channel_trigger(j) = 1
         Next
@@ -398,7 +398,7 @@ Partial Public Class Form_Settings
         Buzzer_WorkingMode_comboarray.Add(New Combobox_selection("Intermitted with timeout", 3))
 
         '#########################################################
-        If Frm_Settings_Configuration_Action = 2 Then
+        If Frm_Settings_Configuration_Action = SysConfiguration_Load_From_File Then
 
 
             OpenFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
@@ -472,11 +472,11 @@ Partial Public Class Form_Settings
 
             '########################################################
 
-        ElseIf Frm_Settings_Configuration_Action = 1 Then
+        ElseIf Frm_Settings_Configuration_Action = SysConfiguration_Read_From_DL Then
 
             ' The action must be set before ShowDialog, because the other dialog reads it when it
             ' opens. Only a response of 1 counts as a successful read from the unit.
-            Form_Update_System_Configuration.Frm_Updatesysconfig_Action = 1
+            Form_Update_System_Configuration.Frm_Updatesysconfig_Action = Frm_Updatesysconfig_read
             Form_Update_System_Configuration.ShowDialog()
             If (Form_Update_System_Configuration.Frm_Updatesysconfig_Response = 1) Then
 
@@ -509,7 +509,7 @@ Partial Public Class Form_Settings
 
             End If
 
-        End If 'If Frm_Settings_Configuration_Action = 2 Then
+        End If 'If Frm_Settings_Configuration_Action = SysConfiguration_Load_From_File Then
 
 
         '#################################################################################
@@ -834,7 +834,7 @@ Partial Public Class Form_Settings
             CH_DigitalMode_Recording_Method_radiobarray(1).Tag = CSByte(1)
 
             ' This offers 0 to 6 decimal places, which covers the default of 1.
-            For i = 0 To 6
+            For i = 0 To Channel_analog_mode_value_max_decimal_digits
                 ComboBox_CH_analogmode_decimal_digits.Items.Add(CStr(i))
             Next
 
@@ -886,7 +886,7 @@ Partial Public Class Form_Settings
             Me.DataGridView_Memory.Item(1, 0).ReadOnly = True
 
             ' This writes 100 channel rows after the system row, so channel i is grid row i + 1.
-            For i = 0 To 99
+            For i = 0 To Channels_max_count - 1
                 Me.DataGridView_Memory.Rows.Add(Multilang_Message(71) & " " & (i + 1).ToString, Recording_Memory_Config.Channel_Records_Blocks(i).ToString, Recording_Memory_Config.Channel_Events_Blocks(i).ToString)
             Next
             ' Counted again once every row holds its values (see Update_Records_Memory_Totals).
@@ -899,10 +899,10 @@ Partial Public Class Form_Settings
 
             ' Upper bound 10 gives the 11 grid columns. The loop is fixed at five users, so
             ' System_Users needs an upper bound of at least 4. Tel_number and Email_address need
-            ' two slots each, which the ReDim(1) calls above provide.
+            ' two slots each, which the ReDim calls above provide.
             Dim user_str(10) As String
 
-            For i As Integer = 0 To 4
+            For i As Integer = 0 To System_Users_count - 1
 
                 ' The integer is converted to a string, giving a 1-based user number.
                 user_str(0) = i + 1

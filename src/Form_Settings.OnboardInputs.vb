@@ -121,7 +121,7 @@ Partial Public Class Form_Settings
         Next
 
         ' Shows the stored count over a fixed maximum of 3, e.g. "2/3".
-        Label_Cal_Points.Text = Publics.Multilang_Message(66, Nothing) & " " & Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count & "/" & CByte(3)
+        Label_Cal_Points.Text = Publics.Multilang_Message(66, Nothing) & " " & Onboard_Analog_Inputs(ComboBox_Onboard_Analog_Input_Number.SelectedIndex).Calibration_points_count & "/" & Calibration_Points_max_count
     End Sub
 
     Private Sub ComboBox_Onboard_Analog_Input_Type_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox_Onboard_Analog_Input_Type.SelectedIndexChanged

@@ -19,7 +19,7 @@ Partial Public Class Form_Settings
             ' <112>2[<114>]". 113 marks a flag equal to 1, and 114 marks any other value.
             strarray(0) = strarray(0) + Multilang_Message(77) + " " + (Alm + 1).ToString + ": "
             ' Only indexes 0 and 1 are read, so every flag array must hold at least two elements.
-            For AlmS = 0 To 1 'Can only put 2 phone numbers in now, but could be expanded to more.
+            For AlmS = 0 To User_Tel_Numbers_count - 1 'Can only put 2 phone numbers in now, but could be expanded to more.
                 If AlmS > 0 Then strarray(0) = strarray(0) + " / "
                 strarray(0) = strarray(0) + Multilang_Message(112) + (AlmS + 1).ToString + "["
                 If System_Remote_Alarming(Alm).Voice_call_to_tel_number(AlmS) = 1 Then
@@ -31,7 +31,7 @@ Partial Public Class Form_Settings
             strarray(0) = strarray(0) + CHR(13) + Chr(10)
 
             strarray(1) = strarray(1) + Multilang_Message(77) + " " + (Alm + 1).ToString + ": "
-            For AlmS = 0 To 1 'Can only put 2 phone numbers in now, but could be expanded to more.
+            For AlmS = 0 To User_Tel_Numbers_count - 1 'Can only put 2 phone numbers in now, but could be expanded to more.
                 If AlmS > 0 Then strarray(1) = strarray(1) + " / "
                 strarray(1) = strarray(1) + Multilang_Message(112) + (AlmS + 1).ToString + "["
                 If System_Remote_Alarming(Alm).SMS_to_tel_number(AlmS) = 1 Then
@@ -43,7 +43,7 @@ Partial Public Class Form_Settings
             strarray(1) = strarray(1) + CHR(13) + Chr(10)
 
             strarray(2) = strarray(2) + Multilang_Message(77) + " " + (Alm + 1).ToString + ": "
-            For AlmS = 0 To 1 'Can only put 2 addresses in now, but could be expanded to more.
+            For AlmS = 0 To User_Email_Address_count - 1 'Can only put 2 addresses in now, but could be expanded to more.
                 If AlmS > 0 Then strarray(2) = strarray(2) + " / "
                 strarray(2) = strarray(2) + Multilang_Message(115) + (AlmS + 1).ToString + "["
                 If System_Remote_Alarming(Alm).Email_to_address(AlmS) = 1 Then
@@ -87,7 +87,7 @@ Partial Public Class Form_Settings
             ' The second dimension of Channel_Remote_Alarming is the alarm number for the channel.
             ' The first dimension is the channel.
             For Alm = 0 To UBound(Channel_Remote_Alarming, 2)
-                For AlmS = 0 To 1
+                For AlmS = 0 To User_Tel_Numbers_count - 1
                     If Channel_Remote_Alarming(Ch, Alm).Voice_call_to_tel_number(AlmS) = 1 Then
                         Temp_bool(AlmS) = True
                     Else
@@ -105,7 +105,7 @@ Partial Public Class Form_Settings
                 ' The grid is read by row index, so the dialog must keep the rows in the order
                 ' they were added.
                 For Alm = 0 To UBound(Channel_Remote_Alarming, 2)
-                    For AlmS = 0 To 1
+                    For AlmS = 0 To User_Tel_Numbers_count - 1
                         ' CBool turns an unset cell value (Nothing) into False, so a blank
                         ' checkbox is stored as 0.
                         If CBool(Form_Remote_Alarming.RA_Grid.Rows(Alm).Cells(AlmS + 1).Value) Then
@@ -147,7 +147,7 @@ Partial Public Class Form_Settings
             Form_Remote_Alarming.RA_Grid.Columns(1).HeaderText = Multilang_Message(117) + " 1"
             Form_Remote_Alarming.RA_Grid.Columns(2).HeaderText = Multilang_Message(117) + " 2"
             For Alm = 0 To UBound(Channel_Remote_Alarming, 2)
-                For AlmS = 0 To 1
+                For AlmS = 0 To User_Tel_Numbers_count - 1
                     If Channel_Remote_Alarming(Ch, Alm).SMS_to_tel_number(AlmS) = 1 Then
                         Temp_bool(AlmS) = True
                     Else
@@ -159,7 +159,7 @@ Partial Public Class Form_Settings
             Form_Remote_Alarming.ShowDialog()   'This is where we wait for the user to do something
             If Form_Remote_Alarming.Frm_RemoteAlarm_User_Response = 1 Then
                 For Alm = 0 To UBound(Channel_Remote_Alarming, 2)
-                    For AlmS = 0 To 1
+                    For AlmS = 0 To User_Tel_Numbers_count - 1
                         If CBool(Form_Remote_Alarming.RA_Grid.Rows(Alm).Cells(AlmS + 1).Value) Then
                             Channel_Remote_Alarming(Ch, Alm).SMS_to_tel_number(AlmS) = 1
                         Else
@@ -196,7 +196,7 @@ Partial Public Class Form_Settings
             Form_Remote_Alarming.RA_Grid.Columns(1).HeaderText = Multilang_Message(120) + " 1"
             Form_Remote_Alarming.RA_Grid.Columns(2).HeaderText = Multilang_Message(120) + " 2"
             For Alm = 0 To UBound(Channel_Remote_Alarming, 2)
-                For AlmS = 0 To 1
+                For AlmS = 0 To User_Email_Address_count - 1
                     If Channel_Remote_Alarming(Ch, Alm).Email_to_address(AlmS) = 1 Then
                         Temp_bool(AlmS) = True
                     Else
@@ -208,7 +208,7 @@ Partial Public Class Form_Settings
             Form_Remote_Alarming.ShowDialog()   'This is where we wait for the user to do something
             If Form_Remote_Alarming.Frm_RemoteAlarm_User_Response = 1 Then
                 For Alm = 0 To UBound(Channel_Remote_Alarming, 2)
-                    For AlmS = 0 To 1
+                    For AlmS = 0 To User_Email_Address_count - 1
                         If CBool(Form_Remote_Alarming.RA_Grid.Rows(Alm).Cells(AlmS + 1).Value) Then
                             Channel_Remote_Alarming(Ch, Alm).Email_to_address(AlmS) = 1
                         Else
@@ -234,13 +234,13 @@ Partial Public Class Form_Settings
             ' Remote_Alarming_settings_copypaste needs at least as many entries as there are
             ' alarms per channel.
             For Alarm_Nr = 0 To UBound(Channel_Remote_Alarming, 2)
-                For AlmS = 0 To 1
+                For AlmS = 0 To User_Tel_Numbers_count - 1
                     Remote_Alarming_settings_copypaste(Alarm_Nr).Voice_call_to_tel_number(AlmS) = Channel_Remote_Alarming(Ch, Alarm_Nr).Voice_call_to_tel_number(AlmS)
                 Next
-                For AlmS = 0 To 1
+                For AlmS = 0 To User_Tel_Numbers_count - 1
                     Remote_Alarming_settings_copypaste(Alarm_Nr).SMS_to_tel_number(AlmS) = Channel_Remote_Alarming(Ch, Alarm_Nr).SMS_to_tel_number(AlmS)
                 Next
-                For AlmS = 0 To 1
+                For AlmS = 0 To User_Email_Address_count - 1
                     Remote_Alarming_settings_copypaste(Alarm_Nr).Email_to_address(AlmS) = Channel_Remote_Alarming(Ch, Alarm_Nr).Email_to_address(AlmS)
                 Next
             Next Alarm_Nr
@@ -258,13 +258,13 @@ Partial Public Class Form_Settings
             ' Pasting overwrites all three kinds of flag for every alarm of the selected channel
             ' with the copied values.
             For Alarm_Nr = 0 To UBound(Channel_Remote_Alarming, 2)
-                For AlmS = 0 To 1
+                For AlmS = 0 To User_Tel_Numbers_count - 1
                     Channel_Remote_Alarming(Ch, Alarm_Nr).Voice_call_to_tel_number(AlmS) = Remote_Alarming_settings_copypaste(Alarm_Nr).Voice_call_to_tel_number(AlmS)
                 Next
-                For AlmS = 0 To 1
+                For AlmS = 0 To User_Tel_Numbers_count - 1
                     Channel_Remote_Alarming(Ch, Alarm_Nr).SMS_to_tel_number(AlmS) = Remote_Alarming_settings_copypaste(Alarm_Nr).SMS_to_tel_number(AlmS)
                 Next
-                For AlmS = 0 To 1
+                For AlmS = 0 To User_Email_Address_count - 1
                     Channel_Remote_Alarming(Ch, Alarm_Nr).Email_to_address(AlmS) = Remote_Alarming_settings_copypaste(Alarm_Nr).Email_to_address(AlmS)
                 Next
             Next Alarm_Nr
@@ -309,7 +309,7 @@ Partial Public Class Form_Settings
         Form_Remote_Alarming.RA_Grid.Columns(2).HeaderText = Multilang_Message(117) + " 2"
         ' One dialog row is added per system alarm. Row i is read back as alarm i below.
         For i = 0 To UBound(System_Remote_Alarming)
-            For AlmS = 0 To 1
+            For AlmS = 0 To User_Tel_Numbers_count - 1
                 If System_Remote_Alarming(i).Voice_call_to_tel_number(AlmS) = 1 Then
                     Temp_bool(AlmS) = True
                 Else
@@ -321,7 +321,7 @@ Partial Public Class Form_Settings
         Form_Remote_Alarming.ShowDialog()   'This is where we wait for the user to do something
         If Form_Remote_Alarming.Frm_RemoteAlarm_User_Response = 1 Then
             For i = 0 To UBound(System_Remote_Alarming)
-                For AlmS = 0 To 1
+                For AlmS = 0 To User_Tel_Numbers_count - 1
                     ' A checked cell stores 1 and anything else stores 0, the same encoding the
                     ' summary strings test against.
                     If CBool(Form_Remote_Alarming.RA_Grid.Rows(i).Cells(AlmS + 1).Value) Then
@@ -359,7 +359,7 @@ Partial Public Class Form_Settings
         Form_Remote_Alarming.RA_Grid.Columns(1).HeaderText = Multilang_Message(117) + " 1"
         Form_Remote_Alarming.RA_Grid.Columns(2).HeaderText = Multilang_Message(117) + " 2"
         For i = 0 To UBound(System_Remote_Alarming)
-            For AlmS = 0 To 1
+            For AlmS = 0 To User_Tel_Numbers_count - 1
                 If System_Remote_Alarming(i).SMS_to_tel_number(AlmS) = 1 Then
                     Temp_bool(AlmS) = True
                 Else
@@ -371,7 +371,7 @@ Partial Public Class Form_Settings
         Form_Remote_Alarming.ShowDialog()   'This is where we wait for the user to do something
         If Form_Remote_Alarming.Frm_RemoteAlarm_User_Response = 1 Then
             For i = 0 To UBound(System_Remote_Alarming)
-                For AlmS = 0 To 1
+                For AlmS = 0 To User_Tel_Numbers_count - 1
                     ' Values are read before Close below. An unset cell counts as not selected.
                     If CBool(Form_Remote_Alarming.RA_Grid.Rows(i).Cells(AlmS + 1).Value) Then
                         System_Remote_Alarming(i).SMS_to_tel_number(AlmS) = 1

@@ -26,7 +26,7 @@ Partial Public Class Form_Settings
         ' throws on an unassigned array.
         For j = 0 To UBound(System_Remote_Alarming)
             ' Read configuration
-            For k = 0 To 1
+            For k = 0 To User_Email_Address_count - 1
                 ' Recipient flags are stored as 1 or 0. Any value other than 1 shows as unchecked.
                 If System_Remote_Alarming(j).Email_to_address(k) = 1 Then
                     ch_box(k) = True
@@ -40,7 +40,7 @@ Partial Public Class Form_Settings
         If Form_Remote_Alarming.Frm_RemoteAlarm_User_Response = 1 Then
             For j = 0 To UBound(System_Remote_Alarming)
                 ' Read configuration
-                For k = 0 To 1
+                For k = 0 To User_Email_Address_count - 1
                     ' Rows are read back by position, so row j must still match alarm j. This
                     ' holds only because the rows were added in array order and the array length
                     ' did not change while the dialog was open.
