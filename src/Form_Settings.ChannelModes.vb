@@ -39,7 +39,7 @@ Partial Public Class Form_Settings
             ' ComboBox_CH_Input as it was.
             Select Case Channels(ComboBox_Channel_Number.SelectedIndex).Value_source_config
 
-                Case 1, 2
+                Case Output_of_single_discrete_di, Output_of_single_discrete_ai
 
                     CH_Input_combo_value = CStr(Channels(ComboBox_Channel_Number.SelectedIndex).Value_source_board) & "," & CStr(Channels(ComboBox_Channel_Number.SelectedIndex).Value_source_input_number)
 
@@ -50,7 +50,7 @@ Partial Public Class Form_Settings
                         End If
                     Next
 
-                Case 4, 5
+                Case Output_of_analog_MODBUS_remote_input, Output_of_digital_MODBUS_remote_input
 
                     CH_Input_combo_value = CStr(Channels(ComboBox_Channel_Number.SelectedIndex).Value_source_MODBRI_number)
 
@@ -88,17 +88,17 @@ Partial Public Class Form_Settings
             ' this mapping, so change both together.
             Select Case Channels(ComboBox_Channel_Number.SelectedIndex).Analog_mode_settings.Recording_mode
 
-                Case 0
+                Case No_recording
 
                     GroupBox31.Enabled = False
                     GroupBox32.Enabled = False
 
-                Case 1
+                Case Time_period
 
                     GroupBox31.Enabled = True
                     GroupBox32.Enabled = False
 
-                Case 2
+                Case Value_threshold
 
                     GroupBox31.Enabled = False
                     GroupBox32.Enabled = True
@@ -308,17 +308,17 @@ Partial Public Class Form_Settings
                 Channels(ComboBox_Channel_Number.SelectedIndex).Analog_mode_settings.Recording_mode = CInt(CH_AnalogMode_Recording_Method_radiobarray(i).Tag)
                 Select Case Channels(ComboBox_Channel_Number.SelectedIndex).Analog_mode_settings.Recording_mode
 
-                    Case 0
+                    Case No_recording
 
                         GroupBox31.Enabled = False
                         GroupBox32.Enabled = False
 
-                    Case 1
+                    Case Time_period
 
                         GroupBox31.Enabled = True
                         GroupBox32.Enabled = False
 
-                    Case 2
+                    Case Value_threshold
 
                         GroupBox31.Enabled = False
                         GroupBox32.Enabled = True

@@ -180,7 +180,7 @@ Partial Public Class Form_Settings
                 'Set input selection to first input
                 ComboBox_CH_Input.SelectedIndex = 0
                 'Check if we need to change mode
-                If Onboard_Digital_Inputs(0).Working_mode = 2 Then
+                If Onboard_Digital_Inputs(0).Working_mode = Pulse_Counter Then
                     is_analog = True
                 Else
                     is_analog = False
@@ -284,7 +284,7 @@ Partial Public Class Form_Settings
                     tmp_array = Split(CStr(ComboBox_CH_Input.SelectedValue), ",")
 
                     'Check if we need to change mode
-                    If Onboard_Digital_Inputs(CInt(tmp_array(1)) - 1).Working_mode = 2 Then
+                    If Onboard_Digital_Inputs(CInt(tmp_array(1)) - 1).Working_mode = Pulse_Counter Then
                         use_analog = True
                     Else
                         use_analog = False

@@ -10,11 +10,11 @@ Partial Public Class Form_Settings
     Private Sub Form_Settings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
-        Internal_module_installed = 0
+        Internal_module_installed = No_module_installed
         ' Value 0 matches the default at the line above, so the first entry is selected unless
         ' something else is loaded.
-        Internal_module_installed_comboarray.Add(New Combobox_selection(Multilang_Message(73), 0))
-        Internal_module_installed_comboarray.Add(New Combobox_selection("PSTN-VM-1", 1))
+        Internal_module_installed_comboarray.Add(New Combobox_selection(Multilang_Message(73), No_module_installed))
+        Internal_module_installed_comboarray.Add(New Combobox_selection("PSTN-VM-1", PSTN_VM_1))
 
 
         'setup default values
@@ -45,8 +45,8 @@ Partial Public Class Form_Settings
         ' Every port gets defaults, but the dialog shows and edits only Serial_Ports(0).
         For i = 0 To UBound(Serial_Ports)
             Serial_Ports(i).Baud_Rate = 9600
-            Serial_Ports(i).Flow_Control = 0
-            Serial_Ports(i).Parity = 0
+            Serial_Ports(i).Flow_Control = SP_FlowC_NONE
+            Serial_Ports(i).Parity = SP_Parity_NONE
             Serial_Ports(i).Stop_Bits = 1
             Serial_Ports(i).Working_Mode = 0
         Next
@@ -55,12 +55,12 @@ Partial Public Class Form_Settings
         Serial_Port_Function_comboarray.Add(New Combobox_selection("MODBUS Master", 1))
 
         'SP parity
-        Serial_Port_Parity_comboarray.Add(New Combobox_selection("None", 0))
-        Serial_Port_Parity_comboarray.Add(New Combobox_selection("Odd", 1))
-        Serial_Port_Parity_comboarray.Add(New Combobox_selection("Even", 2))
+        Serial_Port_Parity_comboarray.Add(New Combobox_selection("None", SP_Parity_NONE))
+        Serial_Port_Parity_comboarray.Add(New Combobox_selection("Odd", SP_Parity_ODD))
+        Serial_Port_Parity_comboarray.Add(New Combobox_selection("Even", SP_Parity_EVEN))
 
         'SP flow
-        Serial_Port_Flow_Control_comboarray.Add(New Combobox_selection("None", 0))
+        Serial_Port_Flow_Control_comboarray.Add(New Combobox_selection("None", SP_FlowC_NONE))
 
 
         'load or generate setting arrays and variables not stored in memory
@@ -91,11 +91,11 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(MODBUS_Remote_Inputs)
             With MODBUS_Remote_Inputs(i)
                 .Enabled = 0
-                .Protocol = 0
-                .Value_Type = 0
+                .Protocol = MODBUS_Protocol_Serial_RTU
+                .Value_Type = MODBUS_RI_Value_Type_Analog
                 .Serial_Slave_Address = 1
                 .Register_Address = 0
-                .Word_Order = 0
+                .Word_Order = MODBUS_RI_Word_Order_LOW_WORD_FIRST
                 .sensor_fault_detection_flag = 0
                 .sfd_address = 0
                 .sfd_command = 3
@@ -104,8 +104,8 @@ Partial Public Class Form_Settings
                 .sfd_register_value = 0
 
                 With .Analog_Settings
-                    .Register_Data_Type = 1
-                    .Command = 3
+                    .Register_Data_Type = MODBUS_RAI_Register_Type_S16
+                    .Command = MODBUS_RAI_Command_Read_Holding_Registers
                     .Calibration_points_count = 0
                     ' The ReDim creates three slots (0 to 2) while the count stays 0. The count,
                     ' not the array length, says how many points are valid.
@@ -114,7 +114,7 @@ Partial Public Class Form_Settings
 
                 With .Digital_Settings
                     .Invert_Input_State_flag = 0
-                    .Command = 1
+                    .Command = MODBUS_RDI_Command_Read_Coil_Status
                     .Cmd_coil_quantity = 1
                     .Register_mask = 0
                     .Register_value = 0
@@ -126,30 +126,30 @@ Partial Public Class Form_Settings
 
         MODBUS_Remote_Digital_Input_Error_State = 1
 
-        MODBUS_RI_Protocol_comboarray.Add(New Combobox_selection("Serial RTU", 0))
+        MODBUS_RI_Protocol_comboarray.Add(New Combobox_selection("Serial RTU", MODBUS_Protocol_Serial_RTU))
 
-        MODBUS_RI_Word_Order_comboarray.Add(New Combobox_selection("Low word first", 0))
-        MODBUS_RI_Word_Order_comboarray.Add(New Combobox_selection("High word first", 1))
+        MODBUS_RI_Word_Order_comboarray.Add(New Combobox_selection("Low word first", MODBUS_RI_Word_Order_LOW_WORD_FIRST))
+        MODBUS_RI_Word_Order_comboarray.Add(New Combobox_selection("High word first", MODBUS_RI_Word_Order_HIGH_WORD_FIRST))
 
-        MODBUS_RI_Value_Type_comboarray.Add(New Combobox_selection(Multilang_Message(75), 0))
-        MODBUS_RI_Value_Type_comboarray.Add(New Combobox_selection(Multilang_Message(76), 1))
+        MODBUS_RI_Value_Type_comboarray.Add(New Combobox_selection(Multilang_Message(75), MODBUS_RI_Value_Type_Analog))
+        MODBUS_RI_Value_Type_comboarray.Add(New Combobox_selection(Multilang_Message(76), MODBUS_RI_Value_Type_Digital))
 
         ' The display order differs from the SettingValue order (6, 7, 0, 1...). A combo entry
         ' must be matched by SettingValue, never by its list index.
-        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("8-bit unsigned integer", 6))
-        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("8-bit signed integer", 7))
-        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("16-bit unsigned integer", 0))
-        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("16-bit signed integer", 1))
-        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("32-bit unsigned integer", 2))
-        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("32-bit signed integer", 3))
-        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("32-bit IEEE-754 floating point", 4))
-        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("64-bit IEEE-754 floating point", 5))
+        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("8-bit unsigned integer", MODBUS_RAI_Register_Type_U8))
+        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("8-bit signed integer", MODBUS_RAI_Register_Type_S8))
+        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("16-bit unsigned integer", MODBUS_RAI_Register_Type_U16))
+        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("16-bit signed integer", MODBUS_RAI_Register_Type_S16))
+        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("32-bit unsigned integer", MODBUS_RAI_Register_Type_U32))
+        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("32-bit signed integer", MODBUS_RAI_Register_Type_S32))
+        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("32-bit IEEE-754 floating point", MODBUS_RAI_Register_Type_FP32))
+        MODBUS_RAI_Register_Data_Type_comboarray.Add(New Combobox_selection("64-bit IEEE-754 floating point", MODBUS_RAI_Register_Type_FP64))
 
-        MODBUS_RAI_Command_comboarray.Add(New Combobox_selection("Read holding registers (0x03)", 3))
-        MODBUS_RAI_Command_comboarray.Add(New Combobox_selection("Read input registers (0x04)", 4))
+        MODBUS_RAI_Command_comboarray.Add(New Combobox_selection("Read holding registers (0x03)", MODBUS_RAI_Command_Read_Holding_Registers))
+        MODBUS_RAI_Command_comboarray.Add(New Combobox_selection("Read input registers (0x04)", MODBUS_RAI_Command_Read_Input_Registers))
 
-        MODBUS_RDI_Command_comboarray.Add(New Combobox_selection("Read coil status (0x01)", 1))
-        MODBUS_RDI_Command_comboarray.Add(New Combobox_selection("Read input status (0x02)", 2))
+        MODBUS_RDI_Command_comboarray.Add(New Combobox_selection("Read coil status (0x01)", MODBUS_RDI_Command_Read_Coil_Status))
+        MODBUS_RDI_Command_comboarray.Add(New Combobox_selection("Read input status (0x02)", MODBUS_RDI_Command_Read_Input_Status))
         MODBUS_RDI_Command_comboarray.Add(New Combobox_selection("Read holding registers (0x03)", 3))
         MODBUS_RDI_Command_comboarray.Add(New Combobox_selection("Read input registers (0x04)", 4))
 
@@ -161,24 +161,24 @@ Partial Public Class Form_Settings
         For i = 0 To UBound(Onboard_Digital_Inputs)
             With Onboard_Digital_Inputs(i)
                 .Enabled = 0
-                .Working_mode = 1
+                .Working_mode = State
                 .State_mode_settings.StateInversion = 0
-                .Counter_mode_settings.Pulse_Edge = 1
+                .Counter_mode_settings.Pulse_Edge = Low_Edge
                 .Counter_mode_settings.Value_per_count = 1
             End With
         Next
 
         ' Working modes start at 1 with no 0 entry, and the default Working_mode of 1 selects the
         ' first item.
-        Onboard_DI_Workingmode_comboarray.Add(New Combobox_selection(Multilang_Message(76), 1))
-        Onboard_DI_Workingmode_comboarray.Add(New Combobox_selection(Multilang_Message(78), 2))
+        Onboard_DI_Workingmode_comboarray.Add(New Combobox_selection(Multilang_Message(76), State))
+        Onboard_DI_Workingmode_comboarray.Add(New Combobox_selection(Multilang_Message(78), Pulse_Counter))
 
         For i = 0 To UBound(Onboard_Analog_Inputs)
             With Onboard_Analog_Inputs(i)
                 .Enabled = 0
                 ' Sensor type 1 is the first entry in the list built below.
-                .Sensor_type = 1
-                .Temperature_settings.Temperature_units = 1
+                .Sensor_type = PT100_392
+                .Temperature_settings.Temperature_units = Celsius
                 .Transducer_settings.Range_min = 4
                 .Transducer_settings.Range_max = 20
                 .Calibration_points_count = 0
@@ -187,20 +187,20 @@ Partial Public Class Form_Settings
 
         Next
 
-        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("RTD PT100 (392) 3-wire", 1))
-        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("RTD PT100 (385) 3-wire", 2))
-        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("RTD PT1000 (392) 3-wire", 3))
-        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("RTD PT1000 (385) 3-wire", 4))
-        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("Thermocouple J", 5))
-        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("Thermocouple K", 6))
-        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("Thermocouple T", 7))
-        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("Thermocouple N", 8))
-        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("Thermocouple S", 9))
-        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("Linear 4-20 mA", 10))
-        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("Linear 0-1 V", 11))
+        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("RTD PT100 (392) 3-wire", PT100_392))
+        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("RTD PT100 (385) 3-wire", PT100_385))
+        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("RTD PT1000 (392) 3-wire", PT1000_392))
+        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("RTD PT1000 (385) 3-wire", PT1000_385))
+        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("Thermocouple J", TC_J))
+        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("Thermocouple K", TC_K))
+        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("Thermocouple T", TC_T))
+        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("Thermocouple N", TC_N))
+        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("Thermocouple S", TC_S))
+        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("Linear 4-20 mA", transducer_4_20mA))
+        Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("Linear 0-1 V", transducer_0_1V))
         Onboard_AI_SensorType_comboarray.Add(New Combobox_selection("MB1-TSx", 12))
 
-        Onboard_Temperature_Sensor.Temperature_units = 1
+        Onboard_Temperature_Sensor.Temperature_units = Celsius
         Onboard_Temperature_Sensor.Calibration_points_count = 0
         ' This gives a single slot (index 0), which is all the offset display below reads.
         ReDim Onboard_Temperature_Sensor.Calibration_points(Internal_Temperature_Sensor_Calibration_Points_max_count - 1)
@@ -209,8 +209,8 @@ Partial Public Class Form_Settings
             With Channels(i)
                 .Enabled = 0
                 With .Digital_mode_settings
-                    .Recording_mode = 0
-                    .Alarm_state_config = 0
+                    .Recording_mode = No_recording
+                    .Alarm_state_config = No_alarm_state
                     .Alarm_state_delay = 60
                     .Normal_state_delay = 1
                     .Generate_alarm_event = 1
@@ -234,7 +234,7 @@ Partial Public Class Form_Settings
                     .Min_alarm_value = 0
                     .Min_recording_limit = 0
                     .Normal_state_delay = 1
-                    .Recording_mode = 0
+                    .Recording_mode = No_recording
                     .Recording_period = 600
                     .Recording_val_threshold = 1
                     .Units = ""
@@ -261,7 +261,7 @@ Partial Public Class Form_Settings
                 .Label_voice = ""
 
                 ' Source 2 matches the second entry in the source list.
-                .Value_source_config = 2
+                .Value_source_config = Output_of_single_discrete_ai
                 .Value_source_board = 0
                 .Value_source_input_number = 1
                 .Value_source_MODBRI_number = 1
@@ -271,11 +271,11 @@ Partial Public Class Form_Settings
 
         ' Value 5 is listed before value 4, so the list position of a source does not equal its
         ' setting value.
-        CH_Source_comboarray.Add(New Combobox_selection(Multilang_Message(79), 1))
-        CH_Source_comboarray.Add(New Combobox_selection(Multilang_Message(80), 2))
-        CH_Source_comboarray.Add(New Combobox_selection(Multilang_Message(81), 3))
-        CH_Source_comboarray.Add(New Combobox_selection(Multilang_Message(83), 5))
-        CH_Source_comboarray.Add(New Combobox_selection(Multilang_Message(82), 4))
+        CH_Source_comboarray.Add(New Combobox_selection(Multilang_Message(79), Output_of_single_discrete_di))
+        CH_Source_comboarray.Add(New Combobox_selection(Multilang_Message(80), Output_of_single_discrete_ai))
+        CH_Source_comboarray.Add(New Combobox_selection(Multilang_Message(81), Output_of_onboard_ts))
+        CH_Source_comboarray.Add(New Combobox_selection(Multilang_Message(83), Output_of_digital_MODBUS_remote_input))
+        CH_Source_comboarray.Add(New Combobox_selection(Multilang_Message(82), Output_of_analog_MODBUS_remote_input))
 
 
         For i = 0 To UBound(Channel_Remote_Alarming)
@@ -363,7 +363,7 @@ Partial Public Class Form_Settings
 
         For i = 0 To UBound(Onboard_Relay_Config)
             With Onboard_Relay_Config(i)
-                .Funct = 0
+                .Funct = RELAY_Function_Disabled
                 ' One trigger flag per channel (100 entries), all set to 1, so by default every
                 ' channel triggers the relay.
                 ReDim .Function_alarm_channel_trigger(Channels_max_count - 1)
@@ -371,31 +371,31 @@ Partial Public Class Form_Settings
                     .Function_alarm_channel_trigger(j) = 1
                 Next
                 .Function_alarm_system_trigger = 1
-                .Function_alarm_working_mode = 0
+                .Function_alarm_working_mode = RELAY_WorkMode_Constant
                 .Function_alarm_mode_timeout_seconds = 60
             End With
         Next
 
-        Onboard_Relay_Function_comboarray.Add(New Combobox_selection("Disabled", 0))
-        Onboard_Relay_Function_comboarray.Add(New Combobox_selection("Alarm N.O.", 1))
-        Onboard_Relay_Function_comboarray.Add(New Combobox_selection("Alarm N.C.", 2))
+        Onboard_Relay_Function_comboarray.Add(New Combobox_selection("Disabled", RELAY_Function_Disabled))
+        Onboard_Relay_Function_comboarray.Add(New Combobox_selection("Alarm N.O.", RELAY_Function_Alarm_NO))
+        Onboard_Relay_Function_comboarray.Add(New Combobox_selection("Alarm N.C.", RELAY_Function_Alarm_NC))
 
-        Onboard_Relay_WorkingMode_comboarray.Add(New Combobox_selection("Enabled during alarm", 0))
-        Onboard_Relay_WorkingMode_comboarray.Add(New Combobox_selection("Timeout", 1))
+        Onboard_Relay_WorkingMode_comboarray.Add(New Combobox_selection("Enabled during alarm", RELAY_WorkMode_Constant))
+        Onboard_Relay_WorkingMode_comboarray.Add(New Combobox_selection("Timeout", RELAY_WorkMode_Constant_Timeout))
 
-        Buzzer_Config.Funct = 1
+        Buzzer_Config.Funct = BUZZER_Function_Alarm
         ReDim Buzzer_Config.Function_alarm_channel_trigger(Channels_max_count - 1)
         For j = 0 To UBound(Buzzer_Config.Function_alarm_channel_trigger)
             Buzzer_Config.Function_alarm_channel_trigger(j) = 1
         Next
         Buzzer_Config.Function_alarm_system_trigger = 1
-        Buzzer_Config.Function_alarm_working_mode = 1
+        Buzzer_Config.Function_alarm_working_mode = BUZZER_WorkMode_Intermitted
         Buzzer_Config.Function_alarm_mode_timeout_seconds = 60
 
-        Buzzer_WorkingMode_comboarray.Add(New Combobox_selection("Constant during alarm", 0))
-        Buzzer_WorkingMode_comboarray.Add(New Combobox_selection("Intermitted during alarm", 1))
-        Buzzer_WorkingMode_comboarray.Add(New Combobox_selection("Constant with timeout", 2))
-        Buzzer_WorkingMode_comboarray.Add(New Combobox_selection("Intermitted with timeout", 3))
+        Buzzer_WorkingMode_comboarray.Add(New Combobox_selection("Constant during alarm", BUZZER_WorkMode_Constant))
+        Buzzer_WorkingMode_comboarray.Add(New Combobox_selection("Intermitted during alarm", BUZZER_WorkMode_Intermitted))
+        Buzzer_WorkingMode_comboarray.Add(New Combobox_selection("Constant with timeout", BUZZER_WorkMode_Constant_Timeout))
+        Buzzer_WorkingMode_comboarray.Add(New Combobox_selection("Intermitted with timeout", BUZZER_WorkMode_Intermitted_Timeout))
 
         '#########################################################
         If Frm_Settings_Configuration_Action = SysConfiguration_Load_From_File Then
@@ -697,13 +697,13 @@ Partial Public Class Form_Settings
             Onboard_DI_Pulseedgedetection_radiobarray(0).Text = Multilang_Message(94)
             ' Tag holds the setting value as an SByte, and the selected button is later found by
             ' this Tag.
-            Onboard_DI_Pulseedgedetection_radiobarray(0).Tag = CSByte(1)
+            Onboard_DI_Pulseedgedetection_radiobarray(0).Tag = Low_Edge
 
             Onboard_DI_Pulseedgedetection_radiobarray(1).Text = Multilang_Message(95)
-            Onboard_DI_Pulseedgedetection_radiobarray(1).Tag = CSByte(2)
+            Onboard_DI_Pulseedgedetection_radiobarray(1).Tag = High_Edge
 
             Onboard_DI_Pulseedgedetection_radiobarray(2).Text = Multilang_Message(96)
-            Onboard_DI_Pulseedgedetection_radiobarray(2).Tag = CSByte(3)
+            Onboard_DI_Pulseedgedetection_radiobarray(2).Tag = Both_Edges
 
             '###############################################################################################
             Me.ComboBox_Onboard_Digital_Input_Type.DisplayMember = "DisplayString"
@@ -731,13 +731,13 @@ Partial Public Class Form_Settings
             Next
 
             Onboard_AI_TemperatureUnits_radiobarray(0).Text = Multilang_Message(97)
-            Onboard_AI_TemperatureUnits_radiobarray(0).Tag = CSByte(1)
+            Onboard_AI_TemperatureUnits_radiobarray(0).Tag = Celsius
 
             Onboard_AI_TemperatureUnits_radiobarray(1).Text = Multilang_Message(98)
-            Onboard_AI_TemperatureUnits_radiobarray(1).Tag = CSByte(2)
+            Onboard_AI_TemperatureUnits_radiobarray(1).Tag = Fahrenheit
 
             Onboard_AI_TemperatureUnits_radiobarray(2).Text = Multilang_Message(99)
-            Onboard_AI_TemperatureUnits_radiobarray(2).Tag = CSByte(3)
+            Onboard_AI_TemperatureUnits_radiobarray(2).Tag = Kelvin
 
             '###################################################################################################
             Me.ComboBox_Onboard_Analog_Input_Type.DisplayMember = "DisplayString"
@@ -765,13 +765,13 @@ Partial Public Class Form_Settings
             Next
 
             Onboard_TS_TemperatureUnits_radiobarray(0).Text = Multilang_Message(97)
-            Onboard_TS_TemperatureUnits_radiobarray(0).Tag = CSByte(1)
+            Onboard_TS_TemperatureUnits_radiobarray(0).Tag = Celsius
 
             Onboard_TS_TemperatureUnits_radiobarray(1).Text = Multilang_Message(98)
-            Onboard_TS_TemperatureUnits_radiobarray(1).Tag = CSByte(2)
+            Onboard_TS_TemperatureUnits_radiobarray(1).Tag = Fahrenheit
 
             Onboard_TS_TemperatureUnits_radiobarray(2).Text = Multilang_Message(99)
-            Onboard_TS_TemperatureUnits_radiobarray(2).Tag = CSByte(3)
+            Onboard_TS_TemperatureUnits_radiobarray(2).Tag = Kelvin
 
             For i As Integer = 0 To UBound(Onboard_TS_TemperatureUnits_radiobarray) Step 1
 
@@ -808,13 +808,13 @@ Partial Public Class Form_Settings
             Next
 
             CH_AnalogMode_Recording_Method_radiobarray(0).Text = Multilang_Message(100)
-            CH_AnalogMode_Recording_Method_radiobarray(0).Tag = CSByte(0)
+            CH_AnalogMode_Recording_Method_radiobarray(0).Tag = No_recording
 
             CH_AnalogMode_Recording_Method_radiobarray(1).Text = Multilang_Message(101)
-            CH_AnalogMode_Recording_Method_radiobarray(1).Tag = CSByte(1)
+            CH_AnalogMode_Recording_Method_radiobarray(1).Tag = Time_period
 
             CH_AnalogMode_Recording_Method_radiobarray(2).Text = Multilang_Message(102)
-            CH_AnalogMode_Recording_Method_radiobarray(2).Tag = CSByte(2)
+            CH_AnalogMode_Recording_Method_radiobarray(2).Tag = Value_threshold
 
             ReDim CH_DigitalMode_Recording_Method_radiobarray(1)
 
@@ -828,10 +828,10 @@ Partial Public Class Form_Settings
             Next
 
             CH_DigitalMode_Recording_Method_radiobarray(0).Text = Multilang_Message(100)
-            CH_DigitalMode_Recording_Method_radiobarray(0).Tag = CSByte(0)
+            CH_DigitalMode_Recording_Method_radiobarray(0).Tag = No_recording
 
             CH_DigitalMode_Recording_Method_radiobarray(1).Text = Multilang_Message(103)
-            CH_DigitalMode_Recording_Method_radiobarray(1).Tag = CSByte(1)
+            CH_DigitalMode_Recording_Method_radiobarray(1).Tag = On_state_changes
 
             ' This offers 0 to 6 decimal places, which covers the default of 1.
             For i = 0 To Channel_analog_mode_value_max_decimal_digits
@@ -852,17 +852,17 @@ Partial Public Class Form_Settings
             ' locations are set one by one.
             CH_DigitalMode_Alarm_State_radiobarray(0).Location = New Point(6, 21)
             CH_DigitalMode_Alarm_State_radiobarray(0).Text = Multilang_Message(105)
-            CH_DigitalMode_Alarm_State_radiobarray(0).Tag = CSByte(1)
+            CH_DigitalMode_Alarm_State_radiobarray(0).Tag = Alarm_state_high
 
             CH_DigitalMode_Alarm_State_radiobarray(1).Location = New Point(106, 21)
             CH_DigitalMode_Alarm_State_radiobarray(1).Text = Multilang_Message(104)
-            CH_DigitalMode_Alarm_State_radiobarray(1).Tag = CSByte(2)
+            CH_DigitalMode_Alarm_State_radiobarray(1).Tag = Alarm_state_low
 
             CH_DigitalMode_Alarm_State_radiobarray(2).Location = New Point(220, 21)
             CH_DigitalMode_Alarm_State_radiobarray(2).Text = Multilang_Message(106)
             ' The third button carries Tag 0, not 2, so an alarm state must be found by Tag, never
             ' by its position in the array.
-            CH_DigitalMode_Alarm_State_radiobarray(2).Tag = CSByte(0)
+            CH_DigitalMode_Alarm_State_radiobarray(2).Tag = No_alarm_state
 
 
             Me.ComboBox_CH_Input.DisplayMember = "DisplayString"
@@ -1007,7 +1007,7 @@ Partial Public Class Form_Settings
             Me.ComboBox8.ValueMember = "SettingValue"
             Me.ComboBox8.DataSource = Buzzer_WorkingMode_comboarray
 
-            If (Buzzer_Config.Funct = 1) Then
+            If (Buzzer_Config.Funct = BUZZER_Function_Alarm) Then
                 CheckBox3.Checked = True
             Else
                 CheckBox3.Checked = False
