@@ -90,12 +90,13 @@ Public Class frm_voice_description
 
         ' Adds 2 for the "n" prefix and the comma. The length is taken from the parsed value, so
         ' leading zeros typed in the box are not counted.
-        Message_length = Len(CInt(MaskedTextBox_Number.Text).ToString) + 2
+        Dim number As Integer = CInt(MaskedTextBox_Number.Text)
+        Message_length = Len(number.ToString) + 2
         If Message_length + Len(Voice_Message_Setting_String) > Max_Ascii_String_Length Then
             Call MsgBox(Multilang_Message(209), 48, Multilang_Message(210))
         Else
             If Voice_Message_Setting_String <> "" Then Voice_Message_Setting_String += ","
-            Voice_Message_Setting_String += "n" + CInt(MaskedTextBox_Number.Text).ToString
+            Voice_Message_Setting_String += "n" + number.ToString
             Label_main.Text = Convert_VoiceMsg_Setting_to_String(Voice_Message_Type, Voice_Message_Language, Voice_Message_Setting_String)
             ' The box is cleared only on success, so a rejected number stays in the box for
             ' editing.
