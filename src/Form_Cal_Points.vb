@@ -39,7 +39,7 @@ Public Class Form_Cal_Points
                     ' Duplicates are judged by system value only, compared exactly after
                     ' conversion to Double.
                     If Frm_Cal_Points_Calibration_Points(n).System_val = CDbl(TextBox_Sysval.Text) Then
-                        MsgBox(Multilang_Message(131), 16, Multilang_Message(86))
+                        MsgBox(Multilang_Message(131), MsgBoxStyle.Critical, Multilang_Message(86))
                         Exit Sub
                     End If
                 Next
@@ -53,7 +53,7 @@ Public Class Form_Cal_Points
             Update_Calpoints()
         Else
 
-            MsgBox(Multilang_Message(132), 16, Multilang_Message(86))
+            MsgBox(Multilang_Message(132), MsgBoxStyle.Critical, Multilang_Message(86))
             Exit Sub
         End If
     End Sub

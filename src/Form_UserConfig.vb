@@ -62,40 +62,40 @@ Public Class Form_UserConfig
             Frm_UserCfg_user_settings.Flag_voice_call_cancel_recipients = 0
         Else
             If Len(TextBox_ID.Text) > Max_Ascii_String_Length Then 'ID überprüfen
-                MsgBox(Multilang_Message(133), 16, Multilang_Message(86))
+                MsgBox(Multilang_Message(133), MsgBoxStyle.Critical, Multilang_Message(86))
                 Exit Sub
             End If
             If TextBox_Password.Text <> TextBox_Passwordretype.Text Then 'PASSWORTE überprüfen
-                MsgBox(Multilang_Message(134), 16, Multilang_Message(86))
+                MsgBox(Multilang_Message(134), MsgBoxStyle.Critical, Multilang_Message(86))
                 Exit Sub
             End If
             If Len(TextBox_Password.Text) < 4 Or Len(TextBox_Password.Text) > Max_Ascii_String_Length Then
-                MsgBox(Multilang_Message(135), 16, Multilang_Message(86))
+                MsgBox(Multilang_Message(135), MsgBoxStyle.Critical, Multilang_Message(86))
                 Exit Sub
             End If
             ' The voice call ID may hold digits only; the PIN is checked only when an ID is given.
             If TextBox_VCID.Text <> "" Then
                 For n = 1 To Len(TextBox_VCID.Text)
                     If Not IsNumeric(Mid(TextBox_VCID.Text, n, 1)) Then
-                        MsgBox(Multilang_Message(136), 16, Multilang_Message(86))
+                        MsgBox(Multilang_Message(136), MsgBoxStyle.Critical, Multilang_Message(86))
                         Exit Sub
                     End If
                 Next n
                 If Len(TextBox_VCID.Text) > Max_Ascii_String_Length Then
-                    MsgBox(Multilang_Message(137), 16, Multilang_Message(86))
+                    MsgBox(Multilang_Message(137), MsgBoxStyle.Critical, Multilang_Message(86))
                     Exit Sub
                 End If
                 If TextBox_VCPIN.Text = "" Then 'VOICE CALL PIN überprüfen
-                    MsgBox(Multilang_Message(138), 16, Multilang_Message(86))
+                    MsgBox(Multilang_Message(138), MsgBoxStyle.Critical, Multilang_Message(86))
                     Exit Sub
                 End If
                 If TextBox_VCPIN.Text <> TextBox_VCPINretype.Text Then 'VOICE CALL PINS überprüfen
-                    MsgBox(Multilang_Message(139), 16, Multilang_Message(86))
+                    MsgBox(Multilang_Message(139), MsgBoxStyle.Critical, Multilang_Message(86))
                     Exit Sub
                 End If
 
                 If Len(TextBox_VCPIN.Text) < 4 Or Len(TextBox_VCPIN.Text) > Max_Ascii_String_Length Then
-                    MsgBox(Multilang_Message(140), 16, Multilang_Message(86))
+                    MsgBox(Multilang_Message(140), MsgBoxStyle.Critical, Multilang_Message(86))
                     Exit Sub
                 End If
             Else
@@ -106,44 +106,44 @@ Public Class Form_UserConfig
 
             If TextBox_Tel1.Text <> "" Then 'Telefonnummer überprüfen
                 If Telnumber_is_valid(TextBox_Tel1.Text) = False Then
-                    MsgBox(Multilang_Message(141), 16, Multilang_Message(86))
+                    MsgBox(Multilang_Message(141), MsgBoxStyle.Critical, Multilang_Message(86))
                     Exit Sub
                 End If
                 If Len(TextBox_Tel1.Text) > Max_Ascii_String_Length Then
-                    MsgBox(Multilang_Message(142), 16, Multilang_Message(86))
+                    MsgBox(Multilang_Message(142), MsgBoxStyle.Critical, Multilang_Message(86))
                     Exit Sub
                 End If
             End If
 
             If TextBox_Tel2.Text <> "" Then 'Telefonnummer überprüfen
                 If Telnumber_is_valid(TextBox_Tel2.Text) = False Then
-                    MsgBox(Multilang_Message(141), 16, Multilang_Message(86))
+                    MsgBox(Multilang_Message(141), MsgBoxStyle.Critical, Multilang_Message(86))
                     Exit Sub
                 End If
                 If Len(TextBox_Tel2.Text) > Max_Ascii_String_Length Then
-                    MsgBox(Multilang_Message(142), 16, Multilang_Message(86))
+                    MsgBox(Multilang_Message(142), MsgBoxStyle.Critical, Multilang_Message(86))
                     Exit Sub
                 End If
             End If
 
             If TextBox_email1.Text <> "" Then 'E-Mail überprüfen
                 If Email_is_valid(TextBox_email1.Text) = False Then
-                    MsgBox(Multilang_Message(143), 16, Multilang_Message(86))
+                    MsgBox(Multilang_Message(143), MsgBoxStyle.Critical, Multilang_Message(86))
                     Exit Sub
                 End If
                 If Len(TextBox_email1.Text) > Max_Ascii_String_Length Then
-                    MsgBox(Multilang_Message(144), 16, Multilang_Message(86))
+                    MsgBox(Multilang_Message(144), MsgBoxStyle.Critical, Multilang_Message(86))
                     Exit Sub
                 End If
             End If
 
             If TextBox_email2.Text <> "" Then 'E-Mail überprüfen
                 If Email_is_valid(TextBox_email2.Text) = False Then
-                    MsgBox(Multilang_Message(143), 16, Multilang_Message(86))
+                    MsgBox(Multilang_Message(143), MsgBoxStyle.Critical, Multilang_Message(86))
                     Exit Sub
                 End If
                 If Len(TextBox_email2.Text) > Max_Ascii_String_Length Then
-                    MsgBox(Multilang_Message(144), 16, Multilang_Message(86))
+                    MsgBox(Multilang_Message(144), MsgBoxStyle.Critical, Multilang_Message(86))
                     Exit Sub
                 End If
             End If

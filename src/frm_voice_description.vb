@@ -55,7 +55,7 @@ Public Class frm_voice_description
         ' The check always counts one separating comma, even when the string is empty, so an entry
         ' is accepted only if the result stays within 32 characters with that comma included.
         If Message_length + Len(Voice_Message_Setting_String) > Max_Ascii_String_Length Then
-            Call MsgBox(Multilang_Message(209), 48, Multilang_Message(210))
+            Call MsgBox(Multilang_Message(209), MsgBoxStyle.Exclamation, Multilang_Message(210))
         Else
             If Voice_Message_Setting_String <> "" Then Voice_Message_Setting_String += ","
             Voice_Message_Setting_String += Grid_predefined.Item(1, Grid_predefined.SelectedRows(0).Index).Value.ToString
@@ -70,7 +70,7 @@ Public Class frm_voice_description
         ' 12 checks 4 + 4 = 8 and gives "5,c3,c12".
         Message_length = Len(Grid_usersamples.Item(1, Grid_usersamples.SelectedRows(0).Index).Value.ToString) + 2
         If Message_length + Len(Voice_Message_Setting_String) > Max_Ascii_String_Length Then
-            Call MsgBox(Multilang_Message(209), 48, Multilang_Message(210))
+            Call MsgBox(Multilang_Message(209), MsgBoxStyle.Exclamation, Multilang_Message(210))
         Else
             If Voice_Message_Setting_String <> "" Then Voice_Message_Setting_String += ","
             Voice_Message_Setting_String += "c" + Grid_usersamples.Item(1, Grid_usersamples.SelectedRows(0).Index).Value.ToString
@@ -93,7 +93,7 @@ Public Class frm_voice_description
         Dim number As Integer = CInt(MaskedTextBox_Number.Text)
         Message_length = Len(number.ToString) + 2
         If Message_length + Len(Voice_Message_Setting_String) > Max_Ascii_String_Length Then
-            Call MsgBox(Multilang_Message(209), 48, Multilang_Message(210))
+            Call MsgBox(Multilang_Message(209), MsgBoxStyle.Exclamation, Multilang_Message(210))
         Else
             If Voice_Message_Setting_String <> "" Then Voice_Message_Setting_String += ","
             Voice_Message_Setting_String += "n" + number.ToString
